@@ -1,0 +1,646 @@
+Imports System.Data.SqlClient
+
+Namespace Datos
+Partial Public Class Existe
+
+    Public Function LeeCodigoAgente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            ' When Open fails, the message is shown and execution continues. ExecuteNonQuery below
+            ' then throws InvalidOperationException, because the connection is still closed.
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeAgente1"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        ' The Integer is sent as a Decimal parameter. Every Int32 value fits, so nothing is
+        ' rounded on the way in.
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Codigo de agente
+        Dim prmAgente1 As New SqlParameter("@Agente1", SqlDbType.Int)
+        ' No input value is set on this parameter; only the value the procedure writes back is
+        ' read.
+        prmAgente1.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmAgente1)
+
+        ' Output parameters are filled only once ExecuteNonQuery returns, so the reads below must
+        ' stay after this call.
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoAgente As Integer = 0
+        ' A null result gives 0, so the caller cannot tell a missing agent from an agent whose
+        ' code is 0.
+        If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
+            ' CShort narrows to 16 bits. Codes above 32767 raise OverflowException, even though
+            ' both the parameter and the return type are Integer.
+            CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
+        End If
+        cn.Close()
+
+        Return CodigoAgente
+
+    End Function
+    Public Function LeeCodigoAgenteProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeAgente1Proveedor"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Codigo de agente
+        Dim prmAgente1 As New SqlParameter("@Agente1", SqlDbType.Int)
+        prmAgente1.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmAgente1)
+
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoAgente As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
+            CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
+        End If
+        cn.Close()
+
+        Return CodigoAgente
+
+    End Function
+    Public Function LeeComisionAgente1(ByVal Cadena As String, ByVal Codigo As Integer) As Double
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeComisionAgente"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Int)
+        ' @Codigo is typed Int here, while the lookups keyed by CodigoCliente in this class type
+        ' it Decimal.
+        prmCliente.Value = Codigo
+        cmd.Parameters.Add(prmCliente)
+        ' Comision
+        Dim prmComision As New SqlParameter("@Comision", SqlDbType.Float)
+        prmComision.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmComision)
+
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoComision As Double = 0
+        If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
+            ' CDbl keeps the Float as it is, so a commission of 4.75 comes back as 4.75. The
+            ' discount reads further down pass through CShort instead and lose the fraction.
+            CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
+        End If
+        cn.Close()
+
+        Return CodigoComision
+
+    End Function
+    ''' <summary>
+    ''' Same steps as LeeComisionAgente1, but against dbo.gestion_LeeComisionAgenteProveedor.
+    ''' </summary>
+    Public Function LeeComisionAgente1Proveedor(ByVal Cadena As String, ByVal Codigo As Integer) As Double
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeComisionAgenteProveedor"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Int)
+        prmCliente.Value = Codigo
+        cmd.Parameters.Add(prmCliente)
+        ' Comision
+        Dim prmComision As New SqlParameter("@Comision", SqlDbType.Float)
+        prmComision.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmComision)
+
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoComision As Double = 0
+        If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
+            CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
+        End If
+        cn.Close()
+
+        Return CodigoComision
+
+    End Function
+
+    Public Function LeeFpagoCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer, ByVal Modo As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeFpagoCliente"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Forma de pago
+        Dim prmFpago As New SqlParameter("@FPago", SqlDbType.Int)
+        prmFpago.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmFpago)
+
+        ' With CommandType.StoredProcedure, SqlClient binds parameters by name. Adding @modo after
+        ' the output parameter therefore does not change which value reaches it.
+        Dim prmModo As New SqlParameter("@modo", SqlDbType.Int)
+        prmModo.Value = Modo
+        cmd.Parameters.Add(prmModo)
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoFPago As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
+            ' Same 16-bit limit as the agent code: values outside -32768..32767 throw
+            ' OverflowException.
+            CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
+        End If
+        cn.Close()
+
+        Return CodigoFPago
+
+    End Function
+    ''' <summary>
+    ''' Same steps as LeeFpagoCliente, but against dbo.gestion_LeeFpagoProveedor.
+    ''' </summary>
+    Public Function LeeFpagoProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer, ByVal Modo As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeFpagoProveedor"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Forma de pago
+        Dim prmFpago As New SqlParameter("@FPago", SqlDbType.Int)
+        prmFpago.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmFpago)
+
+        Dim prmModo As New SqlParameter("@modo", SqlDbType.Int)
+        prmModo.Value = Modo
+        cmd.Parameters.Add(prmModo)
+
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoFPago As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
+            CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
+        End If
+        cn.Close()
+
+        Return CodigoFPago
+
+    End Function
+    Public Function LeeAgenciaTransporteCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeAgenciaTransporteCliente"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Agencia de transporte
+        Dim prmAgencia As New SqlParameter("@Agencia", SqlDbType.Int)
+        prmAgencia.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmAgencia)
+
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoAgencia As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
+            ' CShort limits the carrier code to -32768..32767; anything outside that range throws.
+            CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
+        End If
+        cn.Close()
+
+        Return CodigoAgencia
+
+    End Function
+    ''' <summary>
+    ''' Same steps as LeeAgenciaTransporteCliente, but against
+    ''' dbo.gestion_LeeAgenciaTransporteProveedor.
+    ''' </summary>
+    Public Function LeeAgenciaTransporteProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeAgenciaTransporteProveedor"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Agencia de transporte
+        Dim prmAgencia As New SqlParameter("@Agencia", SqlDbType.Int)
+        prmAgencia.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmAgencia)
+
+        cmd.ExecuteNonQuery()
+
+        Dim CodigoAgencia As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
+            CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
+        End If
+        cn.Close()
+
+        Return CodigoAgencia
+
+    End Function
+    Public Function LeeDtoCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeDtoCliente"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Descuento
+        Dim prmDto As New SqlParameter("@Dto", SqlDbType.Float)
+        prmDto.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmDto)
+
+        cmd.ExecuteNonQuery()
+
+        Dim Dto As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
+            ' @Dto is a Float, but CShort rounds it to the nearest integer, with ties going to the
+            ' even number. So 7.6 becomes 8, 12.5 becomes 12 and 13.5 becomes 14. Callers never
+            ' see the fractional part.
+            Dto = CShort(cmd.Parameters("@Dto").Value)
+        End If
+        cn.Close()
+
+        Return Dto
+
+    End Function
+    ''' <summary>
+    ''' Same steps and rounding as LeeDtoCliente, but against dbo.gestion_LeeDtoProveedor.
+    ''' </summary>
+    Public Function LeeDtoProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeDtoProveedor"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Descuento
+        Dim prmDto As New SqlParameter("@Dto", SqlDbType.Float)
+        prmDto.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmDto)
+
+        cmd.ExecuteNonQuery()
+
+        Dim Dto As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
+            Dto = CShort(cmd.Parameters("@Dto").Value)
+        End If
+        cn.Close()
+
+        Return Dto
+
+    End Function
+    Public Function LeeDtoppCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeDtoppCliente"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Descuento por pronto pago
+        Dim prmDtopp As New SqlParameter("@Dtopp", SqlDbType.Float)
+        prmDtopp.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmDtopp)
+
+        cmd.ExecuteNonQuery()
+
+        Dim Dtopp As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
+            ' Same rounding as the @Dto read: a value of 2.5 comes back as 2 and 3.5 as 4.
+            Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
+        End If
+        cn.Close()
+
+        Return Dtopp
+
+    End Function
+    ''' <summary>
+    ''' Same steps and rounding as LeeDtoppCliente, but against dbo.gestion_LeeDtoppProveedor.
+    ''' </summary>
+    Public Function LeeDtoppProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_LeeDtoppProveedor"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Codigo
+        Dim prmCliente As New SqlParameter("@Codigo", SqlDbType.Decimal)
+        prmCliente.Value = CodigoCliente
+        cmd.Parameters.Add(prmCliente)
+        ' Descuento por pronto pago
+        Dim prmDtopp As New SqlParameter("@Dtopp", SqlDbType.Float)
+        prmDtopp.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmDtopp)
+
+        cmd.ExecuteNonQuery()
+
+        Dim Dtopp As Integer = 0
+        If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
+            Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
+        End If
+        cn.Close()
+
+        Return Dtopp
+
+    End Function
+    Public Function LeeImporteTotalPresupuestos(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_ImporteTotalPresupuestos"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Ejercicio
+        Dim prmEjercicio As New SqlParameter("@Ejercicio", SqlDbType.Int)
+        prmEjercicio.Value = Ejercicio
+        cmd.Parameters.Add(prmEjercicio)
+        ' Cliente
+        Dim prmCliente As New SqlParameter("@Cliente", SqlDbType.Int)
+        ' Zero and negative customer codes both reach the procedure as 0. IIf evaluates both
+        ' branches and returns Object, so the parameter receives a boxed Integer.
+        prmCliente.Value = IIf(Cliente > 0, Cliente, 0)
+        cmd.Parameters.Add(prmCliente)
+        ' Importe
+        Dim prmImporte As New SqlParameter("@Importe", SqlDbType.Float)
+        ' The result is read back from this parameter; no input value is set on it.
+        prmImporte.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmImporte)
+
+        cmd.ExecuteNonQuery()
+
+        Dim ImporteTotal As Double = 0
+        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+            ImporteTotal = CDbl(cmd.Parameters("@Importe").Value)
+        End If
+        cn.Close()
+
+        Return ImporteTotal
+
+    End Function
+    ''' <summary>
+    ''' Same steps as LeeImporteTotalPresupuestos, but against dbo.gestion_ImporteTotalPedidos.
+    ''' </summary>
+    Public Function LeeImporteTotalPedidos(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_ImporteTotalPedidos"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Ejercicio
+        Dim prmEjercicio As New SqlParameter("@Ejercicio", SqlDbType.Int)
+        prmEjercicio.Value = Ejercicio
+        cmd.Parameters.Add(prmEjercicio)
+        ' Cliente
+        Dim prmCliente As New SqlParameter("@Cliente", SqlDbType.Int)
+        ' Same clamp as in LeeImporteTotalPresupuestos: any Cliente of 0 or less is sent as 0.
+        prmCliente.Value = IIf(Cliente > 0, Cliente, 0)
+        cmd.Parameters.Add(prmCliente)
+        ' Importe
+        Dim prmImporte As New SqlParameter("@Importe", SqlDbType.Float)
+        prmImporte.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmImporte)
+
+        cmd.ExecuteNonQuery()
+
+        Dim ImporteTotal As Double = 0
+        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+            ImporteTotal = CDbl(cmd.Parameters("@Importe").Value)
+        End If
+        cn.Close()
+
+        Return ImporteTotal
+
+    End Function
+    Public Function LeeImporteEntregadoTotalPresupuestos(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_ImporteEntregadoTotalPresupuestos"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Ejercicio
+        Dim prmEjercicio As New SqlParameter("@Ejercicio", SqlDbType.Int)
+        prmEjercicio.Value = Ejercicio
+        cmd.Parameters.Add(prmEjercicio)
+        ' Cliente
+        Dim prmCliente As New SqlParameter("@Cliente", SqlDbType.Int)
+        ' Any Cliente of 0 or less is sent as 0, as in the other total reads.
+        prmCliente.Value = IIf(Cliente > 0, Cliente, 0)
+        cmd.Parameters.Add(prmCliente)
+        ' Importe
+        Dim prmImporte As New SqlParameter("@Importe", SqlDbType.Float)
+        prmImporte.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmImporte)
+
+        cmd.ExecuteNonQuery()
+
+        Dim ImporteEntregadoTotal As Double = 0
+        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+            ImporteEntregadoTotal = CDbl(cmd.Parameters("@Importe").Value)
+        End If
+        cn.Close()
+
+        Return ImporteEntregadoTotal
+
+    End Function
+
+    ''' <summary>
+    ''' Same steps as LeeImporteEntregadoTotalPresupuestos, but against
+    ''' dbo.gestion_ImporteEntregadoTotalPedidos.
+    ''' </summary>
+    Public Function LeeImporteEntregadoTotalPedidos(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
+        Dim cn As New SqlConnection(Cadena)
+        Try
+            'Abro la conexión en caso de que no lo esté
+            If cn.State <> ConnectionState.Open Then cn.Open()
+        Catch myerror As SqlException
+            MessageBox.Show(myerror.Message)
+        End Try
+
+        Dim cmd As New SqlCommand
+        cmd.Connection = cn
+        cmd.CommandText = "dbo.gestion_ImporteEntregadoTotalPedidos"
+        cmd.CommandType = CommandType.StoredProcedure
+
+        ' Parámetros del procedimiento almacenado
+        ' Ejercicio
+        Dim prmEjercicio As New SqlParameter("@Ejercicio", SqlDbType.Int)
+        prmEjercicio.Value = Ejercicio
+        cmd.Parameters.Add(prmEjercicio)
+        ' Cliente
+        Dim prmCliente As New SqlParameter("@Cliente", SqlDbType.Int)
+        ' Any Cliente of 0 or less is sent as 0, as in the other total reads.
+        prmCliente.Value = IIf(Cliente > 0, Cliente, 0)
+        cmd.Parameters.Add(prmCliente)
+        ' Importe
+        Dim prmImporte As New SqlParameter("@Importe", SqlDbType.Float)
+        prmImporte.Direction = ParameterDirection.InputOutput
+        cmd.Parameters.Add(prmImporte)
+
+        cmd.ExecuteNonQuery()
+
+        Dim ImporteEntregadoTotal As Double = 0
+        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+            ImporteEntregadoTotal = CDbl(cmd.Parameters("@Importe").Value)
+        End If
+        cn.Close()
+
+        Return ImporteEntregadoTotal
+
+    End Function
+End Class
+End Namespace

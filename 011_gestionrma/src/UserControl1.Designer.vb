@@ -1,0 +1,241 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class UserControl1
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim GestionRMARadGridView_idcodigo As Telerik.WinControls.UI.GridViewDecimalColumn = New Telerik.WinControls.UI.GridViewDecimalColumn()
+        Dim GestionRMARadGridView_nserie As Telerik.WinControls.UI.GridViewTextBoxColumn = New Telerik.WinControls.UI.GridViewTextBoxColumn()
+        Dim GestionRMARadGridView_fecha As Telerik.WinControls.UI.GridViewDateTimeColumn = New Telerik.WinControls.UI.GridViewDateTimeColumn()
+        Dim GestionRMARadGridView_descripcion As Telerik.WinControls.UI.GridViewTextBoxColumn = New Telerik.WinControls.UI.GridViewTextBoxColumn()
+        Dim GestionRMARadGridView_nli As Telerik.WinControls.UI.GridViewDecimalColumn = New Telerik.WinControls.UI.GridViewDecimalColumn()
+        Dim GestionRMARadGridView_idusuario As Telerik.WinControls.UI.GridViewDecimalColumn = New Telerik.WinControls.UI.GridViewDecimalColumn()
+        Dim GestionRMARadGridView_archivos As Telerik.WinControls.UI.GridViewTextBoxColumn = New Telerik.WinControls.UI.GridViewTextBoxColumn()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(UserControl1))
+        Me.GestionRMARadGridView = New Telerik.WinControls.UI.RadGridView()
+        Me.Nserie2BindingSource = New System.Windows.Forms.BindingSource(Me.components)
+        Me.DSNSerie2 = New gestionrma.DSNSerie2()
+        Me.Nserie2TableAdapter = New gestionrma.DSNSerie2TableAdapters.nserie2TableAdapter()
+        Me.TableAdapterManager = New gestionrma.DSNSerie2TableAdapters.TableAdapterManager()
+        Me.FechaDateTimePicker = New System.Windows.Forms.DateTimePicker()
+        Me.DescripcionRadTextBox = New Telerik.WinControls.UI.RadTextBox()
+        Me.GBotonOk = New Telerik.WinControls.UI.RadButton()
+        Me.DSGestionesNSerie2 = New gestionrma.DSGestionesNSerie2()
+        Me.Nserie2BindingSource1 = New System.Windows.Forms.BindingSource(Me.components)
+        Me.Nserie2TableAdapter1 = New gestionrma.DSGestionesNSerie2TableAdapters.nserie2TableAdapter()
+        Me.TableAdapterManager1 = New gestionrma.DSGestionesNSerie2TableAdapters.TableAdapterManager()
+        CType(Me.GestionRMARadGridView, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GestionRMARadGridView.MasterTemplate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Nserie2BindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DSNSerie2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DescripcionRadTextBox, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GBotonOk, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DSGestionesNSerie2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Nserie2BindingSource1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'GestionRMARadGridView
+        '
+        Me.GestionRMARadGridView.BackColor = System.Drawing.SystemColors.Control
+        Me.GestionRMARadGridView.Cursor = System.Windows.Forms.Cursors.Default
+        Me.GestionRMARadGridView.EnableHotTracking = False
+        Me.GestionRMARadGridView.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        Me.GestionRMARadGridView.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.GestionRMARadGridView.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.GestionRMARadGridView.Location = New System.Drawing.Point(3, 3)
+        '
+        '
+        '
+        Me.GestionRMARadGridView.MasterTemplate.AllowAddNewRow = False
+        Me.GestionRMARadGridView.MasterTemplate.AllowColumnReorder = False
+        GestionRMARadGridView_idcodigo.DataType = GetType(Integer)
+        GestionRMARadGridView_idcodigo.EnableExpressionEditor = False
+        GestionRMARadGridView_idcodigo.FieldName = "idcodigo"
+        GestionRMARadGridView_idcodigo.HeaderText = "idcodigo"
+        GestionRMARadGridView_idcodigo.IsAutoGenerated = True
+        GestionRMARadGridView_idcodigo.IsVisible = False
+        GestionRMARadGridView_idcodigo.Name = "idcodigo"
+        GestionRMARadGridView_idcodigo.ReadOnly = True
+        GestionRMARadGridView_idcodigo.TextAlignment = System.Drawing.ContentAlignment.MiddleRight
+        GestionRMARadGridView_nserie.EnableExpressionEditor = False
+        GestionRMARadGridView_nserie.FieldName = "nserie"
+        GestionRMARadGridView_nserie.HeaderText = "nserie"
+        GestionRMARadGridView_nserie.IsAutoGenerated = True
+        GestionRMARadGridView_nserie.IsVisible = False
+        GestionRMARadGridView_nserie.Name = "nserie"
+        GestionRMARadGridView_fecha.EnableExpressionEditor = False
+        GestionRMARadGridView_fecha.FieldName = "fecha"
+        GestionRMARadGridView_fecha.Format = System.Windows.Forms.DateTimePickerFormat.[Long]
+        GestionRMARadGridView_fecha.FormatString = "{0:dd/MM/yyyy}"
+        GestionRMARadGridView_fecha.HeaderText = "Fecha"
+        GestionRMARadGridView_fecha.IsAutoGenerated = True
+        GestionRMARadGridView_fecha.Name = "fecha"
+        GestionRMARadGridView_fecha.ReadOnly = True
+        GestionRMARadGridView_fecha.Width = 80
+        GestionRMARadGridView_descripcion.EnableExpressionEditor = False
+        GestionRMARadGridView_descripcion.FieldName = "descripcion"
+        GestionRMARadGridView_descripcion.HeaderText = "Descripción"
+        GestionRMARadGridView_descripcion.IsAutoGenerated = True
+        GestionRMARadGridView_descripcion.Name = "descripcion"
+        GestionRMARadGridView_descripcion.ReadOnly = True
+        GestionRMARadGridView_descripcion.Width = 760
+        GestionRMARadGridView_nli.DataType = GetType(Integer)
+        GestionRMARadGridView_nli.EnableExpressionEditor = False
+        GestionRMARadGridView_nli.FieldName = "nli"
+        GestionRMARadGridView_nli.HeaderText = "nli"
+        GestionRMARadGridView_nli.IsAutoGenerated = True
+        GestionRMARadGridView_nli.IsVisible = False
+        GestionRMARadGridView_nli.Name = "nli"
+        GestionRMARadGridView_nli.TextAlignment = System.Drawing.ContentAlignment.MiddleRight
+        GestionRMARadGridView_idusuario.DataType = GetType(Integer)
+        GestionRMARadGridView_idusuario.EnableExpressionEditor = False
+        GestionRMARadGridView_idusuario.FieldName = "idusuario"
+        GestionRMARadGridView_idusuario.HeaderText = "idusuario"
+        GestionRMARadGridView_idusuario.IsAutoGenerated = True
+        GestionRMARadGridView_idusuario.IsVisible = False
+        GestionRMARadGridView_idusuario.Name = "idusuario"
+        GestionRMARadGridView_idusuario.TextAlignment = System.Drawing.ContentAlignment.MiddleRight
+        GestionRMARadGridView_archivos.EnableExpressionEditor = False
+        GestionRMARadGridView_archivos.FieldName = "archivos"
+        GestionRMARadGridView_archivos.HeaderText = "archivos"
+        GestionRMARadGridView_archivos.IsAutoGenerated = True
+        GestionRMARadGridView_archivos.IsVisible = False
+        GestionRMARadGridView_archivos.Name = "archivos"
+        Me.GestionRMARadGridView.MasterTemplate.Columns.AddRange(New Telerik.WinControls.UI.GridViewDataColumn() {GestionRMARadGridView_idcodigo, GestionRMARadGridView_nserie, GestionRMARadGridView_fecha, GestionRMARadGridView_descripcion, GestionRMARadGridView_nli, GestionRMARadGridView_idusuario, GestionRMARadGridView_archivos})
+        Me.GestionRMARadGridView.MasterTemplate.DataSource = Me.Nserie2BindingSource1
+        Me.GestionRMARadGridView.MasterTemplate.EnableAlternatingRowColor = True
+        Me.GestionRMARadGridView.MasterTemplate.EnableGrouping = False
+        Me.GestionRMARadGridView.MasterTemplate.ShowRowHeaderColumn = False
+        Me.GestionRMARadGridView.Name = "GestionRMARadGridView"
+        Me.GestionRMARadGridView.ReadOnly = True
+        Me.GestionRMARadGridView.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.GestionRMARadGridView.ShowGroupPanel = False
+        Me.GestionRMARadGridView.Size = New System.Drawing.Size(863, 134)
+        Me.GestionRMARadGridView.TabIndex = 0
+        Me.GestionRMARadGridView.Text = "RadGridView1"
+        '
+        'Nserie2BindingSource
+        '
+        Me.Nserie2BindingSource.DataMember = "nserie2"
+        Me.Nserie2BindingSource.DataSource = Me.DSNSerie2
+        '
+        'DSNSerie2
+        '
+        Me.DSNSerie2.DataSetName = "DSNSerie2"
+        Me.DSNSerie2.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
+        '
+        'Nserie2TableAdapter
+        '
+        Me.Nserie2TableAdapter.ClearBeforeFill = True
+        '
+        'TableAdapterManager
+        '
+        Me.TableAdapterManager.BackupDataSetBeforeUpdate = False
+        Me.TableAdapterManager.nserie2TableAdapter = Me.Nserie2TableAdapter
+        Me.TableAdapterManager.UpdateOrder = gestionrma.DSNSerie2TableAdapters.TableAdapterManager.UpdateOrderOption.InsertUpdateDelete
+        '
+        'FechaDateTimePicker
+        '
+        Me.FechaDateTimePicker.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.Nserie2BindingSource, "fecha", True))
+        Me.FechaDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.FechaDateTimePicker.Location = New System.Drawing.Point(4, 144)
+        Me.FechaDateTimePicker.Name = "FechaDateTimePicker"
+        Me.FechaDateTimePicker.Size = New System.Drawing.Size(97, 20)
+        Me.FechaDateTimePicker.TabIndex = 1
+        '
+        'DescripcionRadTextBox
+        '
+        Me.DescripcionRadTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Nserie2BindingSource, "descripcion", True))
+        Me.DescripcionRadTextBox.Location = New System.Drawing.Point(107, 144)
+        Me.DescripcionRadTextBox.Name = "DescripcionRadTextBox"
+        Me.DescripcionRadTextBox.NullText = "Descripción"
+        Me.DescripcionRadTextBox.Size = New System.Drawing.Size(717, 20)
+        Me.DescripcionRadTextBox.TabIndex = 2
+        Me.DescripcionRadTextBox.TabStop = False
+        '
+        'GBotonOk
+        '
+        Me.GBotonOk.AutoSize = True
+        Me.GBotonOk.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.GBotonOk.DisplayStyle = Telerik.WinControls.DisplayStyle.Image
+        Me.GBotonOk.Image = CType(resources.GetObject("GBotonOk.Image"), System.Drawing.Image)
+        Me.GBotonOk.ImageAlignment = System.Drawing.ContentAlignment.MiddleCenter
+        Me.GBotonOk.Location = New System.Drawing.Point(830, 138)
+        Me.GBotonOk.Name = "GBotonOk"
+        Me.GBotonOk.Size = New System.Drawing.Size(34, 34)
+        Me.GBotonOk.TabIndex = 13
+        '
+        'DSGestionesNSerie2
+        '
+        Me.DSGestionesNSerie2.DataSetName = "DSGestionesNSerie2"
+        Me.DSGestionesNSerie2.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
+        '
+        'Nserie2BindingSource1
+        '
+        Me.Nserie2BindingSource1.DataMember = "nserie2"
+        Me.Nserie2BindingSource1.DataSource = Me.DSGestionesNSerie2
+        '
+        'Nserie2TableAdapter1
+        '
+        Me.Nserie2TableAdapter1.ClearBeforeFill = True
+        '
+        'TableAdapterManager1
+        '
+        Me.TableAdapterManager1.BackupDataSetBeforeUpdate = False
+        Me.TableAdapterManager1.UpdateOrder = gestionrma.DSGestionesNSerie2TableAdapters.TableAdapterManager.UpdateOrderOption.InsertUpdateDelete
+        '
+        'UserControl1
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.GBotonOk)
+        Me.Controls.Add(Me.DescripcionRadTextBox)
+        Me.Controls.Add(Me.FechaDateTimePicker)
+        Me.Controls.Add(Me.GestionRMARadGridView)
+        Me.Name = "UserControl1"
+        Me.Size = New System.Drawing.Size(869, 172)
+        CType(Me.GestionRMARadGridView.MasterTemplate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GestionRMARadGridView, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Nserie2BindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DSNSerie2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DescripcionRadTextBox, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GBotonOk, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DSGestionesNSerie2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Nserie2BindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GestionRMARadGridView As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents DSNSerie2 As gestionrma.DSNSerie2
+    Friend WithEvents Nserie2BindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents Nserie2TableAdapter As gestionrma.DSNSerie2TableAdapters.nserie2TableAdapter
+    Friend WithEvents TableAdapterManager As gestionrma.DSNSerie2TableAdapters.TableAdapterManager
+    Friend WithEvents FechaDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DescripcionRadTextBox As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents GBotonOk As Telerik.WinControls.UI.RadButton
+    Friend WithEvents Nserie2BindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents DSGestionesNSerie2 As gestionrma.DSGestionesNSerie2
+    Friend WithEvents Nserie2TableAdapter1 As gestionrma.DSGestionesNSerie2TableAdapters.nserie2TableAdapter
+    Friend WithEvents TableAdapterManager1 As gestionrma.DSGestionesNSerie2TableAdapters.TableAdapterManager
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class UserControl1
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents LineasRadPageView As Telerik.WinControls.UI.RadPageView
+    Friend WithEvents RadPageViewPage1 As Telerik.WinControls.UI.RadPageViewPage
+    Friend WithEvents GPanel1 As TelvoVia.GPanel
+    Friend WithEvents GBotonOk As Telerik.WinControls.UI.RadButton
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GTextBoxNumericoDto As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents GTextBoxNumericoPrecio As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents GTextBoxNumericoCantidadServidad As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GComboboxAlmacen As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents GTexboxDescripcion As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents GTexboxArticulo As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GBotonArticulo As Telerik.WinControls.UI.RadButton
+    Friend WithEvents BorrarRadButton As Telerik.WinControls.UI.RadButton
+    Friend WithEvents DSAlmacen As PedidoCTPV.DSAlmacen
+    Friend WithEvents AlmacenBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents AlmacenTableAdapter As PedidoCTPV.DSAlmacenTableAdapters.almacenTableAdapter
+    Friend WithEvents DSIva As PedidoCTPV.DSIva
+    Friend WithEvents IvaBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents IvaTableAdapter As PedidoCTPV.DSIvaTableAdapters.IvaTableAdapter
+    Friend WithEvents DSPedidoCompras2 As PedidoCTPV.DSPedidoCompras2
+    Friend WithEvents Pedidocompras2BindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents Pedidocompras2TableAdapter As PedidoCTPV.DSPedidoCompras2TableAdapters.pedidocompras2TableAdapter
+    Friend WithEvents PedidoRadGridView As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents DSPedidoCompra2Registro As PedidoCTPV.DSPedidoCompra2Registro
+    Friend WithEvents Pedidocompras2BindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents Pedidocompras2TableAdapter1 As PedidoCTPV.DSPedidoCompra2RegistroTableAdapters.pedidocompras2TableAdapter
+    Friend WithEvents DSArticuloEAN As PedidoCTPV.DSArticuloEAN
+    Friend WithEvents ArticuloBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents ArticuloTableAdapter As PedidoCTPV.DSArticuloEANTableAdapters.articuloTableAdapter
+    Friend WithEvents ArticuloEANRadGridView As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents DSArticuloCodigo As PedidoCTPV.DSArticuloCodigo
+    Friend WithEvents ArticuloBindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents ArticuloTableAdapter1 As PedidoCTPV.DSArticuloCodigoTableAdapters.articuloTableAdapter
+    Friend WithEvents ArticuloCodigoRadGridView As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents PVPRadTextBox As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents MCRadTextBox As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents IVARadComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents FCaducidadRadTextBox As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents StockActualLabel As System.Windows.Forms.Label
+    Friend WithEvents RadContextMenu As Telerik.WinControls.UI.RadContextMenu
+    Friend WithEvents NuevoRadMenuItem As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents EliminarRadMenuItem As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents IrARadMenuItem As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents UltimasVentasRadMenuItem As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents LoteRadTextBox As Telerik.WinControls.UI.RadTextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+
+    Public Event AyudaArticulo As AyudaArticuloEventHandler
+    Public Event AyudaFpago As AyudaFpagoEventHandler
+End Class
