@@ -1150,6 +1150,10 @@ Public Class ClaseFormulario
     Private Sub ClaseFormulario_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         EndResize(CType(sender, Form))
     End Sub
+    Public Sub BeginResize(ByRef Frm As Form)
+        SizeAux = New SizeF(Frm.Width, Frm.Height)
+        Frm.SuspendLayout()
+    End Sub
     ''' <summary>
     ''' Rescales the form by the ratio between its size now and the size held in SizeAux when
     ''' resizing began. For example, a width going from 400 to 600 gives a ratio of 1.5. After this

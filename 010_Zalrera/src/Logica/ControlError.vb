@@ -4,7 +4,7 @@ Imports Zalrera.Datos
 
 Namespace Logica
 Public Class ControlError
-    Sub New(ByRef Formulario As b, ByRef ErrorProvidier As ErrorProvider)
+    Sub New(ByRef Formulario As ClaseFormulario, ByRef ErrorProvidier As ErrorProvider)
 
     End Sub
 
