@@ -94,6 +94,9 @@ Public Class ArchivoXml
         ' --- permitimos crearlo
         MessageBox.Show("No existe el archivo de configuración ( " + NombreFichero + " ), se crea.", "Se le informa.", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         Me.CreaFichero(NombreFichero, 0)
+        FicheroXml.Load(NombreFichero)
+        oNodo = FicheroXml.SelectSingleNode(AppElemento)
+        strNombreFichero = NombreFichero
         TipoError = 1
       End If
     End If

@@ -25,6 +25,8 @@ Namespace IU
         <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
             Me.components = New System.ComponentModel.Container
+            Me.MainMenuG = New System.Windows.Forms.MainMenu(Me.components)
+            Me.notifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
             Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(FormularioPrincipal))
             Me.SuspendLayout()
             '

@@ -32,6 +32,15 @@ Public Class MessageBoxTimer
     Private m_intMaxWidth As Int32
     Private m_intMaxHeight As Int32
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        m_fntDefaultFont = lblText.Font
+        m_intMaxWidth = SystemInformation.WorkingArea.Width
+        m_intMaxHeight = SystemInformation.WorkingArea.Height
+        m_Location = New Point(-1, -1)
+    End Sub
+
     Friend Enum TimedMsgBoxButtons
         AbortRetryIgnore
         OK
