@@ -103,8 +103,15 @@ Namespace Telerik.WinControls.UI
             Dim Celda As New GridCellElement(e.ColumnIndex, Columna, Fila)
             RaiseEvent CellFormatting(Me, New CellFormattingEventArgs(e.RowIndex, Fila, Celda))
 
-            If Not Celda.ForeColor.IsEmpty Then e.CellStyle.ForeColor = Celda.ForeColor
-            If Celda.DrawFill AndAlso Not Celda.BackColor.IsEmpty Then e.CellStyle.BackColor = Celda.BackColor
+            ' A colour the handler sets is drawn on selected rows too.
+            If Not Celda.ForeColor.IsEmpty Then
+                e.CellStyle.ForeColor = Celda.ForeColor
+                e.CellStyle.SelectionForeColor = Celda.ForeColor
+            End If
+            If Celda.DrawFill AndAlso Not Celda.BackColor.IsEmpty Then
+                e.CellStyle.BackColor = Celda.BackColor
+                e.CellStyle.SelectionBackColor = Celda.BackColor
+            End If
             If Celda.Image IsNot Nothing AndAlso GetType(Image).IsAssignableFrom(e.DesiredType) Then
                 e.Value = Celda.Image
                 e.FormattingApplied = True
