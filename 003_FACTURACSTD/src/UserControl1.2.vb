@@ -357,6 +357,11 @@ Partial Public Class UserControl1
     Private Sub UserControl1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Copied once at load, so later changes to Almacen do not reach oAlmacen.
         oAlmacen = Almacen
+        ' The VAT rates of the VAT combo box; without a database the list stays empty.
+        Try
+            IvaTableAdapter.Fill(Me.DSIva.Iva)
+        Catch ex As Exception
+        End Try
         GTexboxArticulo.Focus()
         ImporteEfectosLabel.Visible = False
         ImporteEfectosRadTextBox.Visible = False

@@ -72,6 +72,16 @@ Partial Public Class UserControl1
     Private intTotalKilos As Double = 0
     Private bolControlNSerie As Boolean = False
     Private intTotalUnidades As Double = 0
+    Private odFecha As Date
+    Private bolExisteArticulo As Boolean
+    Private strLocalizacion As String
+    Private intTipoExistencia As Short
+    ''' <summary>Key of the line last clicked in the lines grid.</summary>
+    Private oNli As Short
+    Private oEjercicio As Integer
+    Private oCentro As Integer
+    Private oSerie As String
+    Private oNumero As Integer
     Private oActualiza As New Zalrera.Datos.Modifica
     Private oBorrar As New Zalrera.Datos.Borra
     Private oLee As New Zalrera.Datos.Existe
