@@ -12,6 +12,11 @@ Namespace Telerik.WinControls.UI
 
         Private ReadOnly oTira As New RadPageViewStripElement()
 
+        Public Sub New()
+            ' The pages' ToolTipText shows over their tabs.
+            ShowToolTips = True
+        End Sub
+
         <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
         Public Property SelectedPage As RadPageViewPage
             Get
