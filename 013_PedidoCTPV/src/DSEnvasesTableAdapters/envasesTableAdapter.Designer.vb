@@ -190,8 +190,7 @@ Namespace DSEnvasesTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Private Sub InitConnection()
             Me._connection = New Global.System.Data.SqlClient.SqlConnection()
-            Me._connection.ConnectionString = "Data Source=PROGRAMACION\SQLEXPRESS;Initial Catalog=gestion1;Integrated Security="& _ 
-                "True"
+            Me._connection.ConnectionString = My.Settings.ConexionGestion
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
