@@ -33,7 +33,7 @@ Partial Public Class FrmCreaEntorno
                 "@plegableizquierdoancho float = 0,@ruta nvarchar(250) = '',@lateralfijoanguloalto float = 0,@lateralfijoanguloancho float = 0," & _
                 "@lateralfijofrontalalto float = 0,@lateralfijofrontalancho float = 0,@serieticke char(4) = '',@numeroticke numeric(9,0) = 0,@serieoferta " & _
                 "char(4) = '',@numerooferta numeric(9,0) = 0,@seriepedido char(4) = '',@numeropedido numeric(9,0) = 0,@seriealbaran char(4) = ''," & _
-                "@numeroalbaran numeric(9,0) = 0) WITH ENCRYPTION AS SET NOCOUNT ON INSERT INTO factura2c(ejercicio,idcentro,serie,numero,idproveedor,nli," & _
+                "@numeroalbaran numeric(9,0) = 0) WITH ENCRYPTION AS SET NOCOUNT ON INSERT INTO factura2c(ejercicio,idcentro,serie,numero,idcliente,nli," & _
                 "idarticulo,descripcion,cantidad,precio,dto,dtolinea,comision1,comision2,idpverde,iva,idalmacen,dtokilo,dtoeuros,comisioneuros1," & _
                 "comisioneuros2,canservida,lineacompleta,cajas,largo,ancho,alto,nserie,idtalla,idcolor,idmodelo,idacabado,idplaca,suplemento,tipo,cantidadb," & _
                 "idpartida,idincidencia,peso,idembalaje,descripcion2,observaciones,idarticulo2,seriedoc,numerodoc,idusuario,fijo,marco,lateralizquierdoalto," & _
