@@ -229,6 +229,7 @@ Partial Public Class FrmCreaEntorno
     Function ProcedimientosGestion() As String()
         Dim Lista As New List(Of String)
         Lista.AddRange(ProcedimientosGestionFacturaCompras())
+        Lista.AddRange(ProcedimientosGestionDireccion())
         Return Lista.ToArray()
     End Function
 End Class
