@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class MySettings
     
     <Global.System.Configuration.UserScopedSettingAttribute(),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=PROGRAMACION\SQLEXPRESS;Initial Catalog=""GESTION1"";Integrated Secu"& _ 
+     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""GESTION1"";Integrated Secu"& _ 
         "rity=True")>  _
     Public Property ConexionGestion() As String
         Get
@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class MySettings
     <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
-     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=PROGRAMACION\SQLEXPRESS;Initial Catalog=gestion1;Integrated Security"& _ 
+     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=gestion1;Integrated Security"& _ 
         "=True")>  _
     Public ReadOnly Property gestion1ConnectionString() As String
         Get
