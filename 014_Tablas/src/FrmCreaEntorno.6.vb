@@ -230,6 +230,7 @@ Partial Public Class FrmCreaEntorno
         Dim Lista As New List(Of String)
         Lista.AddRange(ProcedimientosGestionFacturaCompras())
         Lista.AddRange(ProcedimientosGestionDireccion())
+        Lista.AddRange(ProcedimientosGestionPedidoCompras())
         Return Lista.ToArray()
     End Function
 End Class
