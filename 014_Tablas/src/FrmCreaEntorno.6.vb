@@ -231,6 +231,7 @@ Partial Public Class FrmCreaEntorno
         Lista.AddRange(ProcedimientosGestionFacturaCompras())
         Lista.AddRange(ProcedimientosGestionDireccion())
         Lista.AddRange(ProcedimientosGestionPedidoCompras())
+        Lista.AddRange(ProcedimientosGestionTicket())
         Return Lista.ToArray()
     End Function
 End Class
