@@ -74,7 +74,7 @@ Public Class Correo
                     End If
                 Next
                 Dim MailClient As SmtpClient = New SmtpClient()
-                MailClient.Host = "10.10.10.10"
+                MailClient.Host = My.Settings.ServidorCorreo
                 MailClient.Send(objMsg)
 
             Next
@@ -103,7 +103,7 @@ Public Class Correo
         End If
 
         Dim MailClient As SmtpClient = New SmtpClient()
-        MailClient.Host = "10.10.10.10"
+        MailClient.Host = My.Settings.ServidorCorreo
         MailClient.Send(objMsg)
     End Sub
 
