@@ -122,6 +122,7 @@ Partial Public Class FrmCargandoTablas
         ' settings are assigned.
         Tablas()
         Procedimientos()
+        Me.Close()
     End Sub
 
 #End Region

@@ -228,6 +228,7 @@ Partial Public Class FrmCreaEntorno
     ''' <summary>The CREATE PROCEDURE statements of the gestion database, block by block.</summary>
     Function ProcedimientosGestion() As String()
         Dim Lista As New List(Of String)
+        Lista.AddRange(ProcedimientosGestionTablas())
         Lista.AddRange(ProcedimientosGestionFacturaCompras())
         Lista.AddRange(ProcedimientosGestionDireccion())
         Lista.AddRange(ProcedimientosGestionPedidoCompras())

@@ -274,6 +274,7 @@ Public Class ArchivoXml
         Clave_DES = Encoding.UTF8.GetBytes(Key)
         inputByteArray = Encoding.UTF8.GetBytes(Cadena)
       End If
+      ReDim Preserve Clave_DES(7) ' a DES key is 8 bytes: a longer key is cut, a shorter one padded with zeros
 
       Dim memoryStream As New MemoryStream
 
@@ -308,6 +309,7 @@ Public Class ArchivoXml
         Clave_DES = Encoding.UTF8.GetBytes(Key)
         Enco = System.Text.Encoding.UTF8
       End If
+      ReDim Preserve Clave_DES(7) ' the same 8-byte key as Encripta
 
       Dim memoryStream As New MemoryStream
 

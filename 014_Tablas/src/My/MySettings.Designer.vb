@@ -46,7 +46,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=dbserver.example\SQLEXPRESS;Initial Catalog=""CONTABILIDAD1"";Integrated "& _ 
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""CONTABILIDAD1"";Integrated "& _ 
             "Security=True")>  _
         Public Property ConexionContabilidad() As String
             Get
@@ -59,7 +59,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=dbserver.example\SQLEXPRESS;Initial Catalog=""GESTION1"";Integrated Security"& _ 
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""GESTION1"";Integrated Security"& _ 
             "=True")>  _
         Public Property ConexionGestion() As String
             Get
@@ -72,7 +72,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=dbserver.example\SQLEXPRESS;Initial Catalog=""ZALRERA"";Integrated Security"& _ 
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""ZALRERA"";Integrated Security"& _ 
             "=True")>  _
         Public Property ConexionZalrera() As String
             Get
@@ -85,7 +85,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=dbserver.example\SQLEXPRESS;Initial Catalog=""SchedulerData"";Integrated Sec"& _ 
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""SchedulerData"";Integrated Sec"& _ 
             "urity=True")>  _
         Public Property ConexionAgenda() As String
             Get
@@ -96,4 +96,17 @@ Namespace My
             End Set
         End Property
     End Class
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.Tablas.My.MySettings
+            Get
+                Return Global.Tablas.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
