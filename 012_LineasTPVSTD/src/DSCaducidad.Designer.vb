@@ -38,7 +38,7 @@ Namespace DSCaducidadTableAdapters
         Inherits Global.LineasTPVSTD.AdaptadorGestion
 
         Public Overridable Function Fill(ByVal dataTable As DSCaducidad.caducidadDataTable, ByVal idarticulo As String) As Integer
-            Return Llena(dataTable, "SELECT c.idcodigo, c.fecaducidad, c.stock AS Stock, c.lote, m.descripcion AS DesMarca FROM caducidad c LEFT JOIN marca m ON m.idmarca = c.idmarca WHERE c.idarticulo = @idarticulo ORDER BY c.fecaducidad", "@idarticulo", idarticulo)
+            Return Llena(dataTable, "SELECT c.idcodigo, c.fecaducidad, c.stock AS Stock, c.lote, m.descripcion AS DesMarca FROM caducidad c LEFT JOIN articulo a ON a.idcodigo = c.idarticulo LEFT JOIN marca m ON m.idcodigo = a.idmarca WHERE c.idarticulo = @idarticulo ORDER BY c.fecaducidad", "@idarticulo", idarticulo)
         End Function
     End Class
 
