@@ -808,8 +808,10 @@ Partial Class UserControl1
         'IVARadComboBox
         '
         Me.IVARadComboBox.DataBindings.Add(New System.Windows.Forms.Binding("SelectedValue", Me.Factura2cBindingSource1, "iva", True))
-        Me.IVARadComboBox.DataSource = Me.DSIva
-        Me.IVARadComboBox.DisplayMember = "Iva.descripcion"
+        ' The rates come through IvaBindingSource (table Iva of DSIva): Mono's ComboBox does not resolve
+        ' "Iva.descripcion" on the DataSet itself and returned the DataSet's view as SelectedValue.
+        Me.IVARadComboBox.DataSource = Me.IvaBindingSource
+        Me.IVARadComboBox.DisplayMember = "descripcion"
         Me.IVARadComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.IVARadComboBox.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.IVARadComboBox.FormattingEnabled = True
@@ -817,7 +819,7 @@ Partial Class UserControl1
         Me.IVARadComboBox.Name = "IVARadComboBox"
         Me.IVARadComboBox.Size = New System.Drawing.Size(81, 21)
         Me.IVARadComboBox.TabIndex = 31
-        Me.IVARadComboBox.ValueMember = "Iva.idiva"
+        Me.IVARadComboBox.ValueMember = "idiva"
         '
         'DSIva
         '

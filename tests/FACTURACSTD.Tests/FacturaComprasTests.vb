@@ -14,6 +14,7 @@ Public Class FacturaComprasTests
     Private Const Proveedor As Integer = 93101
     Private Const CuentaProveedor As String = "4000093101"
     Private Const CuentaBanco As String = "5720093101"
+    Private Const TipoIva As Integer = 931
 
     <Fact>
     Public Sub LasLineasDeLaFacturaSeVen()
@@ -25,6 +26,7 @@ Public Class FacturaComprasTests
             Dim Lineas As RadGridView = Busca(Of RadGridView)(Control, "FacturacRadGridView")
             Assert.Equal(2, Lineas.Rows.Count())
             Assert.Equal("Tuercas", CStr(Lineas.Rows(1).Cells(7).Value).Trim())
+            Assert.Equal("IVA 931", CStr(Lineas.Rows(1).Cells(11).Value).Trim())
             ' Total = cantidad * precio less the discount.
             Assert.Equal(2.0, CDbl(Lineas.Rows(1).Cells(12).Value))
             Assert.True(Busca(Of Control)(Control, "EfectosRadPageViewPage").Enabled)
@@ -41,10 +43,12 @@ Public Class FacturaComprasTests
             Busca(Of Control)(Control, "GTexboxDescripcion").Text = "Arandelas"
             Busca(Of Control)(Control, "GTextBoxNumericoCantidadServidad").Text = "3"
             Busca(Of Control)(Control, "GTextBoxNumericoPrecio").Text = "2"
+            Busca(Of ComboBox)(Control, "IVARadComboBox").SelectedValue = TipoIva
             Busca(Of Button)(Control, "GBotonOk").PerformClick()
 
             Assert.Equal("Arandelas", CStr(Sql(Gestion, "SELECT descripcion FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 2 AND nli = 2", Ejercicio, "FL2")).Trim())
             Assert.Equal(3.0, CDbl(Sql(Gestion, "SELECT canservida FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 2 AND nli = 2", Ejercicio, "FL2")))
+            Assert.Equal(TipoIva, CInt(Sql(Gestion, "SELECT iva FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 2 AND nli = 2", Ejercicio, "FL2")))
             Assert.Equal(2, Busca(Of RadGridView)(Control, "FacturacRadGridView").Rows.Count())
             Assert.Equal(1S, Control.Estado)
         End Using
@@ -59,6 +63,7 @@ Public Class FacturaComprasTests
             PulsaFila(Busca(Of RadGridView)(Control, "FacturacRadGridView"), 0)
             Assert.Equal(3S, Control.Estado)
             Assert.Equal("Tornillos", Busca(Of Control)(Control, "GTexboxDescripcion").Text.Trim())
+            Assert.Equal(TipoIva, CInt(Busca(Of ComboBox)(Control, "IVARadComboBox").SelectedValue))
 
             Busca(Of Control)(Control, "GTextBoxNumericoPrecio").Text = "7"
             Busca(Of Button)(Control, "GBotonOk").PerformClick()
@@ -66,6 +71,7 @@ Public Class FacturaComprasTests
             Assert.Equal(1, CInt(Sql(Gestion, "SELECT COUNT(*) FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 3", Ejercicio, "FL3")))
             Assert.Equal(7D, CDec(Sql(Gestion, "SELECT precio FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 3 AND nli = 1", Ejercicio, "FL3")))
             Assert.Equal("Tornillos", CStr(Sql(Gestion, "SELECT descripcion FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 3 AND nli = 1", Ejercicio, "FL3")).Trim())
+            Assert.Equal(TipoIva, CInt(Sql(Gestion, "SELECT iva FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = 3 AND nli = 1", Ejercicio, "FL3")))
         End Using
     End Sub
 
@@ -175,13 +181,16 @@ Public Class FacturaComprasTests
         Return Control
     End Function
 
+    ' Clears invoice Serie/Numero and makes sure the VAT rate of its lines exists.
     Private Shared Sub NuevaFactura(Serie As String, Numero As Integer)
         Sql(Gestion, "DELETE FROM factura2c WHERE ejercicio = @p0 AND serie = @p1 AND numero = @p2", Ejercicio, Serie, Numero)
+        Sql(Gestion, "DELETE FROM iva WHERE idiva = @p0", TipoIva)
+        Sql(Gestion, "INSERT INTO iva (idiva, descripcion) VALUES (@p0, 'IVA 931')", TipoIva)
     End Sub
 
     Private Shared Sub Linea(Serie As String, Numero As Integer, Nli As Integer, Articulo As String, Descripcion As String, Cantidad As Double, Precio As Decimal, Dto As Double)
-        Sql(Gestion, "INSERT INTO factura2c (ejercicio, idcentro, serie, numero, nli, idarticulo, descripcion, cantidad, canservida, precio, dto) VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, @p6, @p6, @p7, @p8)",
-            Ejercicio, Serie, Numero, Nli, Articulo, Descripcion, Cantidad, Precio, Dto)
+        Sql(Gestion, "INSERT INTO factura2c (ejercicio, idcentro, serie, numero, nli, idarticulo, descripcion, cantidad, canservida, precio, dto, iva) VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, @p6, @p6, @p7, @p8, @p9)",
+            Ejercicio, Serie, Numero, Nli, Articulo, Descripcion, Cantidad, Precio, Dto, TipoIva)
     End Sub
 
     Private Shared Function NuevoBanco(Nombre As String) As Integer
