@@ -8,6 +8,25 @@ if [ -z "${DISPLAY:-}" ]; then
   pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; }
 fi
 dotnet build Gestion.sln -v q -nologo
+# The databases of company 1 on the SQL Server stand-in: Tablas action 0 creates those that are missing, action 1
+# (with the settings file Tablas reads, written with Zalrera's ArchivoXml) brings existing ones up to date.
+if [ -f stubs/sqlserver/arranca.sh ]; then
+  source stubs/sqlserver/arranca.sh
+  tablas="$PWD/014_Tablas/src/bin/Debug/Tablas.exe"
+  mkdir -p /tmp/tablas
+  cat > /tmp/tablas/Gestion.exe.config <<'EOF'
+<?xml version="1.0" encoding="utf-8"?>
+<configuration>
+  <appSettings>
+    <add key="Base de datos" value="tSAN7YY46JQ=" />
+    <add key="Base de datosG" value="tQglBu0x3H/DPXhCoqwm5A==" />
+    <add key="Base de datosC" value="LR+J+6RTjcfbLGIVUv/5oA==" />
+    <add key="Servidor" value="jUlsFdaCDeUwTXn/DZjb6A==" />
+  </appSettings>
+</configuration>
+EOF
+  (cd /tmp/tablas && mono "$tablas" 0 x localhost 2026 1 /tmp/tablas/ && mono "$tablas" 1 /tmp/tablas/Gestion.exe x 2026 1 /tmp/tablas/)
+fi
 dotnet test Gestion.sln --no-build -nologo 2>&1 | tee /tmp/pruebas.log
 grep -E '^(Passed|Failed)!' /tmp/pruebas.log | sed -E 's/.*Failed: +([0-9]+), Passed: +([0-9]+).*/\2 \1/' \
   | awk '{p+=$1; f+=$2} END {print p " passed, " f " failed"; exit (f > 0)}'

@@ -41,7 +41,7 @@ Module Comun
 
     Public Function Ejecuta(ByVal Trabajo As String, ByVal ParamArray Argumentos() As String) As Integer
         Using Programa As Process = Lanza(Trabajo, Nothing, Argumentos)
-            Assert.True(Programa.WaitForExit(600000), "Tablas no termina")
+            Assert.True(Programa.WaitForExit(300000), "Tablas no termina")
             Return Programa.ExitCode
         End Using
     End Function
@@ -94,9 +94,9 @@ Module Comun
     Public Function Nombres(ByVal Sentencias As IEnumerable(Of String), ByVal Tipo As String) As List(Of String)
         Dim Lista As New List(Of String)
         For Each Sentencia As String In Sentencias
-            Dim Partes() As String = Sentencia.Split(New Char() {" "c, "("c, "["c, "]"c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim Partes() As String = Sentencia.Split(New Char() {" "c, "("c, "["c, "]"c, "."c}, StringSplitOptions.RemoveEmptyEntries)
             If Partes(1).ToUpper() <> Tipo Then Continue For
-            Lista.Add(If(Partes(2).ToLower() = "dbo.", Partes(3), Partes(2).Replace("dbo.", "")))
+            Lista.Add(If(Partes(2).ToLower() = "dbo", Partes(3), Partes(2)))
         Next
         Return Lista
     End Function
