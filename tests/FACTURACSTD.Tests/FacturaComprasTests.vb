@@ -76,6 +76,22 @@ Public Class FacturaComprasTests
     End Sub
 
     <Fact>
+    Public Sub ElArticuloDeLaLineaPulsadaSeBuscaPorCodigoYPorCodigoDeBarras()
+        NuevaFactura("FL8", 8)
+        Sql(Gestion, "DELETE FROM articulo WHERE idcodigo = @p0", "ART931")
+        Sql(Gestion, "INSERT INTO articulo (idcodigo, descripcion, codbarras) VALUES (@p0, 'Tornillos', @p1)", "ART931", "8400000009311")
+        Linea("FL8", 8, 1, "8400000009311", "Tornillos", 10, 2.5, 0)
+        Linea("FL8", 8, 2, "SINFICHA931", "Varios", 1, 1, 0)
+
+        Using Control As UserControl1 = Abre("FL8", 8)
+            PulsaFila(Busca(Of RadGridView)(Control, "FacturacRadGridView"), 0)
+            Assert.True(Control.ExistenciasArticulo)
+            PulsaFila(Busca(Of RadGridView)(Control, "FacturacRadGridView"), 1)
+            Assert.False(Control.ExistenciasArticulo)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnaLineaPulsadaSeBorra()
         NuevaFactura("FL4", 4)
         Linea("FL4", 4, 1, "ART1", "Tornillos", 10, 2.5, 0)
