@@ -750,6 +750,20 @@ Public Class Sesion
             If lista.Skip(finNombre).Any(Function(k) k.Es("EXEC") OrElse k.Es("EXECUTE")) Then
                 Throw New SqlError(50000, "INSERT ... EXEC is not supported by this SQL Server stand-in.")
             End If
+            ' Without a column list the identity column is left out, as SQL Server does
+            If finNombre < lista.Count AndAlso (lista(finNombre).Es("VALUES") OrElse lista(finNombre).Es("SELECT")) AndAlso Not tabla.StartsWith("#") Then
+                Dim ident = Consulta("SELECT columna FROM __identidad WHERE tabla = @a0", tabla)
+                If ident.Count > 0 Then
+                    Dim columnas = Consulta("SELECT name FROM pragma_table_info(@a0) ORDER BY cid", tabla).Select(Function(f) CStr(f(0))).Where(Function(cn) Not cn.Equals(CStr(ident(0)(0)), StringComparison.OrdinalIgnoreCase)).ToList()
+                    Dim nuevos As New List(Of Token) From {Tk(ClaseToken.Simbolo, "(")}
+                    For k = 0 To columnas.Count - 1
+                        If k > 0 Then nuevos.Add(Tk(ClaseToken.Simbolo, ","))
+                        nuevos.Add(Tk(ClaseToken.Delimitado, columnas(k)))
+                    Next
+                    nuevos.Add(Tk(ClaseToken.Simbolo, ")"))
+                    lista.InsertRange(finNombre, nuevos)
+                End If
+            End If
         ElseIf verbo = "DELETE" Then
             Dim i = posVerbo + 1
             If i < lista.Count AndAlso Not lista(i).Es("FROM") Then lista.Insert(i, Tk(ClaseToken.Palabra, "FROM"))
@@ -1306,7 +1320,7 @@ Public Class Sesion
     Public Shared Function IdDe(nombre As String) As Long
         Dim h As UInteger = 2166136261UI
         For Each ch In nombre.ToLowerInvariant()
-            h = (h Xor CUInt(AscW(ch))) * 16777619UI
+            h = CUInt(((CULng(h Xor CUInt(AscW(ch)))) * 16777619UL) And &HFFFFFFFFUL)
         Next
         Dim r = CLng(h And &H7FFFFFFFUI)
         Return If(r < 1000, r + 1000, r)
