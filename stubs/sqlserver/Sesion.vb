@@ -615,7 +615,7 @@ Public Class Sesion
             Else
                 nuevaLista.AddRange(it)
                 If Not estrella Then
-                    Dim v = If(it.Count = 1 AndAlso it(0).Clase = ClaseToken.Variable, it(0), If(it.Count = 3 AndAlso it(0).Clase = ClaseToken.Variable AndAlso it(1).Es("AS"), it(0), Nothing))
+                    Dim v = If(it.Count >= 1 AndAlso it(0).Clase = ClaseToken.Variable AndAlso (it.Count = 1 OrElse (it.Count = 2 AndAlso it(1).EsNombre) OrElse (it.Count = 3 AndAlso it(1).Es("AS"))), it(0), Nothing)
                     If v IsNot Nothing Then tiposVar(i) = Busca(v.Texto, amb).Tipo
                 End If
             End If
@@ -1177,10 +1177,12 @@ Public Class Sesion
             End If
         Next
         _profundidad += 1
+        Dim noCountAntes = NoCount
         Try
             Ejecuta(proc.Cuerpo, amb)
         Finally
             _profundidad -= 1
+            NoCount = noCountAntes
         End Try
         For Each a In args
             If a.Salida Then
@@ -1234,10 +1236,12 @@ Public Class Sesion
         Next
         Dim b = Analizador.Lote(texto)
         _profundidad += 1
+        Dim noCountAntes = NoCount
         Try
             Ejecuta(b, amb)
         Finally
             _profundidad -= 1
+            NoCount = noCountAntes
         End Try
         For i = 2 To args.Count - 1
             Dim a = args(i)
@@ -1256,10 +1260,12 @@ Public Class Sesion
             Dim b = Analizador.Lote(If(texto, ""))
             Dim amb2 As New Ambito With {.EnProc = amb.EnProc}
             _profundidad += 1
+            Dim noCountAntes = NoCount
             Try
                 Ejecuta(b, amb2)
             Finally
                 _profundidad -= 1
+                NoCount = noCountAntes
             End Try
             amb.Filas = amb2.Filas
             Return

@@ -212,6 +212,7 @@ Public Class Analizador
     Private Function Sentencia(primera As Boolean) As Sentencia
         Dim t = Actual
         If t.Clase <> ClaseToken.Palabra Then
+            If primera AndAlso t.Clase = ClaseToken.Delimitado Then Return Exec_()
             If t.EsSimbolo("(") Then   ' (SELECT ...) UNION ...
                 Dim f = FinSentencia(_p + 1, "SELECT")
                 Dim s As New SentSql With {.Tokens = Rango(_p, f)}
