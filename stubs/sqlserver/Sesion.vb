@@ -99,6 +99,7 @@ Public Class Sesion
         Catch ex As Exception
             Dim e = AError(ex)
             UltimoError = e
+            Registro(e, texto)
             salida.Error(e.Numero, e.Message, e.Clase, "", False)
         End Try
     End Sub
@@ -140,9 +141,17 @@ Public Class Sesion
         Catch ex As Exception
             Dim e = AError(ex)
             UltimoError = e
+            Registro(e, "RPC " & nombre & "(" & String.Join(", ", parametros.Select(Function(p) p.Nombre & "=" & If(ATexto(p.Valor), "NULL"))) & ")")
             salida.Error(e.Numero, e.Message, e.Clase, nombre, True)
             salida.FinProc(True)
         End Try
+    End Sub
+
+    ''' <summary>Each error sent to a client also goes to the server's output (the log of arranca.sh).</summary>
+    Private Sub Registro(e As SqlError, que As String)
+        Dim t = If(que, "").Replace(vbCr, " ").Replace(vbLf, " ")
+        If t.Length > 300 Then t = t.Substring(0, 300) & "..."
+        Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") & " [" & Spid & " " & BaseDatos & "] error " & e.Numero & ": " & e.Message & " <= " & t)
     End Sub
 
     Private Function AError(ex As Exception) As SqlError

@@ -420,6 +420,13 @@ Public Class SalidaTds
     End Sub
 
     Public Sub Resultado(columnas As List(Of ColumnaResultado), filas As List(Of Object()), enProc As Boolean)
+        ' Written apart first, so that a value that cannot be encoded leaves no half result in the stream
+        Dim todo As New TdsEscritor()
+        EscribeResultado(todo, columnas, filas, enProc)
+        W.Bytes(todo.Buffer.ToArray())
+    End Sub
+
+    Private Shared Sub EscribeResultado(W As TdsEscritor, columnas As List(Of ColumnaResultado), filas As List(Of Object()), enProc As Boolean)
         W.Byte1(&H81)
         W.UShort2(columnas.Count)
         For Each c In columnas

@@ -391,7 +391,7 @@ Public Module Tipos
                 If t.Nombre = "smallmoney" Then
                     w.Byte1(4) : w.Int4(CInt(m))
                 Else
-                    w.Byte1(8) : w.Int4(CInt(m >> 32)) : w.Int4(CInt(m And &HFFFFFFFFL))
+                    w.Byte1(8) : w.Int4(CInt(m >> 32)) : w.UInt4(CUInt(m And &HFFFFFFFFL))
                 End If
             Case "decimal", "numeric"
                 If v Is Nothing Then w.Byte1(0) : Return
