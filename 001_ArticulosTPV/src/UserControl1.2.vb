@@ -125,8 +125,8 @@ Partial Public Class UserControl1
             Return oTabAjuste
         End Get
         Set(ByVal value As Boolean)
-            ' Only the flag is kept; no control visibility changes here, unlike TabArticulos.
             oTabAjuste = value
+            AjustesPanel.Visible = oTabAjuste
         End Set
     End Property
 

@@ -226,7 +226,7 @@ Public Class UserControl1
 
         prmnli.Value = Registro
         cmdGestion.Parameters.Add(prmnli)
-
+        cmdGestion.Parameters.Add("@RETURN_VALUE", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
 
         cmdGestion.ExecuteNonQuery()
         Dim valorret As Int32 = 0

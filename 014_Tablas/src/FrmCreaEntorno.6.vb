@@ -233,6 +233,7 @@ Partial Public Class FrmCreaEntorno
         Lista.AddRange(ProcedimientosGestionDireccion())
         Lista.AddRange(ProcedimientosGestionPedidoCompras())
         Lista.AddRange(ProcedimientosGestionTicket())
+        Lista.AddRange(ProcedimientosGestionCodBarrasRMA())
         Return Lista.ToArray()
     End Function
 End Class
