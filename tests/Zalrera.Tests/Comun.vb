@@ -73,3 +73,16 @@ Public Class CierraMensajes
         Reloj.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' Base of the tests that use the database: a message box that the code opens on a failure is
+''' closed and its title kept in Avisos, so that the test fails instead of waiting.
+''' </summary>
+Public MustInherit Class PruebaDeDatos
+    Implements IDisposable
+    Protected ReadOnly Avisos As New CierraMensajes
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Avisos.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,59 @@
+Imports Zalrera.IU
+
+''' <summary>
+''' A main window derived from FormularioPrincipalMdi, started as a program starts it: it reads the
+''' settings file, applies the language and the user's menu permissions from the zalrera database.
+''' </summary>
+Public Class FormularioPrincipalTests
+    Inherits PruebaDeDatos
+    Private Class Principal
+        Inherits FormularioPrincipalMdi
+        Public ReadOnly Archivo, Nuevo, Salir, Ventas, Compras As MenuItem
+
+        Public Sub New()
+            ' The close box stays: disabling it calls user32, which Mono does not have.
+            BotonX = True
+            Archivo = MainMenuG.MenuItems.Add("Archivo")
+            Nuevo = Archivo.MenuItems.Add("Nuevo")
+            Salir = Archivo.MenuItems.Add("Salir")
+            Ventas = MainMenuG.MenuItems.Add("Ventas")
+            Compras = MainMenuG.MenuItems.Add("Compras")
+        End Sub
+    End Class
+
+    Private ReadOnly Programa As Integer = NuevoId()
+
+    Private Function Acceso(ByVal Opcion As String) As Object
+        Return Escalar("select visible from accesos where idusuario = @p0 and aplicacion = @p1 and opcion = @p2", ClaseFormulario.idUsuario, Programa, Opcion)
+    End Function
+
+    Private Sub GrabaAcceso(ByVal Opcion As String, ByVal Visible As Boolean)
+        Escalar("insert into accesos (idusuario, aplicacion, opcion, visible, url) values (@p0, @p1, @p2, @p3, '')", ClaseFormulario.idUsuario, Programa, Opcion, Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ArrancaConElIdiomaYLosPermisosDelUsuario()
+        PreparaConfiguracion()
+        ClaseFormulario.idUsuario = NuevoId()
+        GrabaAcceso("Archivo", True)
+        GrabaAcceso("Salir", False)
+        GrabaAcceso("Ventas", False)
+
+        Using Frm As New Principal
+            Frm.CodigoPrograma = Programa
+            Frm.Show()
+
+            Frm.FormularioPrincipalBase_IniciaLoad()
+
+            Assert.Empty(Avisos.Titulos)
+            Assert.Equal("es", ClaseFormulario.IdiomaSeleccionado)
+            Assert.Same(Frm.Archivo.Parent, Frm.Menu)
+            Assert.True(Frm.Archivo.Enabled)
+            Assert.True(Frm.Nuevo.Visible)
+            Assert.False(Frm.Salir.Visible)
+            Assert.False(Frm.Ventas.Enabled)
+            Assert.True(CBool(Acceso("Compras")))
+            Assert.True(CBool(Acceso("Nuevo")))
+        End Using
+    End Sub
+End Class
