@@ -366,10 +366,19 @@ Public Property Iva() As Int16
 
 
     ''' <summary>
-    ''' Focus starts in the article box, and the units counter is reset to zero each time the
-    ''' control loads.
+    ''' The lines' adapter takes the connection string the host has just set.
+    ''' </summary>
+    Private Sub LineasTPV_ActualizaCadena(ByVal Cadena As String) Handles Me.ActualizaCadena
+        Tickets2TableAdapter.Connection.ConnectionString = Cadena
+
+    End Sub
+
+    ''' <summary>
+    ''' The grid shows the lines of the document the host has set. Focus starts in the article box,
+    ''' and the units counter is reset to zero each time the control loads.
     ''' </summary>
     Private Sub LineasTPV_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        Tickets2TableAdapter.Fill(DSTicket2.tickets2, Ejercicio, Centro, Serie, Numero)
         GTexboxArticulo.Focus()
         UnidadesRadTextBox.Text = "0"
 

@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class MySettings
     ''' User-scoped, so the default below applies until a per-user value has been saved.
     ''' </summary>
     <Global.System.Configuration.UserScopedSettingAttribute(), _
-     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=PROGRAMACION\SQLEXPRESS;Initial Catalog=""CONTABILIDAD1"";Integrated Security=True"), _
+     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""CONTABILIDAD1"";Integrated Security=True"), _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
     Public Property ConexionContabilidad() As String
         Get
@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class MySettings
         End Set
     End Property
     
-    <Global.System.Configuration.DefaultSettingValueAttribute("Data Source=PROGRAMACION\SQLEXPRESS;Initial Catalog=""GESTION1"";Integrated Security=True"), _
+    <Global.System.Configuration.DefaultSettingValueAttribute("Data Source=localhost;Initial Catalog=""GESTION1"";Integrated Security=True"), _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
      Global.System.Configuration.UserScopedSettingAttribute()> _
     Public Property ConexionGestion() As String
@@ -52,4 +52,14 @@ Partial Friend NotInheritable Class MySettings
         End Set
     End Property
 End Class
+
+<Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+Friend Module MySettingsProperty
+    <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+    Friend ReadOnly Property Settings() As Global.GLineasTPV.My.MySettings
+        Get
+            Return Global.GLineasTPV.My.MySettings.Default
+        End Get
+    End Property
+End Module
 End Namespace
