@@ -152,6 +152,7 @@ Public Class Sesion
         Dim t = If(que, "").Replace(vbCr, " ").Replace(vbLf, " ")
         If t.Length > 300 Then t = t.Substring(0, 300) & "..."
         Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") & " [" & Spid & " " & BaseDatos & "] error " & e.Numero & ": " & e.Message & " <= " & t)
+        If Environment.GetEnvironmentVariable("SQLSERVER_TRAZA") IsNot Nothing Then Console.WriteLine("    SQLite: " & _ultimoSql)
     End Sub
 
     Private Function AError(ex As Exception) As SqlError
@@ -396,6 +397,7 @@ Public Class Sesion
         If tr.Vistas.Count > 0 Then RellenaVistas(tr.Vistas)
         Dim cmd = Conexion.CreateCommand()
         cmd.CommandText = sql
+        _ultimoSql = sql
         For Each par In tr.Parametros
             Dim v As Object
             If par.Value.StartsWith("@@") OrElse par.Value = "SCOPE_IDENTITY()" Then
@@ -773,9 +775,10 @@ Public Class Sesion
                     lista.InsertRange(finNombre, nuevos)
                 End If
             End If
-        ElseIf verbo = "DELETE" Then
-            Dim i = posVerbo + 1
-            If i < lista.Count AndAlso Not lista(i).Es("FROM") Then lista.Insert(i, Tk(ClaseToken.Palabra, "FROM"))
+        ElseIf verbo = "DELETE" AndAlso posVerbo = 0 Then
+            lista = ReescribeDelete(lista)
+        ElseIf verbo = "UPDATE" AndAlso posVerbo = 0 Then
+            lista = ReescribeUpdate(lista)
         End If
         Dim tr = _traductor.Traduce(lista)
         Dim n As Long
@@ -795,6 +798,128 @@ Public Class Sesion
         End If
         If Not NoCount Then _salida.Cuenta(n, If(verbo = "INSERT", &HC3, If(verbo = "DELETE", &HC4, &HC5)), amb.EnProc OrElse _profundidad > 0)
     End Sub
+
+    Private Shared Function Nivel0(t As List(Of Token), desde As Integer, palabra As String) As Integer
+        Dim prof = 0
+        For i = desde To t.Count - 1
+            If t(i).EsSimbolo("(") Then prof += 1
+            If t(i).EsSimbolo(")") Then prof -= 1
+            If prof = 0 AndAlso t(i).Es(palabra) Then Return i
+        Next
+        Return -1
+    End Function
+
+    ' The table an UPDATE/DELETE target names, through the aliases of its FROM clause.
+    Private Shared Function TablaDeAlias(t As List(Of Token), desdeFrom As Integer, hasta As Integer, objetivo As String) As String
+        Dim prof = 0
+        For i = desdeFrom + 1 To hasta - 1
+            If t(i).EsSimbolo("(") Then prof += 1
+            If t(i).EsSimbolo(")") Then prof -= 1
+            If prof <> 0 OrElse Not t(i).EsNombre Then Continue For
+            If i > 0 AndAlso t(i - 1).EsSimbolo(".") Then Continue For
+            If t(i).Clase = ClaseToken.Palabra AndAlso Traductor.Claves.Contains(t(i).Texto) Then Continue For
+            Dim fin As Integer
+            Dim nombre = NombreTabla(t, i, fin)
+            Dim j = fin
+            If j < hasta AndAlso t(j).Es("AS") Then j += 1
+            If j < hasta AndAlso t(j).EsNombre AndAlso Not Traductor.Claves.Contains(t(j).Texto) AndAlso t(j).Texto.Equals(objetivo, StringComparison.OrdinalIgnoreCase) Then Return nombre
+        Next
+        Return objetivo
+    End Function
+
+    ' DELETE t WHERE ... becomes DELETE FROM t WHERE ...; DELETE t FROM t JOIN ... goes by rowid.
+    Private Function ReescribeDelete(t As List(Of Token)) As List(Of Token)
+        If t.Count > 1 AndAlso t(1).Es("FROM") Then
+            Dim fin As Integer
+            NombreTabla(t, 2, fin)
+            If fin < t.Count AndAlso t(fin).Es("FROM") Then t.RemoveAt(1) : Return ReescribeDelete(t)
+            Return t
+        End If
+        Dim finNombre As Integer
+        Dim objetivo = NombreTabla(t, 1, finNombre)
+        If finNombre >= t.Count OrElse Not t(finNombre).Es("FROM") Then
+            t.Insert(1, Tk(ClaseToken.Palabra, "FROM"))
+            Return t
+        End If
+        Dim pFrom = finNombre
+        Dim tabla = TablaDeAlias(t, pFrom, t.Count, objetivo)
+        Dim r As New List(Of Token) From {Tk(ClaseToken.Palabra, "DELETE"), Tk(ClaseToken.Palabra, "FROM"), Tk(ClaseToken.Delimitado, tabla),
+            Tk(ClaseToken.Palabra, "WHERE"), Tk(ClaseToken.Palabra, "rowid"), Tk(ClaseToken.Palabra, "IN"), Tk(ClaseToken.Simbolo, "("),
+            Tk(ClaseToken.Palabra, "SELECT"), Tk(ClaseToken.Delimitado, objetivo), Tk(ClaseToken.Simbolo, "."), Tk(ClaseToken.Palabra, "rowid")}
+        r.AddRange(t.GetRange(pFrom, t.Count - pFrom))
+        r.Add(Tk(ClaseToken.Simbolo, ")"))
+        Return r
+    End Function
+
+    ' UPDATE: SET targets lose their qualifier, col += x becomes col = col + (x), and
+    ' UPDATE t SET ... FROM ... JOIN ... becomes one subquery a column, matched by rowid.
+    Private Function ReescribeUpdate(t As List(Of Token)) As List(Of Token)
+        Dim pSet = Nivel0(t, 1, "SET")
+        If pSet < 0 Then Return t
+        Dim objetivo = NombreTabla(t, 1, Nothing)
+        Dim pFrom = Nivel0(t, pSet + 1, "FROM")
+        Dim pWhere = Nivel0(t, If(pFrom < 0, pSet + 1, pFrom + 1), "WHERE")
+        Dim pOption = Nivel0(t, pSet + 1, "OPTION")
+        Dim finSet = If(pFrom >= 0, pFrom, If(pWhere >= 0, pWhere, If(pOption >= 0, pOption, t.Count)))
+        Dim asignaciones As New List(Of (Columna As String, Expr As List(Of Token)))
+        For Each it In Analizador.Divide(t.GetRange(pSet + 1, finSet - pSet - 1))
+            Dim k = it.FindIndex(Function(x) x.Clase = ClaseToken.Simbolo AndAlso x.Texto.EndsWith("=") AndAlso x.Texto <> "<=" AndAlso x.Texto <> ">=" AndAlso x.Texto <> "!=")
+            If k <= 0 Then Throw New SqlError(102, "Incorrect syntax near 'SET'.", 15)
+            If it(0).Clase = ClaseToken.Variable Then Throw New SqlError(50000, "UPDATE ... SET @variable = ... is not supported by this SQL Server stand-in.")
+            Dim columna = it(k - 1).Texto
+            Dim expr = it.GetRange(k + 1, it.Count - k - 1)
+            If it(k).Texto <> "=" Then
+                Dim e As New List(Of Token) From {Tk(ClaseToken.Delimitado, columna), Tk(ClaseToken.Simbolo, it(k).Texto.Substring(0, 1)), Tk(ClaseToken.Simbolo, "(")}
+                e.AddRange(expr) : e.Add(Tk(ClaseToken.Simbolo, ")"))
+                expr = e
+            End If
+            asignaciones.Add((columna, expr))
+        Next
+        Dim r As New List(Of Token)
+        If pFrom < 0 Then
+            r.AddRange(t.GetRange(0, pSet + 1))
+            For i = 0 To asignaciones.Count - 1
+                If i > 0 Then r.Add(Tk(ClaseToken.Simbolo, ","))
+                r.Add(Tk(ClaseToken.Delimitado, asignaciones(i).Columna))
+                r.Add(Tk(ClaseToken.Simbolo, "="))
+                r.AddRange(asignaciones(i).Expr)
+            Next
+            r.AddRange(t.GetRange(finSet, t.Count - finSet))
+            Return r
+        End If
+        Dim finFrom = If(pOption >= 0, pOption, t.Count)
+        Dim tabla = TablaDeAlias(t, pFrom, finFrom, objetivo)
+        ' FROM ... WHERE (condition) AND <the row being updated>
+        Dim origen = t.GetRange(pFrom, If(pWhere >= 0, pWhere, finFrom) - pFrom)
+        origen.Add(Tk(ClaseToken.Palabra, "WHERE"))
+        If pWhere >= 0 Then
+            origen.Add(Tk(ClaseToken.Simbolo, "("))
+            origen.AddRange(t.GetRange(pWhere + 1, finFrom - pWhere - 1))
+            origen.Add(Tk(ClaseToken.Simbolo, ")"))
+            origen.Add(Tk(ClaseToken.Palabra, "AND"))
+        End If
+        Dim enlace As New List(Of Token) From {Tk(ClaseToken.Delimitado, objetivo), Tk(ClaseToken.Simbolo, "."), Tk(ClaseToken.Palabra, "rowid"),
+            Tk(ClaseToken.Simbolo, "="), Tk(ClaseToken.Palabra, "__destino"), Tk(ClaseToken.Simbolo, "."), Tk(ClaseToken.Palabra, "rowid")}
+        r.Add(Tk(ClaseToken.Palabra, "UPDATE")) : r.Add(Tk(ClaseToken.Delimitado, tabla)) : r.Add(Tk(ClaseToken.Palabra, "AS")) : r.Add(Tk(ClaseToken.Palabra, "__destino"))
+        r.Add(Tk(ClaseToken.Palabra, "SET"))
+        For i = 0 To asignaciones.Count - 1
+            If i > 0 Then r.Add(Tk(ClaseToken.Simbolo, ","))
+            r.Add(Tk(ClaseToken.Delimitado, asignaciones(i).Columna))
+            r.Add(Tk(ClaseToken.Simbolo, "="))
+            r.Add(Tk(ClaseToken.Simbolo, "(")) : r.Add(Tk(ClaseToken.Palabra, "SELECT"))
+            r.AddRange(asignaciones(i).Expr)
+            r.AddRange(origen)
+            r.AddRange(enlace)
+            r.Add(Tk(ClaseToken.Palabra, "LIMIT")) : r.Add(Tk(ClaseToken.Numero, "1"))
+            r.Add(Tk(ClaseToken.Simbolo, ")"))
+        Next
+        r.Add(Tk(ClaseToken.Palabra, "WHERE")) : r.Add(Tk(ClaseToken.Palabra, "rowid")) : r.Add(Tk(ClaseToken.Palabra, "IN"))
+        r.Add(Tk(ClaseToken.Simbolo, "(")) : r.Add(Tk(ClaseToken.Palabra, "SELECT")) : r.Add(Tk(ClaseToken.Delimitado, objetivo)) : r.Add(Tk(ClaseToken.Simbolo, ".")) : r.Add(Tk(ClaseToken.Palabra, "rowid"))
+        r.AddRange(origen.GetRange(0, origen.Count - If(pWhere >= 0, 1, 0)))
+        If pWhere < 0 Then r.Add(Tk(ClaseToken.Numero, "1"))
+        r.Add(Tk(ClaseToken.Simbolo, ")"))
+        Return r
+    End Function
 
     ' ---------------------------------------------------------------- DDL
     Private Shared ReadOnly AtributosColumna As New HashSet(Of String) From {
@@ -1208,6 +1333,7 @@ Public Class Sesion
     End Function
 
     Private _ultimasFilas As Long
+    Private _ultimoSql As String
 
     ''' <summary>sp_executesql: args(0) statement, args(1) parameter declarations, the rest values.</summary>
     Private Function EjecutaSql_(args As List(Of ArgValor), enRpc As Boolean) As Integer
