@@ -39,7 +39,7 @@ Public Class LeeDatosTests
         Escalar("insert into aviso (ejercicio, centro, serie, numero, usuariocrea, usuario, clipro, idclipro, asunto, fecha, idprioridad, idestado, aplicacion, documento, recordarhasta) " &
                 "values (2026, 1, 'A', 1, 1, @p0, 0, 0, 'Llamar', @p1, 0, 0, 0, '', @p1)", Usuario, Date.Today)
 
-        Dim Salida As ArrayList = New LeeDatos(CadenaZalrera, Descripcion).ProcedimientoSalida("dbo.ges_LeeAvisosUsuario", New ArrayList From {Usuario})
+        Dim Salida As ArrayList = New LeeDatos(CadenaZalrera, Descripcion).ProcedimientoSalida("dbo.ges_LeeAvisosUsuario", New ArrayList From {Usuario, 0})
 
         Assert.Equal(1, CInt(Salida(0)))
     End Sub
