@@ -36,8 +36,8 @@ cat > "$_ss_krb/krb5.conf" <<EOF
 EOF
 cat > "$_ss_krb/kdc.conf" <<EOF
 [kdcdefaults]
-    kdc_ports = $_ss_kdcpuerto
-    kdc_tcp_ports = $_ss_kdcpuerto
+    kdc_listen = 127.0.0.1:$_ss_kdcpuerto
+    kdc_tcp_listen = 127.0.0.1:$_ss_kdcpuerto
 [realms]
     $_ss_reino = {
         database_name = $_ss_krb/principal
