@@ -63,6 +63,39 @@ Public Class TicketTests
     End Sub
 
     <Fact>
+    Public Sub UnaDevolucionEntraEnNegativoYVuelveAlStock()
+        Articulo("T13VH", 3D, 1, 0)
+        Using Ticket As UserControl1 = Abre("T13H")
+            Dim Reset As Boolean = False
+            AddHandler Ticket.ResetDevolucion, Sub() Reset = True
+            Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
+
+            Ticket.BotonDevolucion = True
+            Lee(Ticket, "T13VH")
+
+            Assert.Equal(-1.0, CDbl(Busca(Of DataGridView)(Ticket, "LineasTicketRadGridView").Rows(0).Cells(8).Value))
+            Assert.Equal(1.0, Stock("T13VH"))
+            Assert.Equal(-3.0, Ticket.TotalTicket)
+            Assert.True(Reset)
+            Assert.False(Ticket.BotonDevolucion)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AmpliarDejaLasLineasSobreLosTotalesYVuelve()
+        Using Ticket As UserControl1 = Abre("T13I")
+            Dim Lineas As DataGridView = Busca(Of DataGridView)(Ticket, "LineasTicketRadGridView")
+            Dim Alto As Integer = Lineas.Height
+            Busca(Of Button)(Ticket, "AmpliarRadButton").PerformClick()
+            Assert.False(Busca(Of Panel)(Ticket, "TotalesPanel").Visible)
+            Assert.True(Lineas.Height > Alto)
+            Busca(Of Button)(Ticket, "AmpliarRadButton").PerformClick()
+            Assert.True(Busca(Of Panel)(Ticket, "TotalesPanel").Visible)
+            Assert.Equal(Alto, Lineas.Height)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ElPrecioYElDescuentoDeUnaLineaCambian()
         Articulo("T13VC", 5D, 2, 10)
         Using Ticket As UserControl1 = Abre("T13C")
