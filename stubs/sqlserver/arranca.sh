@@ -66,9 +66,13 @@ done
 if [ ! -f "$_ss_krb/usuario.keytab" ]; then
     kadmin.local -r "$_ss_reino" -q "ktadd -k $_ss_krb/usuario.keytab -norandkey $_ss_usuario" >/dev/null 2>&1
 fi
-if ! { [ -f "$_ss_krb/kdc.pid" ] && kill -0 "$(cat "$_ss_krb/kdc.pid")" 2>/dev/null; }; then
+_ss_kdc() { (exec 3<>"/dev/tcp/127.0.0.1/$_ss_kdcpuerto") 2>/dev/null; }
+if ! _ss_kdc; then
     krb5kdc -r "$_ss_reino" -P "$_ss_krb/kdc.pid"
-    sleep 1
+    for _ss_i in $(seq 1 40); do
+        _ss_kdc && break
+        sleep 0.25
+    done
 fi
 kinit -k -t "$_ss_krb/usuario.keytab" "$_ss_usuario@$_ss_reino"
 
@@ -89,4 +93,4 @@ if ! _ss_escucha; then
     _ss_escucha || { echo "SQL Server stand-in did not start; see $SQLSERVER_TRABAJO/servidor.log" >&2; tail -20 "$SQLSERVER_TRABAJO/servidor.log" >&2; return 1 2>/dev/null || exit 1; }
 fi
 unset _ss_dir _ss_raiz _ss_kdcpuerto _ss_krb _ss_reino _ss_usuario _ss_p _ss_dll _ss_i
-unset -f _ss_escucha
+unset -f _ss_escucha _ss_kdc
