@@ -648,8 +648,45 @@ Public Class Sesion
         End If
         nuevaLista.AddRange(cola)
         Dim tr2 = _traductor.Traduce(nuevaLista)
-        amb.Filas = Resultado(tr2.Sql, tr2, amb, tiposVar)
+        Dim pistas = If(estrella, Nothing, TiposDeColumnas(items, cola))
+        amb.Filas = Resultado(tr2.Sql, tr2, amb, tiposVar, pistas)
     End Sub
+
+    ' For computed select items (SUM(importe), precio * cantidad, ...) SQLite keeps no declared type: the type of
+    ' the first column of the FROM tables that the item names stands in, when it is money or decimal.
+    Private Function TiposDeColumnas(items As List(Of List(Of Token)), cola As List(Of Token)) As Dictionary(Of Integer, TipoSql)
+        Dim r As New Dictionary(Of Integer, TipoSql)
+        Dim columnas As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Dim vistas As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+        For Each k In cola
+            If Not k.EsNombre OrElse vistas.Contains(k.Texto) Then Continue For
+            vistas.Add(k.Texto)
+            If k.Clase = ClaseToken.Palabra AndAlso Traductor.Claves.Contains(k.Texto) Then Continue For
+            Try
+                For Each f In Consulta("SELECT name, type FROM pragma_table_info(@a0)", k.Texto)
+                    If Not columnas.ContainsKey(CStr(f(0))) Then columnas(CStr(f(0))) = CStr(If(f(1), ""))
+                Next
+            Catch ex As SqliteException
+            End Try
+        Next
+        If columnas.Count = 0 Then Return r
+        For i = 0 To items.Count - 1
+            For j = 0 To items(i).Count - 1
+                Dim k = items(i)(j)
+                If Not k.EsNombre OrElse (j + 1 < items(i).Count AndAlso (items(i)(j + 1).EsSimbolo("(") OrElse items(i)(j + 1).EsSimbolo("."))) Then Continue For
+                If k.Clase = ClaseToken.Palabra AndAlso Traductor.Claves.Contains(k.Texto) Then Continue For
+                Dim d As String = Nothing
+                If columnas.TryGetValue(k.Texto, d) Then
+                    Dim t = TipoSql.Parse(d)
+                    If t.Nombre = "money" OrElse t.Nombre = "smallmoney" OrElse TipoSql.EsDecimal(t.Nombre) Then
+                        r(i) = If(TipoSql.EsDecimal(t.Nombre), New TipoSql("decimal", 0, 38, t.Escala), New TipoSql("money"))
+                    End If
+                    Exit For
+                End If
+            Next
+        Next
+        Return r
+    End Function
 
     Private Shared Function Combina(actual As Object, op As String, v As Object) As Object
         If actual Is Nothing OrElse v Is Nothing Then Return Nothing
@@ -665,7 +702,7 @@ Public Class Sesion
     End Function
 
     ''' <summary>Runs a query and sends its rows to the client. Returns the row count.</summary>
-    Private Function Resultado(sql As String, tr As Traduccion, amb As Ambito, tiposVar As Dictionary(Of Integer, TipoSql)) As Long
+    Private Function Resultado(sql As String, tr As Traduccion, amb As Ambito, tiposVar As Dictionary(Of Integer, TipoSql), Optional pistas As Dictionary(Of Integer, TipoSql) = Nothing) As Long
         Dim columnas As New List(Of ColumnaResultado)
         Dim filas As New List(Of Object())
         Dim declarados As String() = Nothing
@@ -712,7 +749,10 @@ Public Class Sesion
             If tipo Is Nothing AndAlso d IsNot Nothing AndAlso d <> "" AndAlso d <> "INTEGER" AndAlso d <> "REAL" AndAlso d <> "TEXT" AndAlso d <> "BLOB" AndAlso d <> "NULL" Then
                 tipo = TipoSql.Parse(d)
             End If
-            If tipo Is Nothing Then tipo = Infiere(filas, i)
+            If tipo Is Nothing Then
+                tipo = Infiere(filas, i)
+                If pistas IsNot Nothing AndAlso pistas.ContainsKey(i) AndAlso (tipo.Nombre = "float" OrElse tipo.Nombre = "int" OrElse tipo.Nombre = "bigint") Then tipo = pistas(i)
+            End If
             columnas(i).Tipo = tipo
         Next
         _salida.Resultado(columnas, filas, amb.EnProc OrElse _profundidad > 0)
