@@ -9,7 +9,7 @@ Public Class CorreoTests
     Private Const Buzon As String = "/var/mail/mail"
 
     Public Sub New()
-        Zalrera.My.MySettings.Default.ServidorCorreo = Servidor
+        Zalrera.My.MySettings.Default("ServidorCorreo") = Servidor
     End Sub
 
     Private Function Recibidos(ByVal Asunto As String, ByVal Esperados As Integer) As Integer

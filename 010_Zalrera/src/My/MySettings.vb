@@ -1,8 +1,9 @@
 Namespace My
 
     ''' <summary>
-    ''' Settings of the framework, which the host program's configuration can change.
-    ''' ServidorCorreo is the SMTP server through which Logica.Correo sends its mail.
+    ''' Settings of the framework, which the applicationSettings section Zalrera.My.MySettings of the
+    ''' host program's configuration can change. ServidorCorreo is the SMTP server through which
+    ''' Logica.Correo sends its mail.
     ''' </summary>
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
@@ -15,15 +16,12 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("10.10.10.10")>
-        Public Property ServidorCorreo() As String
+        Public ReadOnly Property ServidorCorreo() As String
             Get
                 Return CType(Me("ServidorCorreo"), String)
             End Get
-            Set(ByVal value As String)
-                Me("ServidorCorreo") = value
-            End Set
         End Property
     End Class
 
