@@ -82,6 +82,26 @@ Public Class TicketTests
     End Sub
 
     <Fact>
+    Public Sub UnaVentaBorraLosLotesCaducadosYDescuentaDelPrimeroQueVale()
+        Articulo("T13VJ", 1D, 1, 10)
+        ' The article warns 5 days before a batch expires.
+        Sql("UPDATE articulo SET idserigrafia = 5 WHERE idcodigo = 'T13VJ'")
+        Sql("INSERT INTO caducidad (idarticulo, fecaducidad, stock) VALUES ('T13VJ', @p0, 4)", Date.Today.AddDays(-20))
+        Sql("INSERT INTO caducidad (idarticulo, fecaducidad, stock) VALUES ('T13VJ', @p0, 10)", Date.Today.AddDays(3))
+        Using Ticket As UserControl1 = Abre("T13J")
+            Dim Aviso As String = ""
+            AddHandler Ticket.Caducidad, Sub(Codigo As String, Descripcion As String, Fecha As Date) Aviso = Codigo & " " & Fecha.ToString("yyyyMMdd")
+            Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
+
+            Lee(Ticket, "T13VJ")
+
+            Assert.Equal("T13VJ " & Date.Today.AddDays(3).ToString("yyyyMMdd"), Aviso)
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM caducidad WHERE idarticulo = 'T13VJ'")))
+            Assert.Equal(9.0, CDbl(Sql("SELECT stock FROM caducidad WHERE idarticulo = 'T13VJ'")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AmpliarDejaLasLineasSobreLosTotalesYVuelve()
         Using Ticket As UserControl1 = Abre("T13I")
             Dim Lineas As DataGridView = Busca(Of DataGridView)(Ticket, "LineasTicketRadGridView")
