@@ -22,6 +22,10 @@ Module Program
         Dim oyente As New TcpListener(IPAddress.Loopback, puerto)
         oyente.Start()
         Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & puerto & ", databases in " & motor.Carpeta)
+        If puerto = 1433 Then
+            Dim navegador As New Thread(Sub() Navegador_(puerto)) With {.IsBackground = True}
+            navegador.Start()
+        End If
         Dim spid = 50
         Do
             Dim cliente = oyente.AcceptTcpClient()
@@ -32,4 +36,27 @@ Module Program
             hilo.Start()
         Loop
     End Function
+
+    ' The SQL Server Browser (UDP 1434 on loopback): a client given localhost\INSTANCE asks it for the port;
+    ' every instance name is answered with this server's port.
+    Sub Navegador_(puerto As Integer)
+        Try
+            Using udp As New UdpClient(New IPEndPoint(IPAddress.Loopback, 1434))
+                Do
+                    Dim remoto As New IPEndPoint(IPAddress.Any, 0)
+                    Dim pedido = udp.Receive(remoto)
+                    If pedido.Length = 0 OrElse pedido(0) < 2 OrElse pedido(0) > 4 Then Continue Do
+                    Dim instancia = If(pedido(0) = 4 AndAlso pedido.Length > 1, Encoding.ASCII.GetString(pedido, 1, pedido.Length - 1).TrimEnd(ChrW(0)), "MSSQLSERVER")
+                    Dim texto = "ServerName;" & Environment.MachineName & ";InstanceName;" & instancia & ";IsClustered;No;Version;12.0.2000.8;tcp;" & puerto & ";;"
+                    Dim datos = Encoding.ASCII.GetBytes(texto)
+                    Dim r(datos.Length + 2) As Byte
+                    r(0) = 5 : r(1) = CByte(datos.Length And &HFF) : r(2) = CByte(datos.Length >> 8)
+                    Array.Copy(datos, 0, r, 3, datos.Length)
+                    udp.Send(r, r.Length, remoto)
+                Loop
+            End Using
+        Catch ex As SocketException
+            Console.WriteLine("SQL Server Browser stand-in not started: " & ex.Message)
+        End Try
+    End Sub
 End Module

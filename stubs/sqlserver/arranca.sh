@@ -58,7 +58,7 @@ if [ ! -f "$_ss_krb/principal" ]; then
     kdb5_util create -s -r "$_ss_reino" -P "standin-$$-$RANDOM" >/dev/null 2>&1
 fi
 for _ss_p in "$_ss_usuario" "MSSQLSvc/localhost" "MSSQLSvc/localhost:$SQLSERVER_PUERTO" \
-             "MSSQLSvc/127.0.0.1" "MSSQLSvc/127.0.0.1:$SQLSERVER_PUERTO"; do
+             "MSSQLSvc/127.0.0.1" "MSSQLSvc/127.0.0.1:$SQLSERVER_PUERTO" "MSSQLSvc/localhost:sqlexpress"; do
     if ! kadmin.local -r "$_ss_reino" -q "getprinc $_ss_p" 2>/dev/null | grep -q '^Principal:'; then
         kadmin.local -r "$_ss_reino" -q "addprinc -randkey $_ss_p" >/dev/null 2>&1
     fi
