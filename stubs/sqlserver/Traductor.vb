@@ -33,11 +33,8 @@ Public Class Traductor
         "UPDATE", "DELETE", "SET", "IS", "NULL", "LIKE", "IN", "BETWEEN", "EXISTS", "CASE", "WHEN", "THEN", "ELSE",
         "END", "ASC", "DESC", "ESCAPE", "COLLATE", "WITH", "OVER", "PARTITION", "CREATE", "TABLE", "INDEX", "VIEW",
         "DROP", "DEFAULT", "EXCEPT", "INTERSECT", "ANY", "SOME", "PERCENT", "TIES", "UNIQUE", "PRIMARY", "KEY",
-        "FOREIGN", "REFERENCES", "CONSTRAINT", "CHECK", "IF", "ROWS", "RANGE", "UNBOUNDED", "PRECEDING", "FOLLOWING",
-        "CURRENT", "ROW", "OFFSET", "FETCH", "NEXT", "ONLY", "FIRST", "USING", "MATCHED", "TARGET", "SOURCE", "OUTPUT",
-        "APPLY", "FOR", "TRUNCATE", "RETURN", "BEGIN", "DECLARE", "EXEC", "EXECUTE", "CLUSTERED", "NONCLUSTERED",
-        "LIMIT", "TEMP", "TEMPORARY", "ADD", "COLUMN", "ALTER", "RENAME", "TO", "REPLACE_KEYWORD", "TRIGGER", "AFTER",
-        "INSTEAD", "OF", "EACH", "GLOBAL"}
+        "FOREIGN", "REFERENCES", "CONSTRAINT", "CHECK", "IF", "APPLY", "FOR", "TRUNCATE", "RETURN", "BEGIN",
+        "DECLARE", "EXEC", "EXECUTE", "CLUSTERED", "NONCLUSTERED", "LIMIT", "ALTER"}
 
     ''' <summary>Function names: a word in this set followed by "(" is a call.</summary>
     Public Shared ReadOnly Funciones As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
