@@ -15,4 +15,13 @@ Public Class MessageBoxTimerTests
         Assert.InRange(Reloj.ElapsedMilliseconds, 1500, 10000)
         Assert.False(Caja.Visible)
     End Sub
+
+    <Fact>
+    Public Sub SinBotonesEnLaLlamadaUsaLosDeLaPropiedad()
+        Dim Caja As New MessageBoxTimer With {.Buttons = MessageBoxTimer.TimedMsgBoxButtons.YesNo}
+
+        Dim Resultado As DialogResult = Caja.ShowDialog("¿Seguir?", "Pregunta", 1, SystemFonts.DefaultFont)
+
+        Assert.Equal(DialogResult.Yes, Resultado)
+    End Sub
 End Class

@@ -93,7 +93,7 @@ Public Class MessageBoxTimer
         m_Buttons = Buttons
         m_intSeconds = Seconds
 
-        Return DialogResult.OK
+        Return ShowTheForm(TimedMsgBoxDefaultButtons.None)
     End Function
 
     Friend Overloads Function Show(ByVal Text As String,
@@ -125,7 +125,7 @@ Public Class MessageBoxTimer
         m_Buttons = Buttons
         m_intSeconds = Seconds
 
-        Return DialogResult.OK
+        Return ShowTheForm(TimedMsgBoxDefaultButtons.None)
     End Function
 
     Friend Overloads Function Show(ByVal Text As String,
