@@ -27,6 +27,8 @@ if [ -f stubs/sqlserver/arranca.sh ]; then
 EOF
   (cd /tmp/tablas && mono "$tablas" 0 x localhost 2026 1 /tmp/tablas/ && mono "$tablas" 1 /tmp/tablas/Gestion.exe x 2026 1 /tmp/tablas/)
 fi
+export PATH="$PWD/stubs/vbnc:$PATH"                          # Mono's VBCodeProvider runs vbnc from PATH (ExpressionEngine)
+pgrep -x exim4 >/dev/null || service exim4 start >/dev/null   # SMTP server on loopback for Logica.Correo
 dotnet test Gestion.sln --no-build -nologo 2>&1 | tee /tmp/pruebas.log
 grep -E '^(Passed|Failed)!' /tmp/pruebas.log | sed -E 's/.*Failed: +([0-9]+), Passed: +([0-9]+).*/\2 \1/' \
   | awk '{p+=$1; f+=$2} END {print p " passed, " f " failed"; exit (f > 0)}'
