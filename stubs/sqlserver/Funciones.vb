@@ -44,6 +44,14 @@ Public Module Funciones
         Return Espanol.Compare(a.TrimEnd(" "c), b.TrimEnd(" "c), CompareOptions.IgnoreKanaType Or CompareOptions.IgnoreWidth)
     End Function
 
+    ' Datetime columns: text that reads as a date compares as that date ('2024-01-05' = '2024-01-05 00:00:00.000').
+    Public Function ComparaFecha(a As String, b As String) As Integer
+        If PareceFecha(a) AndAlso PareceFecha(b) Then Return String.CompareOrdinal(a, b)
+        Dim fa, fb As DateTime
+        If PruebaFecha(a, fa) AndAlso PruebaFecha(b, fb) Then Return fa.CompareTo(fb)
+        Return String.CompareOrdinal(a, b)
+    End Function
+
     Private Function Limpio(v As Object) As Object
         Return If(TypeOf v Is DBNull, Nothing, v)
     End Function
@@ -51,6 +59,7 @@ Public Module Funciones
     Public Sub Registra(c As SqliteConnection, ses As Sesion)
         c.CreateCollation("TSQL_CI", Function(x As String, y As String) ComparaCI(x, y))
         c.CreateCollation("TSQL_CS", Function(x As String, y As String) ComparaCS(x, y))
+        c.CreateCollation("TSQL_FECHA", Function(x As String, y As String) ComparaFecha(x, y))
 
         ' + of T-SQL: strings concatenate, numbers add, a date plus a number adds days
         F2(c, "__add", Function(x, y)
@@ -69,6 +78,14 @@ Public Module Funciones
                            Return ANumero(x) + ANumero(y)
                        End Function)
 
+        F1(c, "__fecha", Function(x)
+                             If x Is Nothing Then Return Nothing
+                             Try
+                                 Return TextoFecha(AFecha(x))
+                             Catch ex As SqlError
+                                 Return x
+                             End Try
+                         End Function)
         F(c, "__cast", Function(a) Convierte(Limpio(a(0)), CStr(a(1)), Nothing, CLng(a(2)) <> 0))
         F(c, "__convert", Function(a) Convierte(Limpio(a(1)), CStr(a(0)), Limpio(a(2)), CLng(a(3)) <> 0))
 

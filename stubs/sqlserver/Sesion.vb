@@ -972,6 +972,7 @@ Public Class Sesion
         Public Identidad As Boolean
         Public Semilla As Long = 1
         Public Incremento As Long = 1
+        Public Fecha As Boolean
     End Class
 
     ''' <summary>A column definition in SQLite terms (tokens of one element of CREATE TABLE / ADD).</summary>
@@ -984,8 +985,9 @@ Public Class Sesion
             i += 1
         End While
         Dim t = TipoSql.Parse(If(tipo = "", "sql_variant", tipo))
+        r.Fecha = t.EsFecha
         Dim sb As New StringBuilder(Traductor.Corchetes(r.Nombre) & " " & t.DeclaradoSqlite())
-        Dim colacion = If(t.EsTexto, "TSQL_CI", Nothing)
+        Dim colacion = If(t.EsTexto, "TSQL_CI", If(t.EsFecha, "TSQL_FECHA", Nothing))
         Dim noNulo = False
         Dim defecto As String = Nothing
         Dim nombreRestriccion As String = Nothing
@@ -1047,7 +1049,7 @@ Public Class Sesion
                     i += 1
             End Select
         End While
-        If colacion IsNot Nothing AndAlso t.EsTexto Then sb.Append(" COLLATE " & colacion)
+        If colacion IsNot Nothing AndAlso (t.EsTexto OrElse t.EsFecha) Then sb.Append(" COLLATE " & colacion)
         If noNulo AndAlso Not r.Identidad Then sb.Append(" NOT NULL")
         If defecto IsNot Nothing Then sb.Append(" DEFAULT (" & defecto & ")")
         r.Sql = sb.ToString()
@@ -1077,6 +1079,7 @@ Public Class Sesion
         Dim indices As New List(Of Object())
         Dim identidad As DefColumna = Nothing
         Dim unicos As New List(Of String)
+        Dim fechas As New List(Of String)
         For Each d In partes
             If d.Count = 0 Then Continue For
             Dim i = 0
@@ -1109,6 +1112,7 @@ Public Class Sesion
             Dim col = Columna(d, pk, indices, tabla)
             defs.Add(col.Sql)
             If col.Identidad Then identidad = col
+            If col.Fecha Then fechas.Add(col.Nombre)
         Next
         If pk.Count > 0 Then defs.Add("PRIMARY KEY (" & String.Join(", ", pk.Select(AddressOf Traductor.Corchetes)) & ")")
         defs.AddRange(unicos)
@@ -1127,12 +1131,23 @@ Public Class Sesion
             Ejecuta("CREATE TRIGGER " & Traductor.Corchetes("__idx_" & tabla) & " AFTER INSERT ON " & nombreSql & " FOR EACH ROW WHEN NEW." & c & " IS NOT NULL BEGIN " &
                     "UPDATE __identidad SET actual = NEW." & c & " WHERE tabla = " & lit & " AND (actual IS NULL OR (incremento > 0 AND NEW." & c & " > actual) OR (incremento < 0 AND NEW." & c & " < actual)); END")
         End If
+        ' Dates are kept as yyyy-MM-dd HH:mm:ss.fff whatever form they came in (SQL Server converts them on the way in)
+        For Each fecha In fechas
+            DisparadoresFecha(tabla, fecha)
+        Next
         For Each ix In indices
             If ix(1) IsNot Nothing Then
                 Ejecuta("CREATE INDEX " & Traductor.Corchetes(CStr(ix(1))) & " ON " & nombreSql & " (" & String.Join(", ", CStr(ix(5)).Split(","c).Select(AddressOf Traductor.Corchetes)) & ")")
             End If
             Ejecuta("INSERT OR REPLACE INTO __indices (tabla, nombre, sqlite, tipo, unico, pk, columnas) VALUES (@a0, @a1, @a2, @a3, @a4, @a5, @a6)", tabla, ix(0), ix(1), ix(2), ix(3), ix(4), ix(5))
         Next
+    End Sub
+
+    Private Sub DisparadoresFecha(tabla As String, fecha As String)
+        Dim c = Traductor.Corchetes(fecha), nombreSql = Traductor.Corchetes(tabla)
+        Dim cuando = " FOR EACH ROW WHEN NEW." & c & " IS NOT NULL AND (typeof(NEW." & c & ") <> 'text' OR length(NEW." & c & ") <> 23) BEGIN UPDATE " & nombreSql & " SET " & c & " = __fecha(NEW." & c & ") WHERE rowid = NEW.rowid; END"
+        Ejecuta("CREATE TRIGGER " & Traductor.Corchetes("__fi_" & tabla & "_" & fecha) & " AFTER INSERT ON " & nombreSql & cuando)
+        Ejecuta("CREATE TRIGGER " & Traductor.Corchetes("__fu_" & tabla & "_" & fecha) & " AFTER UPDATE OF " & c & " ON " & nombreSql & cuando)
     End Sub
 
     Private Sub CreaIndice(t As List(Of Token))
@@ -1269,6 +1284,7 @@ Public Class Sesion
                     Dim sql = col.Sql
                     If sql.Contains(" NOT NULL") AndAlso Not sql.Contains(" DEFAULT ") Then sql = sql.Replace(" NOT NULL", "")
                     Ejecuta("ALTER TABLE " & Traductor.Corchetes(tabla) & " ADD COLUMN " & sql)
+                    If col.Fecha Then DisparadoresFecha(tabla, col.Nombre)
                 Next
             Case "DROP"
                 Dim i = 0

@@ -96,6 +96,8 @@ Public Class TipoSql
     ''' <summary>The declared type as written in a SQLite table: no parentheses, so that SQLite hands it back whole
     ''' and still gives the column the affinity of the T-SQL type (char__20 is TEXT, numeric__10__2 NUMERIC).</summary>
     Public Function DeclaradoSqlite() As String
+        ' Dates get TEXT affinity (the "text" part), else SQLite would turn '20240105' into a number
+        If EsFecha Then Return Nombre & "__text"
         If EsDecimal(Nombre) Then Return Nombre & "__" & Precision & "__" & Escala
         If Longitud = -1 Then Return Nombre & "__max"
         If Longitud > 0 Then Return Nombre & "__" & Longitud

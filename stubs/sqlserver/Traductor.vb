@@ -139,7 +139,7 @@ Public Class Traductor
                             piezas.Add(New Pieza(k.Texto, ClasePieza.Otro))
                     End Select
                 Case ClaseToken.Cadena
-                    piezas.Add(New Pieza(Literal(FechaLiteral(k.Texto)), ClasePieza.Operando))
+                    piezas.Add(New Pieza(Literal(k.Texto), ClasePieza.Operando))
                 Case ClaseToken.Numero
                     piezas.Add(New Pieza(k.Texto, ClasePieza.Operando))
                 Case ClaseToken.Binario
@@ -339,19 +339,6 @@ Public Class Traductor
         Return m.ToLowerInvariant() & "(" & Nivel(dentro, 0, dentro.Count) & ")"
     End Function
 
-    ''' <summary>Dates written as 'yyyymmdd[ hh:mm:ss]' or 'dd/mm/yyyy' become the stored form.</summary>
-    Public Shared Function FechaLiteral(s As String) As String
-        If s.Length < 8 OrElse s.Length > 23 Then Return s
-        If Not Char.IsDigit(s(0)) Then Return s
-        Dim esFecha = False
-        If s.Length >= 8 AndAlso s.Substring(0, 8).All(AddressOf Char.IsDigit) AndAlso (s.Length = 8 OrElse s(8) = " "c) Then esFecha = True
-        If System.Text.RegularExpressions.Regex.IsMatch(s, "^\d{1,2}/\d{1,2}/\d{4}( \d{1,2}:\d{2}(:\d{2}(\.\d{1,3})?)?)?$") Then esFecha = True
-        If System.Text.RegularExpressions.Regex.IsMatch(s, "^\d{4}-\d{2}-\d{2}([ T]\d{1,2}:\d{2}(:\d{2}(\.\d{1,7})?)?)?$") Then esFecha = True
-        If Not esFecha Then Return s
-        Dim f As DateTime
-        If PruebaFecha(s, f) Then Return TextoFecha(f)
-        Return s
-    End Function
 
     ''' <summary>Joins the pieces of one level, turning additive chains that contain "+" into __add().</summary>
     Private Shared Function Cadenas(p As List(Of Pieza)) As String
