@@ -726,8 +726,10 @@ Partial Class UserControl1
         'IVARadComboBox
         '
         Me.IVARadComboBox.DataBindings.Add(New System.Windows.Forms.Binding("SelectedValue", Me.Factura2BindingSource1, "iva", True))
-        Me.IVARadComboBox.DataSource = Me.DSIva
-        Me.IVARadComboBox.DisplayMember = "Iva.descripcion"
+        ' The rates come through IvaBindingSource (table Iva of DSIva): Mono's ComboBox does not resolve
+        ' "Iva.descripcion" on the DataSet itself.
+        Me.IVARadComboBox.DataSource = Me.IvaBindingSource
+        Me.IVARadComboBox.DisplayMember = "descripcion"
         Me.IVARadComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.IVARadComboBox.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.IVARadComboBox.FormattingEnabled = True
@@ -735,7 +737,7 @@ Partial Class UserControl1
         Me.IVARadComboBox.Name = "IVARadComboBox"
         Me.IVARadComboBox.Size = New System.Drawing.Size(81, 21)
         Me.IVARadComboBox.TabIndex = 26
-        Me.IVARadComboBox.ValueMember = "Iva.idiva"
+        Me.IVARadComboBox.ValueMember = "idiva"
         '
         'DSIva
         '
@@ -754,8 +756,10 @@ Partial Class UserControl1
         'GComboboxAlmacen
         '
         Me.GComboboxAlmacen.DataBindings.Add(New System.Windows.Forms.Binding("SelectedValue", Me.Factura2BindingSource1, "idalmacen", True))
-        Me.GComboboxAlmacen.DataSource = Me.DSAlmacen
-        Me.GComboboxAlmacen.DisplayMember = "almacen.descripcion"
+        ' The warehouses come through AlmacenBindingSource (table almacen of DSAlmacen), for the same
+        ' reason as the VAT rates.
+        Me.GComboboxAlmacen.DataSource = Me.AlmacenBindingSource
+        Me.GComboboxAlmacen.DisplayMember = "descripcion"
         Me.GComboboxAlmacen.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.GComboboxAlmacen.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GComboboxAlmacen.FormattingEnabled = True
@@ -763,7 +767,7 @@ Partial Class UserControl1
         Me.GComboboxAlmacen.Name = "GComboboxAlmacen"
         Me.GComboboxAlmacen.Size = New System.Drawing.Size(89, 21)
         Me.GComboboxAlmacen.TabIndex = 4
-        Me.GComboboxAlmacen.ValueMember = "almacen.idalmacen"
+        Me.GComboboxAlmacen.ValueMember = "idalmacen"
         '
         'DSAlmacen
         '
