@@ -234,6 +234,7 @@ Partial Public Class FrmCreaEntorno
         Lista.AddRange(ProcedimientosGestionPedidoCompras())
         Lista.AddRange(ProcedimientosGestionTicket())
         Lista.AddRange(ProcedimientosGestionCodBarrasRMA())
+        Lista.AddRange(ProcedimientosGestionDatosVentas())
         Return Lista.ToArray()
     End Function
 End Class
