@@ -245,6 +245,7 @@ Partial Public Class FrmCreaEntorno
         Lista.AddRange(ProcedimientosGestionCodBarrasRMA())
         Lista.AddRange(ProcedimientosGestionDatosVentas())
         Lista.AddRange(ProcedimientosGestionDatosNautica())
+        Lista.AddRange(ProcedimientosGestionDatosCompras())
         Return Lista.ToArray()
     End Function
 End Class
