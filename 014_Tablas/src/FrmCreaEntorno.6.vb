@@ -244,6 +244,7 @@ Partial Public Class FrmCreaEntorno
         Lista.AddRange(ProcedimientosGestionTicket())
         Lista.AddRange(ProcedimientosGestionCodBarrasRMA())
         Lista.AddRange(ProcedimientosGestionDatosVentas())
+        Lista.AddRange(ProcedimientosGestionDatosMaestros())
         Lista.AddRange(ProcedimientosGestionDatosNautica())
         Lista.AddRange(ProcedimientosGestionDatosCompras())
         Return Lista.ToArray()
