@@ -222,7 +222,7 @@ Partial Public Class FrmCreaEntorno
             "CREATE PROCEDURE  gestion_LeeTipoIvaCliente(@Codigo numeric(18,0) = 0,@TipoIva int = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @TipoIva = " & _
                 "ISNULL((SELECT iva FROM clientes WHERE idcliente = @Codigo), 0)",
             "CREATE PROCEDURE  gestion_LeePrimerCliente(@Codigo numeric(18,0) = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Codigo = ISNULL((SELECT " & _
-                "MIN(idcliente) FROM clientes WHERE 1 = 1), 0)",
+                "MIN(idcliente) FROM clientes), 0)",
             "CREATE PROCEDURE  gestion_LeeUltimoCliente(@Ultimo numeric(18,0) = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Ultimo = ISNULL((SELECT " & _
                 "MAX(idcliente) FROM clientes), 0)",
             "CREATE PROCEDURE  gestion_ExisteCliente(@Codigo int = 0,@Existe int = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Existe = (SELECT COUNT(*) FROM " & _
@@ -327,7 +327,7 @@ Partial Public Class FrmCreaEntorno
             "CREATE PROCEDURE  gestion_LeeTipoIvaProveedor(@Codigo numeric(18,0) = 0,@TipoIva int = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @TipoIva = " & _
                 "ISNULL((SELECT iva FROM proveedores WHERE idproveedor = @Codigo), 0)",
             "CREATE PROCEDURE  gestion_LeePrimerProveedor(@Codigo numeric(18,0) = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Codigo = ISNULL((SELECT " & _
-                "MIN(idproveedor) FROM proveedores WHERE 1 = 1), 0)",
+                "MIN(idproveedor) FROM proveedores), 0)",
             "CREATE PROCEDURE  gestion_LeeUltimoProveedor(@Ultimo numeric(18,0) = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Ultimo = ISNULL((SELECT " & _
                 "MAX(idproveedor) FROM proveedores), 0)",
             "CREATE PROCEDURE  gestion_ExisteProveedor(@Codigo int = 0,@Existe int = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Existe = (SELECT COUNT(*) " & _
@@ -527,7 +527,7 @@ Partial Public Class FrmCreaEntorno
             "CREATE PROCEDURE  gestion_ActualizaNota(@Idnota numeric(18,0) = 0,@Idusuario int = 0,@Texto nvarchar(1000) = '',@Fecha datetime = '1900-01-01'," & _
                 "@Cabecera nvarchar(1000) = '',@Pie nvarchar(1000) = '') WITH ENCRYPTION AS SET NOCOUNT ON UPDATE nota SET idusuario=@Idusuario,texto=@Texto," & _
                 "fecha=@Fecha,cabecera=@Cabecera,pie=@Pie WHERE idnota = @Idnota RETURN @@ROWCOUNT",
-            "CREATE PROCEDURE  gestion_BorraEtiqueta() WITH ENCRYPTION AS SET NOCOUNT ON DELETE FROM etiqueta RETURN @@ROWCOUNT",
+            "CREATE PROCEDURE  gestion_BorraEtiqueta WITH ENCRYPTION AS SET NOCOUNT ON DELETE FROM etiqueta RETURN @@ROWCOUNT",
             "CREATE PROCEDURE  gestion_NuevoEtiqueta(@nombreagencia nvarchar(250) = '',@texto1 nvarchar(1000) = '',@fecha datetime = '1900-01-01',@de " & _
                 "nvarchar(250) = '',@a nvarchar(250) = '',@zonacarga nvarchar(250) = '',@cbseur nvarchar(250) = '',@pedido nvarchar(250) = '',@albaran nvarchar(250) = " & _
                 "'',@factura nvarchar(250) = '',@totalbultos nvarchar(250) = '',@bultos nvarchar(250) = '',@peso nvarchar(250) = '',@formapago nvarchar(250) = ''," & _
@@ -793,7 +793,7 @@ Partial Public Class FrmCreaEntorno
                 "internet=@internet,terraza=@terraza,salon=@salon,jacuzi=@jacuzi,cambiocada=@cambiocada,caracteristicas=@caracteristicas,fumador=@fumador,web=@web," & _
                 "idzona=@idzona,idplanta=@idplanta,foto=@foto WHERE idhabitacion = @idhabitacion RETURN @@ROWCOUNT",
             "CREATE PROCEDURE  gestion_LeePaxHabitacion(@Codigo int = 0,@Pax int = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Pax = ISNULL((SELECT pax FROM " & _
-                "habitacion WHERE idhabitacion = @Codigo), 0)",
+                "habitacion WHERE idhabitacion = CAST(@Codigo AS nvarchar(250))), 0)",
             "CREATE PROCEDURE  gestion_NuevoTipoHabitacion(@descripcion nvarchar(250) = '',@abre nvarchar(250) = '',@pax int = 0,@maxpax int = 0) WITH ENCRYPTION " & _
                 "AS SET NOCOUNT ON INSERT INTO tipohabitacion (descripcion,abre,pax,maxpax) VALUES (@descripcion,@abre,@pax,@maxpax) RETURN SCOPE_IDENTITY()",
             "CREATE PROCEDURE  gestion_LeeNombreTipoHabitacion(@Codigo int = 0,@Nombre nvarchar(250) = '' OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Nombre = " & _

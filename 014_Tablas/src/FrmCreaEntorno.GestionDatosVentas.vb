@@ -10,10 +10,12 @@ Partial Public Class FrmCreaEntorno
     ''' column. Return the rows inserted.
     ''' gestion_Actualiza*C / *L: overwrite a header or a line found by its key; the headers' @irq1..7 go to the req1..7
     ''' that the Nuevo procedures write (pedidoventas and depositocliente keep irq1..7). Return the rows updated.
-    ''' gestion_Borra*C / BorraLinea* / BorraLineas*: delete a header, one line, or every line of a document. Return the rows deleted.
+    ''' gestion_Borra*C / BorraLinea* / BorraLineas*: delete a header, one line, or every line of a document. Return the
+    ''' rows deleted.
     ''' gestion_UltNli*: the last line number of a document, 0 when it has none.
     ''' gestion_LeeDocumento*Cliente, LeeLineaPedidoVentas, LeeLineaFacturaVentas: 1 when the document (line) is there, else 0.
-    ''' gestion_ActualizaLineas{Presupuesto,Pedido,Albaran,Factura}: @cliente becomes the customer of every line of the document.
+    ''' gestion_ActualizaLineas{Presupuesto,Pedido,Albaran,Factura}: @cliente becomes the customer of every line of the
+    ''' document.
     ''' gestion_ActualizaSerieNumeroPedidoC / L: an order's header / lines move to @NuevaSerie and @NuevoNumero.
     ''' gestion_LeeBultosPedido: the packages of an order. gestion_LeeAlbaranadoFacturadoSN and
     ''' gestion_LeePresupuestoAlbaranadoFacturadoSN: the delivery note and invoice an order / a quote went to.
@@ -27,13 +29,14 @@ Partial Public Class FrmCreaEntorno
     ''' gestion_CalculaImporteTotal*: the sum of the amounts of a document's lines. gestion_CalculaTotal*: the same
     ''' for the lines of VAT type @Iva (entradaalmacen2 uses cantidadservida). gestion_CalculaEntregadoTotal*: the amount
     ''' paid on account (entregado) of the document. gestion_ImporteTotal* / gestion_ImporteEntregadoTotal*: the same
-    ''' over the year's documents of customer @Cliente (supplier @Proveedor; purchase lines keep it in idcliente, purchase
-    ''' headers in idproveedor), of every one when it is 0. gestion_TotalFacturasVentas / TotalFacturasrVentas: how many
-    ''' invoices the year has. gestion_CalculaTotalkit: cost and price of a kit's components. gestion_CalculaTotalCharter: the
-    ''' services taken by a charter (quantity by price). gestion_Importe{BI,CuotaIVA,TotalIVA,CuotaREQ,CuotaIRPF}R and
-    ''' gestion_ImporteTotalBIIVAS, ImporteBIIVAS, ImporteCuotaIVAS, ImporteTotalIVAS, ImporteIVAIVAS, ImporteCuotaREQS,
-    ''' ImporteCuotaIRPFS: the tax base, VAT, surcharge or IRPF of VAT type @tipo (1 to 7) of the sales (R: factura) or
-    ''' purchase (S: facturac) invoices dated from @DFecha to @HFecha.
+    ''' over the year's documents of customer @Cliente (supplier @Proveedor: purchase lines keep it in idcliente, purchase
+    ''' headers in idproveedor or idcliente), of every one when it is 0. gestion_TotalFacturasVentas / TotalFacturasrVentas:
+    ''' how many invoices the year has. gestion_CalculaTotalkit: cost and price of a kit's components.
+    ''' gestion_CalculaTotalCharter: the services taken by a charter (quantity by price).
+    ''' gestion_Importe{BI,CuotaIVA,TotalIVA,CuotaREQ,CuotaIRPF}R and gestion_ImporteTotalBIIVAS, ImporteBIIVAS,
+    ''' ImporteCuotaIVAS, ImporteTotalIVAS, ImporteIVAIVAS, ImporteCuotaREQS, ImporteCuotaIRPFS: the tax base, VAT,
+    ''' surcharge or IRPF of VAT type @tipo (1 to 7) of the sales (R: factura) or purchase (S: facturac) invoices dated
+    ''' from @DFecha to @HFecha.
     ''' </summary>
     Private Function ProcedimientosGestionDatosVentas() As String()
         Return New String() {
@@ -1176,13 +1179,13 @@ Partial Public Class FrmCreaEntorno
                 "@Cliente)),0)",
             "CREATE PROCEDURE  gestion_ImporteEntregadoTotalAlbaranesCompras(@Ejercicio int = 0,@Cliente int = 0,@Importe float = 0 OUTPUT) WITH " & _
                 "ENCRYPTION AS SET NOCOUNT ON SET @Importe = ISNULL((SELECT SUM(entregado) FROM albarancompras WHERE ejercicio = @Ejercicio AND (@Cliente = 0 " & _
-                "OR idproveedor = @Cliente)),0)",
+                "OR idproveedor = @Cliente OR idcliente = @Cliente)),0)",
             "CREATE PROCEDURE  gestion_ImporteEntregadoTotalFactura(@Ejercicio int = 0,@Cliente int = 0,@Importe float = 0 OUTPUT) WITH ENCRYPTION AS SET " & _
                 "NOCOUNT ON SET @Importe = ISNULL((SELECT SUM(entregado) FROM factura WHERE ejercicio = @Ejercicio AND (@Cliente = 0 OR idcliente = " & _
                 "@Cliente)),0)",
             "CREATE PROCEDURE  gestion_ImporteEntregadoTotalFacturaCompras(@Ejercicio int = 0,@Proveedor int = 0,@Importe float = 0 OUTPUT) WITH " & _
                 "ENCRYPTION AS SET NOCOUNT ON SET @Importe = ISNULL((SELECT SUM(entregado) FROM facturac WHERE ejercicio = @Ejercicio AND (@Proveedor = 0 OR " & _
-                "idproveedor = @Proveedor)),0)",
+                "idproveedor = @Proveedor OR idcliente = @Proveedor)),0)",
             "CREATE PROCEDURE  gestion_ImporteEntregadoTotalPedidos(@Ejercicio int = 0,@Cliente int = 0,@Importe float = 0 OUTPUT) WITH ENCRYPTION AS SET " & _
                 "NOCOUNT ON SET @Importe = ISNULL((SELECT SUM(entregado) FROM pedidoventas WHERE ejercicio = @Ejercicio AND (@Cliente = 0 OR idcliente = " & _
                 "@Cliente)),0)",
