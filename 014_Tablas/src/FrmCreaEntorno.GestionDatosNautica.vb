@@ -25,7 +25,7 @@ Partial Public Class FrmCreaEntorno
     ''' gestion_LeeDiaAmarre / LeeDiaCharter / LeeEjercicioVentasMes / LeeEstanteria / LeeDocumentoExpediente /
     ''' LeeDocumentoMatriculacion / LeeEmbarcacionSolicitud: how many rows there are for the key (0 when none).
     ''' gestion_LeeDiaBookingAmarre / LeeDiaBooking: the reservation that holds the mooring (puerto, pantalan, amarre) or the boat
-    ''' on @fecha, 0 when it is free.
+    ''' (@Barco) on @fecha, 0 when it is free.
     ''' gestion_LeeExisteAmarre: @idcodigo of the mooring @amarre of port @idpuerto and pontoon @pantalan, 0 when there is none.
     ''' gestion_LeeCodigoEstanteria / LeeTipoEstanteria: idcodigo / tipohueco of a dry-stack shelf, 0 when there is none.
     ''' gestion_LeeHuecoBloqueado: 1 when the slot is locked (bloquear), else 0.
