@@ -22,11 +22,11 @@ Partial Public Class FrmCreaEntorno
             If SqlConexion.State = ConnectionState.Closed Then
                 SqlConexion.Open()
             End If
-            ' Maximum must stay at least as large as the number of Pos steps. There are 97 steps
-            ' now (17 tables and 80 procedures), so the bar stops one short of full. If added
-            ' steps push Pos past 98, setting Value throws ArgumentOutOfRangeException. The empty
+            ' Maximum must stay at least as large as the number of Pos steps. There are 101 steps
+            ' now (19 tables and 82 procedures), so the bar stops one short of full. If added
+            ' steps push Pos past 102, setting Value throws ArgumentOutOfRangeException. The empty
             ' Catch swallows it, and every later step is skipped without notice.
-            Form1.ProgressBar1.Maximum = 98
+            Form1.ProgressBar1.Maximum = 102
             Pos = 0
             '------------------------------------------------------------------------------------------------------
             Pos += 1
@@ -782,7 +782,7 @@ Partial Public Class FrmCreaEntorno
             Form1.ProgressBar1.Value = Pos
             '--------------------------------------------------------------------------------------------------------------------------------------------------------------------
             Pos += 1
-            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_NuevoPlanAmortizacion(@codigo int = 0,@fecha datetime = '',@codficiente float = 0,@importe money = 0,@deterioro money = 0,@contabilizado bit = false,@acumulado money = 0) WITH ENCRYPTION AS SET NOCOUNT ON Insert INTO planamortizacion (fecha,codficiente,importe,deterioro,contabilizado,acumulado)  VALUES (@fecha,@codficiente,@importe,@deterioro,@contabilizado,@acumulado) RETURN SCOPE_IDENTITY()", SqlConexion)
+            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_NuevoPlanAmortizacion(@codigo int = 0,@fecha datetime = '',@codficiente float = 0,@importe money = 0,@deterioro money = 0,@contabilizado bit = false,@acumulado money = 0) WITH ENCRYPTION AS SET NOCOUNT ON Insert INTO planamortizacion (codigo,fecha,codficiente,importe,deterioro,contabilizado,acumulado)  VALUES (@codigo,@fecha,@codficiente,@importe,@deterioro,@contabilizado,@acumulado) RETURN SCOPE_IDENTITY()", SqlConexion)
             SqlCom.ExecuteNonQuery()
             SqlCom = Nothing
             Form1.ProgressBar1.Value = Pos
@@ -836,6 +836,29 @@ Partial Public Class FrmCreaEntorno
             '--------------------------------------------------------------------------------------------------------------------------------------------------------------------
             Pos += 1
             SqlCom = New SqlCommand("CREATE PROCEDURE  conta_UltNliApunte(@Ejercicio int = 0,@fecha datetime = '',@Nli decimal = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Nli =apunte from asientos where ejercicio=@Ejercicio and fecapunte=@fecha ", SqlConexion)
+            SqlCom.ExecuteNonQuery()
+            SqlCom = Nothing
+            Form1.ProgressBar1.Value = Pos
+            '---------------------------------------------------------------------------------------------------------------------------------------------------------------------
+            Pos += 1
+            ' The lines of the balance-sheet report configurations (Crea.NuevobalanceS), and those of the second one
+            ' (Crea.NuevobalanceS2). The procedures return the rows inserted.
+            SqlCom = New SqlCommand("CREATE TABLE [dbo].[configbs]([descripcion] [nvarchar](250) NOT NULL,[tipo] [int] NOT NULL,[ejercicioplan] [int] NOT NULL,[texto] [nvarchar](250) NOT NULL,[nli] [int] NOT NULL,[valor] [int] NOT NULL,[acumula] [nchar](10) NOT NULL,[cuentas] [nvarchar](1000) NOT NULL,[registro] [int] NOT NULL,[fregistro] [nvarchar](50) NOT NULL)", SqlConexion)
+            SqlCom.ExecuteNonQuery()
+            SqlCom = Nothing
+            Form1.ProgressBar1.Value = Pos
+            Pos += 1
+            SqlCom = New SqlCommand("CREATE TABLE [dbo].[configbs2]([descripcion] [nvarchar](250) NOT NULL,[tipo] [int] NOT NULL,[ejercicioplan] [int] NOT NULL,[texto] [nvarchar](250) NOT NULL,[nli] [int] NOT NULL,[valor] [int] NOT NULL,[acumula] [nchar](10) NOT NULL,[cuentas] [nvarchar](1000) NOT NULL,[registro] [int] NOT NULL,[fregistro] [nvarchar](50) NOT NULL)", SqlConexion)
+            SqlCom.ExecuteNonQuery()
+            SqlCom = Nothing
+            Form1.ProgressBar1.Value = Pos
+            Pos += 1
+            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_NuevoConfigBS(@descripcion nvarchar(250) = '',@tipo int = 0,@ejercicioplan int = 0,@texto nvarchar(250) = '',@nli int = 0,@valor int = 0,@acumula nchar(10) = '',@cuentas nvarchar(1000) = '',@registro int = 0,@fregistro nvarchar(50) = '') WITH ENCRYPTION AS SET NOCOUNT ON INSERT INTO configbs (descripcion,tipo,ejercicioplan,texto,nli,valor,acumula,cuentas,registro,fregistro) VALUES (@descripcion,@tipo,@ejercicioplan,@texto,@nli,@valor,@acumula,@cuentas,@registro,@fregistro) RETURN @@ROWCOUNT", SqlConexion)
+            SqlCom.ExecuteNonQuery()
+            SqlCom = Nothing
+            Form1.ProgressBar1.Value = Pos
+            Pos += 1
+            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_NuevoConfigBS2(@descripcion nvarchar(250) = '',@tipo int = 0,@ejercicioplan int = 0,@texto nvarchar(250) = '',@nli int = 0,@valor int = 0,@acumula nchar(10) = '',@cuentas nvarchar(1000) = '',@registro int = 0,@fregistro nvarchar(50) = '') WITH ENCRYPTION AS SET NOCOUNT ON INSERT INTO configbs2 (descripcion,tipo,ejercicioplan,texto,nli,valor,acumula,cuentas,registro,fregistro) VALUES (@descripcion,@tipo,@ejercicioplan,@texto,@nli,@valor,@acumula,@cuentas,@registro,@fregistro) RETURN @@ROWCOUNT", SqlConexion)
             SqlCom.ExecuteNonQuery()
             SqlCom = Nothing
             Form1.ProgressBar1.Value = Pos

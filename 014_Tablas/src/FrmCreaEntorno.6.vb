@@ -247,6 +247,7 @@ Partial Public Class FrmCreaEntorno
         Lista.AddRange(ProcedimientosGestionDatosMaestros())
         Lista.AddRange(ProcedimientosGestionDatosNautica())
         Lista.AddRange(ProcedimientosGestionDatosCompras())
+        Lista.AddRange(ProcedimientosGestionDatosTesoreria())
         Return Lista.ToArray()
     End Function
 End Class

@@ -1,0 +1,46 @@
+Imports Zalrera.Datos
+
+''' <summary>
+''' Purposes 1, 6 and 9: whether a procedure is there, the first and last identity of a table, an amortization plan's
+''' entry, and the lines of the balance-sheet configurations.
+''' </summary>
+Public Class AdministracionTests
+
+    <Fact>
+    Public Sub ExisteProcedimientoDiceSiLaBaseDeGestionTieneElProcedimiento()
+        Dim Lee As New Existe
+        Assert.Equal(1, Lee.ExisteProcedimiento(Gestion, "gestion_NuevoCobro"))
+        Assert.Equal(0, Lee.ExisteProcedimiento(Gestion, "gestion_NoExiste"))
+    End Sub
+
+    <Fact>
+    Public Sub ElPrimerYElUltimoCodigoDeUnaTablaSonLosDeSuIdentidad()
+        Dim Lee As New Existe
+        Dim Codigo As Integer = Llama(Gestion, New Crea, "NuevaTransferencia", "referencia", "TR-" & NuevoId())
+        Assert.Equal(Codigo, Lee.LeeUltimoCodigoTabla(Gestion, "transferencia"))
+        Assert.Equal(1, Lee.LeePrimerCodigoTabla(Gestion, "transferencia"))
+        Assert.Equal(0, Lee.LeeUltimoCodigoTabla(Gestion, "noexiste"))
+        Assert.Equal(1, New Borra().BorraTransferencia(Gestion, Codigo))
+    End Sub
+
+    <Fact>
+    Public Sub UnaEntradaDelPlanDeAmortizacionSeCambiaEnContabilidad()
+        Dim Bien As Integer = NuevoId(1, 30000)
+        Dim Entrada As Integer = New Crea().NuevoPlanAmortizacion(Contabilidad, Bien, New Date(2026, 12, 31), 10, 500, 0, False, 500)
+        Assert.True(Entrada > 0)
+        Assert.Equal(Bien, CInt(Escalar(Contabilidad, "SELECT codigo FROM planamortizacion WHERE idcodigo = @p0", Entrada)))
+        Assert.Equal(1, New Modifica().ActualizaPlanAmortizacion(Contabilidad, Entrada, New Date(2026, 12, 31), 10, 520, 20, True, 1020))
+        Assert.Equal(520D, CDec(Escalar(Contabilidad, "SELECT importe FROM planamortizacion WHERE idcodigo = @p0", Entrada)))
+        Assert.Equal(1, New Borra().BorraPlanAmortizacion(Contabilidad, Entrada))
+    End Sub
+
+    <Fact>
+    Public Sub LasLineasDeLosBalancesConfiguradosSeGuardanEnContabilidad()
+        Dim Registro As Integer = NuevoId(1, 30000)
+        Dim Crea As New Crea
+        Assert.Equal(1, Crea.NuevobalanceS(Contabilidad, "Activo", 1, 2026, "A) Activo no corriente", 1, 0, "+", "20,21,22", Registro, "01/01/2026"))
+        Assert.Equal(1, Crea.NuevobalanceS2(Contabilidad, "Pasivo", 2, 2026, "A) Patrimonio neto", 1, 0, "-", "10,11", Registro, "01/01/2026"))
+        Assert.Equal("20,21,22", CStr(Escalar(Contabilidad, "SELECT cuentas FROM configbs WHERE registro = @p0", Registro)))
+        Assert.Equal("A) Patrimonio neto", CStr(Escalar(Contabilidad, "SELECT texto FROM configbs2 WHERE registro = @p0", Registro)))
+    End Sub
+End Class
