@@ -4,7 +4,7 @@ Partial Public Class Modifica
 
     ''' <summary>
     ''' Writes one depreciation-schedule entry, identified by codigo, through
-    ''' dbo.gestion_ActualizaPlanAmortizacion and returns that procedure's return code. Each call
+    ''' dbo.conta_ActualizaPlanAmortizacion and returns that procedure's return code. Each call
     ''' opens and closes its own connection.
     ''' </summary>
     Public Function ActualizaPlanAmortizacion(ByVal CadenaConexion As String, ByVal codigo As Integer, ByVal fecha As Date, ByVal codficiente As Double, ByVal importe As Double, ByVal deterioro As Double, ByVal contabilizado As Boolean, ByVal acumulado As Double) As Integer
@@ -31,7 +31,7 @@ Partial Public Class Modifica
 
         cm = New SqlCommand()
         cm.Connection = cn
-        cm.CommandText = "dbo.gestion_ActualizaPlanAmortizacion"                   'Nombre del procedimiento almacenado
+        cm.CommandText = "dbo.conta_ActualizaPlanAmortizacion"                   'Nombre del procedimiento almacenado
         cm.CommandType = CommandType.StoredProcedure
 
         ' With CommandType.StoredProcedure, parameters bind by name, so each name must match the
