@@ -3,7 +3,7 @@ Imports Zalrera.Datos
 Public Class TablasTests
 
     ''' <summary>The tables and procedures of contabilidad, zalrera and SchedulerData that FrmCreaEntorno creates.</summary>
-    Private Shared ReadOnly Contabilidad() As String = {"administradores", "amortizacion", "asientos", "conceptos", "contador", "cuentas", "departamentos", "divisas", "existencias", "iae", "inventario", "m130", "m300", "planamortizacion", "plancontable", "proyectos", "ratios"}
+    Private Shared ReadOnly Contabilidad() As String = {"administradores", "amortizacion", "asientos", "conceptos", "configbs", "configbs2", "contador", "cuentas", "departamentos", "divisas", "existencias", "iae", "inventario", "m130", "m300", "planamortizacion", "plancontable", "proyectos", "ratios"}
     Private Shared ReadOnly Zalrera() As String = {"accesos", "aviso", "empresas", "errores", "grupos", "quien", "usuarios"}
     Private Shared ReadOnly Agenda() As String = {"Appointments", "AppointmentsResources", "Resources"}
 
@@ -17,7 +17,7 @@ Public Class TablasTests
         Assert.Empty(TablasQueFaltan(Cadena("gestion1"), Gestion()))
         Assert.Empty(ProcedimientosQueFaltan(Cadena("gestion1"), Gestion()))
         Assert.Empty(TablasQueFaltan(Cadena("contabilidad1"), Tablas(Contabilidad)))
-        Assert.Equal(80, Procedimientos(Cadena("contabilidad1")).Count)
+        Assert.Equal(82, Procedimientos(Cadena("contabilidad1")).Count)
         Assert.Empty(TablasQueFaltan(Cadena("zalrera"), Tablas(Zalrera)))
         Assert.Equal(28, Procedimientos(Cadena("zalrera")).Count)
         Assert.Empty(TablasQueFaltan(Cadena("SchedulerData"), Tablas(Agenda)))
@@ -36,7 +36,7 @@ Public Class TablasTests
         Assert.Empty(TablasQueFaltan(Gestion, Comun.Gestion()))
         Assert.Empty(ProcedimientosQueFaltan(Gestion, Comun.Gestion()))
         Assert.Empty(TablasQueFaltan(Conta, Tablas(Contabilidad)))
-        Assert.Equal(80, Procedimientos(Conta).Count)
+        Assert.Equal(82, Procedimientos(Conta).Count)
         ' The initial rows go in once although FrmCreaEntorno asks for them twice.
         Assert.Equal(1, CInt(Escalar(Conta, "SELECT COUNT(*) FROM plancontable WHERE idcuenta = @p0", "43")))
         Assert.Equal("Clientes", CStr(Escalar(Conta, "SELECT titulo FROM plancontable WHERE idcuenta = @p0", "43")).Trim())
@@ -73,7 +73,7 @@ Public Class TablasTests
         Escalar(Gestion, "INSERT INTO marca (descripcion, visible) VALUES (@p0, @p1)", "Una", True)
         Assert.Equal(1, UltimoId(Gestion, "marca"))
         Assert.Empty(TablasQueFaltan(Conta, Tablas(Contabilidad)))
-        Assert.Equal(80, Procedimientos(Conta).Count)
+        Assert.Equal(82, Procedimientos(Conta).Count)
         Assert.Equal(1, CInt(Escalar(Conta, "SELECT COUNT(*) FROM plancontable WHERE idcuenta = @p0", "57")))
     End Sub
 
