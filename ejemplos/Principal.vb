@@ -22,6 +22,7 @@ Module Principal
             {"ArticulosTPV", AddressOf EjemploArticulosTPV.Crea},
             {"BotonesTPV", AddressOf EjemploBotonesTPV.Crea},
             {"FACTURACSTD", AddressOf EjemploFACTURACSTD.Crea},
+            {"FacturaSTDTPV", AddressOf EjemploFacturaSTDTPV.Crea},
             {"GPieDocumento", AddressOf EjemploGPieDocumento.Crea},
             {"GDatosDireccion", AddressOf EjemploGDatosDireccion.Crea},
             {"InventarioSTD", AddressOf EjemploInventarioSTD.Crea},
@@ -46,7 +47,8 @@ Module Principal
         Dim Segundos As String = Environment.GetEnvironmentVariable("EJEMPLO_SEGUNDOS")
         If Not String.IsNullOrEmpty(Segundos) Then
             Dim Reloj As New Windows.Forms.Timer With {.Interval = CInt(Segundos) * 1000}
-            AddHandler Reloj.Tick, Sub() Application.Exit()
+            ' Ends the run even while a message box of the part waits for an answer.
+            AddHandler Reloj.Tick, Sub() Environment.Exit(0)
             Reloj.Start()
         End If
         Application.Run(Ventana)
