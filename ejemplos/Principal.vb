@@ -47,8 +47,12 @@ Module Principal
         Dim Segundos As String = Environment.GetEnvironmentVariable("EJEMPLO_SEGUNDOS")
         If Not String.IsNullOrEmpty(Segundos) Then
             Dim Reloj As New Windows.Forms.Timer With {.Interval = CInt(Segundos) * 1000}
-            ' Ends the run even while a message box of the part waits for an answer.
-            AddHandler Reloj.Tick, Sub() Environment.Exit(0)
+            ' The first tick closes the windows; a second one ends a run that a message box of the part holds.
+            AddHandler Reloj.Tick, Sub()
+                                       If Reloj.Tag IsNot Nothing Then Environment.Exit(0)
+                                       Reloj.Tag = True
+                                       Application.Exit()
+                                   End Sub
             Reloj.Start()
         End If
         Application.Run(Ventana)
