@@ -10,7 +10,7 @@ Imports System.Threading
 '''     Ejemplos.exe PARTE [SERVIDOR] [EMPRESA] [arguments of the part]
 ''' SERVIDOR is localhost and EMPRESA 1 unless given: the databases are gestion&lt;EMPRESA&gt; and
 ''' contabilidad&lt;EMPRESA&gt; on SERVIDOR. With EJEMPLO_SEGUNDOS=N in the environment the example
-''' ends by itself after N seconds.
+''' closes its windows after N seconds and ends.
 ''' </summary>
 Module Principal
     Public Servidor As String = "localhost"
