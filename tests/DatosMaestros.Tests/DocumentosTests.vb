@@ -11,6 +11,9 @@ Public Class DocumentosTests
         Assert.Equal(1, New Crea().NuevoContador(Cadena, 2026, 1, "C", 0, 0, 0, 0, 0, 0, 0, Tipo, "Presupuestos", True, False))
         Assert.NotEqual(0.0, Lee.LeeTipoDocumento(Cadena, 2026, 1, "C", Tipo))
         Assert.Equal("Presupuestos", Lee.NombreTipoDocumento(Cadena, Tipo))
+        ' A non-official series is stored so.
+        Assert.Equal(1, New Crea().NuevoContador(Cadena, 2026, 1, "D", 0, 0, 0, 0, 0, 0, 0, Tipo, "Presupuestos", False, False))
+        Assert.Equal(0.0, Lee.LeeTipoDocumento(Cadena, 2026, 1, "D", Tipo))
 
         Assert.Equal(1, New Modifica().ActualizaContador(Cadena, 2026, 1, "C", 5, 0, 0, 0, 0, 0, 0, Tipo, "Ofertas", False, False))
         Assert.Equal(0.0, Lee.LeeTipoDocumento(Cadena, 2026, 1, "C", Tipo))

@@ -244,6 +244,10 @@ Partial Public Class Crea
         ParCta.Value = Conta
         Comando.Parameters.Add(ParCta)
 
+        Dim ParOfi As New SqlParameter("@Ofi", SqlDbType.Bit)
+        ParOfi.Value = Ofi
+        Comando.Parameters.Add(ParOfi)
+
         Dim Parvalor As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         Parvalor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Parvalor)

@@ -284,9 +284,7 @@ Partial Public Class Modifica
         InsertCommand.CommandType = CommandType.StoredProcedure
 
         'Añadimos los parámetros necesarios 
-        Dim pArticulo As New SqlParameter("@idcodigo", SqlDbType.Decimal)
-        ' Articulo is a String but goes into a Decimal parameter. The text is converted only when
-        ' the command executes, so it must hold a number by then.
+        Dim pArticulo As New SqlParameter("@idcodigo", SqlDbType.NVarChar)
         pArticulo.Value = Articulo
         InsertCommand.Parameters.Add(pArticulo)
         Dim pcentro As New SqlParameter("@centro", SqlDbType.Int)
@@ -337,7 +335,7 @@ Partial Public Class Modifica
         InsertCommand.CommandType = CommandType.StoredProcedure
 
         'Añadimos los parámetros necesarios 
-        Dim pArticulo As New SqlParameter("@idcodigo", SqlDbType.Decimal)
+        Dim pArticulo As New SqlParameter("@idcodigo", SqlDbType.NVarChar)
         pArticulo.Value = Articulo
         InsertCommand.Parameters.Add(pArticulo)
         Dim pcentro As New SqlParameter("@centro", SqlDbType.Int)

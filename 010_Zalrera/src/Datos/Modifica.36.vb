@@ -520,10 +520,7 @@ Partial Public Class Modifica
 
         Comando.CommandType = CommandType.StoredProcedure
 
-        ' @idcodigo is typed Decimal while Articulo is a String, so Articulo must hold text that
-        ' converts to a number. The conversion happens when the command executes, and a
-        ' non-numeric code makes ExecuteNonQuery throw.
-        PArticulo = New SqlParameter("@idcodigo", SqlDbType.Decimal)
+        PArticulo = New SqlParameter("@idcodigo", SqlDbType.NVarChar)
 
         PArticulo.Value = Articulo
 

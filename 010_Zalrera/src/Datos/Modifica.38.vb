@@ -31,10 +31,7 @@ Partial Public Class Modifica
         cmd.CommandText = "dbo.gestion_ActualizaExistenciasArticulo"
         cmd.CommandType = CommandType.StoredProcedure
 
-        ' The item code arrives as a String but is sent as decimal. The conversion happens only
-        ' when the command executes, so a non-numeric code such as "A12" fails at ExecuteNonQuery,
-        ' not here.
-        Dim p_Articulo As New SqlParameter("@idcodigo", SqlDbType.Decimal)
+        Dim p_Articulo As New SqlParameter("@idcodigo", SqlDbType.NVarChar)
         p_Articulo.Value = Articulo
         cmd.Parameters.Add(p_Articulo)
 
