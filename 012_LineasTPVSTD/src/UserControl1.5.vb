@@ -244,6 +244,9 @@ Partial Public Class UserControl1
         oNuevo.NuevoTicket1(My.Settings.ConexionGestion, Ejercicio, Centro, Serie, Nuevo, idcliente:=Cliente, Fecha:=If(FechaTerminal = Date.MinValue, Now, FechaTerminal), idusuario:=Empleado)
         Numero = Nuevo
         IDTarjeta = ""
+        intLinea = 0
+        strCodigoArticuloLinea = ""
+        intCantidadLinea = 0
         EscribeLog(Numero, 0, 0, 0, "", 0)
         RecargaLineas()
         RaiseEvent Reset()

@@ -13,6 +13,8 @@ Partial Public Class FrmCreaEntorno
     ''' gestion_ActualizaCantidadTPV / gestion_ActualizaPrecioTPV: Quantity (ordered and served) or price of one ticket line.
     ''' gestion_ActualizaDtoLineaTPV2: The discount of every line of a ticket (it takes no line number).
     ''' gestion_LeeDatosCodigo: What the till needs of an article; returns 1 when the article is there, 0 when not.
+    ''' gestion_LeeDatosEAN: The same, and the code, of the article of a barcode of table codbarras; returns 1 when found, 0 when not.
+    ''' gestion_ActualizaLineaCupon: A coupon line of a ticket: line @Nli is changed, or added when the ticket lacks it.
     ''' gestion_LeePesoArticulo: @peso is 1 for an article with a weight (articulo.peso), sold through the scale.
     ''' gestion_LeePrecioArticuloCliente: The article's price of the customer's tariff (clientes.tarifa 1 to 4 = pvp1 to pvp4), else 0.
     ''' gestion_LeeArticuloStock: Stock of an article in a centre, all its warehouses.
@@ -99,6 +101,20 @@ Partial Public Class FrmCreaEntorno
                 "SELECT @descripcion = descripcion, @iva = iva, @formaventa = formaventa, @pvptpv = pvptpv, @stockmini = stockmini," & _
                 " @idserigrafia = idserigrafia, @idmarca = idmarca," & _
                 " @controlnserie = controlnserie FROM articulo WHERE idcodigo = @codigo RETURN 1 END RETURN 0",
+            "CREATE PROCEDURE  gestion_LeeDatosEAN(@EAN nvarchar(50) = '',@codigo nvarchar(50) = '' OUTPUT,@descripcion nvarchar(250) = '' OUTPUT," & _
+                "@iva int = 0 OUTPUT,@formaventa int = 0 OUTPUT,@pvptpv money = 0 OUTPUT,@stockmini int = 0 OUTPUT,@idserigrafia int = 0 OUTPUT," & _
+                "@idmarca int = 0 OUTPUT,@controlnserie bit = false OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @codigo = ISNULL((SELECT MIN(idarticulo) " & _
+                "FROM codbarras WHERE ean = @EAN), '') IF EXISTS (SELECT * FROM articulo WHERE idcodigo = @codigo) BEGIN SELECT @descripcion = descripcion," & _
+                " @iva = iva, @formaventa = formaventa, @pvptpv = pvptpv," & _
+                " @stockmini = stockmini, @idserigrafia = idserigrafia, @idmarca = idmarca," & _
+                " @controlnserie = controlnserie FROM articulo WHERE idcodigo = @codigo RETURN 1 END RETURN 0",
+            "CREATE PROCEDURE  gestion_ActualizaLineaCupon(@ejercicio int = 0,@centro int = 0,@serie char(4) = '',@numero int = 0," & _
+                "@CodArticulo nvarchar(250) = '',@Nli int = 0,@Descripcion nvarchar(250) = '',@Cantidad float = 0,@Precio money = 0,@FormaVenta int = 0," & _
+                "@Iva int = 0) WITH ENCRYPTION AS SET NOCOUNT ON UPDATE tickets2 SET idarticulo = @CodArticulo, descripcion = @Descripcion," & _
+                " cantidad = @Cantidad, canservida = @Cantidad, precio = @Precio, iva = @Iva WHERE ejercicio = @ejercicio AND idcentro = @centro AND " & _
+                "serie = @serie AND numero = @numero AND nli = @Nli IF @@ROWCOUNT = 0 INSERT INTO tickets2 (ejercicio,idcentro,serie,numero,nli," & _
+                "idarticulo,descripcion,cantidad,canservida,precio,iva) VALUES (@ejercicio,@centro,@serie,@numero,@Nli,@CodArticulo,@Descripcion," & _
+                "@Cantidad,@Cantidad,@Precio,@Iva) RETURN 1",
             "CREATE PROCEDURE  gestion_LeePesoArticulo(@codigoarticulo nvarchar(50) = ''," & _
                 "@peso bit = false OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON IF EXISTS (SELECT * FROM articulo WHERE idcodigo = @codigoarticulo AND peso <> " & _
                 "0) SET @peso = 1 ELSE SET @peso = 0",

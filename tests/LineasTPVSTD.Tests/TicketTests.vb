@@ -158,6 +158,43 @@ Public Class TicketTests
     End Sub
 
     <Fact>
+    Public Sub UnTicketNuevoOlvidaLaLineaElegidaEnElAnterior()
+        Articulo("T13VL", 1D, 1, 10)
+        Articulo("T13VM", 2D, 1, 10)
+        Using Ticket As UserControl1 = Abre("T13L")
+            Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
+            Lee(Ticket, "T13VL")
+            PulsaFila(Busca(Of DataGridView)(Ticket, "LineasTicketRadGridView"), 0)
+
+            Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
+            Lee(Ticket, "T13VM")
+            Busca(Of Button)(Ticket, "BorraLineaRadButton").PerformClick()
+
+            Assert.Equal(1, Busca(Of DataGridView)(Ticket, "LineasTicketRadGridView").Rows.Count)
+            Assert.Equal(9.0, Stock("T13VL"))
+            Assert.Equal(9.0, Stock("T13VM"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnCodigoDeBarrasLeeSuArticuloYUnCuponEntraEnElTicket()
+        Articulo("T13VK", 1.5D, 2, 10)
+        Sql("DELETE FROM codbarras WHERE ean = 'T13EAN'")
+        Sql("INSERT INTO codbarras (idarticulo, ean) VALUES ('T13VK', 'T13EAN')")
+        Using Ticket As UserControl1 = Abre("T13K")
+            Assert.Equal(1, Ticket.LeeDatosEAN("T13EAN"))
+            Assert.Equal("T13VK", CStr(Campo(Ticket, "CodigoEAN")))
+            Assert.Equal("Articulo T13VK", CStr(Campo(Ticket, "DescripcionEAN")).Trim())
+            Assert.Equal(1.5, Ticket.PrecioEAN)
+            Assert.Equal(0, Ticket.LeeDatosEAN("T13SINEAN"))
+
+            Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
+            Assert.Equal(1S, Ticket.ActualizaCupon(Ejercicio, Centro, "T13K", Ticket.Numero, "CUPON", 1, "Cupon", 1, -2, 0, 1))
+            Assert.Equal(-2D, CDec(Sql("SELECT precio FROM tickets2 WHERE ejercicio = @p0 AND idcentro = @p1 AND serie = 'T13K' AND numero = @p2 AND nli = 1 AND idarticulo = 'CUPON'", Ejercicio, Centro, Ticket.Numero)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnTicketCanceladoSeBorraYDevuelveElStock()
         Articulo("T13VF", 1D, 1, 10)
         Using Ticket As UserControl1 = Abre("T13F")
@@ -300,6 +337,10 @@ Public Class TicketTests
                 Return Comando.ExecuteScalar()
             End Using
         End Using
+    End Function
+
+    Private Shared Function Campo(Ticket As UserControl1, Nombre As String) As Object
+        Return GetType(UserControl1).GetField(Nombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Ticket)
     End Function
 
     Private Shared Function Busca(Of T As Control)(Padre As Control, Nombre As String) As T
