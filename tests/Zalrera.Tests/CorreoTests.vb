@@ -1,9 +1,10 @@
 Imports Zalrera.Logica
 
 ''' <summary>
-''' The mail goes to the SMTP server on this machine (exim4 in Debian's default configuration),
-''' named in the framework's ServidorCorreo setting before anything is sent. Debian's exim4
-''' delivers the mail of the users mail and root to /var/mail/mail.
+''' The mail goes to the SMTP server on this machine (exim4 in Debian's default configuration,
+''' with TLS turned on by pruebas.sh), named in the framework's ServidorCorreo setting before
+''' anything is sent. Debian's exim4 delivers the mail of the users mail and root (and of
+''' postmaster, an alias of root) to /var/mail/mail.
 ''' </summary>
 Public Class CorreoTests
     Private Const Buzon As String = "/var/mail/mail"
@@ -40,5 +41,23 @@ Public Class CorreoTests
         Call New Correo(Servidor).EnviarEmailVariosUsuarios("zalrera@localhost", {"mail@localhost", "root@localhost"}, Asunto, "Cuerpo", {""})
 
         Assert.Equal(2, Recibidos(Asunto, 2))
+    End Sub
+
+    <Fact>
+    Public Sub EnviarLlegaConCopiaCopiaOcultaYAdjunto()
+        Dim Asunto As String = "Prueba " & Guid.NewGuid().ToString("N")
+        Dim Adjunto As String = IO.Path.Combine(IO.Path.GetTempPath(), "adjunto_" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(Adjunto, "Contenido del adjunto")
+
+        ' Enviar shows a failure in a message box: closed here, so the test fails instead of waiting.
+        Using Avisos As New CierraMensajes
+            Call New Correo(Servidor).Enviar("zalrera@localhost", "mail@localhost", "root@localhost", "postmaster@localhost", Asunto, "Cuerpo", Adjunto)
+            Assert.Empty(Avisos.Titulos)
+        End Using
+
+        ' One copy for the recipient, one for the copy and one for the blind copy.
+        Assert.Equal(3, Recibidos(Asunto, 3))
+        Assert.Contains(IO.Path.GetFileName(Adjunto), IO.File.ReadAllText(Buzon))
+        IO.File.Delete(Adjunto)
     End Sub
 End Class
