@@ -3,9 +3,10 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# -noreset: Xvfb would reset whenever its last client leaves and drop a client that connects meanwhile.
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
-  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; }
+  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -noreset -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; }
 fi
 dotnet build Gestion.sln -v q -nologo
 # The databases of company 1 on the SQL Server stand-in: Tablas action 0 creates those that are missing, action 1

@@ -144,7 +144,7 @@ Public Class PantallaPropia
         Dim Azar As New Random()
         Do
             Nombre = ":" & Azar.Next(200, 900)
-            Servidor = Process.Start(New ProcessStartInfo("Xvfb", Nombre & " -screen 0 1024x768x24") With {.UseShellExecute = False, .RedirectStandardError = True})
+            Servidor = Process.Start(New ProcessStartInfo("Xvfb", Nombre & " -noreset -screen 0 1024x768x24") With {.UseShellExecute = False, .RedirectStandardError = True})
             For i As Integer = 1 To 100
                 Threading.Thread.Sleep(100)
                 If Servidor.HasExited Then Exit For
