@@ -29,7 +29,7 @@ Module Comun
     ''' <summary>Runs Tablas.exe with these arguments in the folder Trabajo and waits until it ends by itself.</summary>
     Public Function Lanza(ByVal Trabajo As String, ByVal Pantalla As String, ByVal ParamArray Argumentos() As String) As Process
         Dim Inicio As New ProcessStartInfo("mono")
-        Inicio.Arguments = """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Tablas.exe") & """"
+        Inicio.Arguments = """" & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Comun).Assembly.Location), "Tablas.exe") & """"
         For Each Argumento As String In Argumentos
             Inicio.Arguments &= " """ & Argumento & """"
         Next

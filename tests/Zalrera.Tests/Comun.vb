@@ -35,7 +35,7 @@ Module Comun
     ''' The server goes in encrypted with the framework's key, as the main window reads it.
     ''' </summary>
     Public Sub PreparaConfiguracion()
-        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Environment.CurrentDirectory = IO.Path.GetDirectoryName(GetType(Comun).Assembly.Location)
         Dim Nombre As String = New Entorno().NombreExe()
         Dim Texto As String = "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf &
             "<configuration><appSettings>" &
