@@ -115,6 +115,8 @@ End Module
 Public Class PantallaPropia
     Implements IDisposable
     Public Nombre As String
+    ''' <summary>The window that Busca found last.</summary>
+    Public Ventana As IntPtr
     Private Servidor As Process
     Private Conexion As IntPtr
 
@@ -134,6 +136,12 @@ Public Class PantallaPropia
     End Function
     <DllImport("libX11.so.6")> Private Shared Function XFlush(ByVal Pantalla As IntPtr) As Integer
     End Function
+    <DllImport("libX11.so.6")> Private Shared Function XSetErrorHandler(ByVal Manejador As ManejaError) As IntPtr
+    End Function
+    Private Delegate Function ManejaError(ByVal Pantalla As IntPtr, ByVal Suceso As IntPtr) As Integer
+    ' The other process's windows come and go while the tree is read: the error (BadWindow) of one that is gone
+    ' is no fault, and Xlib's own handler would end the test host.
+    Private Shared ReadOnly SinErrores As ManejaError = Function(Pantalla, Suceso) 0
     <DllImport("libXtst.so.6")> Private Shared Function XTestFakeMotionEvent(ByVal Pantalla As IntPtr, ByVal Numero As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal Espera As ULong) As Integer
     End Function
     <DllImport("libXtst.so.6")> Private Shared Function XTestFakeButtonEvent(ByVal Pantalla As IntPtr, ByVal Boton As UInteger, ByVal Pulsado As Integer, ByVal Espera As ULong) As Integer
@@ -142,6 +150,7 @@ Public Class PantallaPropia
     Public Sub New()
         ' A display number that another server already has makes Xvfb end at once: then another number.
         Dim Azar As New Random()
+        XSetErrorHandler(SinErrores)
         Do
             Nombre = ":" & Azar.Next(200, 900)
             Servidor = Process.Start(New ProcessStartInfo("Xvfb", Nombre & " -noreset -screen 0 1024x768x24") With {.UseShellExecute = False, .RedirectStandardError = True})
@@ -176,6 +185,7 @@ Public Class PantallaPropia
                 Dim X, Y As Integer
                 Dim Hija As IntPtr
                 XTranslateCoordinates(Conexion, Ventana, XDefaultRootWindow(Conexion), 0, 0, X, Y, Hija)
+                Me.Ventana = Ventana
                 Return New Point(X, Y)
             End If
         End If

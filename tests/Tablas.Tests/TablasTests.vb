@@ -104,8 +104,14 @@ Public Class TablasTests
             Using Programa As Process = Lanza(Trabajo, Pantalla.Nombre)
                 Dim Aceptar As Point? = Pantalla.Busca("OK", 60)
                 Assert.True(Aceptar.HasValue, "no se ve el aviso")
-                Pantalla.Pulsa(New Point(Aceptar.Value.X + 10, Aceptar.Value.Y + 10))
-                Assert.True(Programa.WaitForExit(120000), "Tablas no termina")
+                ' The box can be found before it is mapped at its place, and that press is lost: press it again while it is there.
+                Dim Caja As IntPtr = Pantalla.Ventana
+                Dim Reloj As Stopwatch = Stopwatch.StartNew()
+                Do
+                    Pantalla.Pulsa(New Point(Aceptar.Value.X + 10, Aceptar.Value.Y + 10))
+                    Aceptar = If(Programa.WaitForExit(3000), Nothing, Pantalla.Busca("OK", 1))
+                Loop While Aceptar.HasValue AndAlso Pantalla.Ventana = Caja AndAlso Reloj.ElapsedMilliseconds < 120000
+                Assert.True(Programa.WaitForExit(CInt(Math.Max(0, 120000 - Reloj.ElapsedMilliseconds))), "Tablas no termina")
                 Assert.Equal(0, Programa.ExitCode)
             End Using
         End Using
