@@ -46,7 +46,7 @@ Public Class UserControl1
     ''' </summary>
     Private oFila As Integer = 0
 
-    <Description("Ejercicio"), DefaultValue(0), Category("ZalreRa")> _
+    <Description("Ejercicio"), Category("ZalreRa")> _
     Public Property Ejercicio() As Short
         Get
             Return intEjercicio
@@ -55,6 +55,9 @@ Public Class UserControl1
             intEjercicio = value
         End Set
     End Property
+    Private Function ShouldSerializeEjercicio() As Boolean
+        Return intEjercicio <> Year(Date.Now)
+    End Function
     <Description("Centro"), DefaultValue(0), Category("ZalreRa")> _
     Public Property Centro() As Integer
         Get
@@ -633,7 +636,7 @@ Public Class UserControl1
     End Sub
     Public Sub ResetConsumoInterno()
         Timer2.Enabled = False
-        DevolucionRadButton.BackColor = System.Windows.Forms.Control.DefaultBackColor
+        ConsumoInternoRadButton.BackColor = System.Windows.Forms.Control.DefaultBackColor
         RaiseEvent ResetFinConsumoInterno()
     End Sub
 
@@ -685,16 +688,16 @@ Public Class UserControl1
     End Sub 'TicketsDataGridView_MouseDown
 
     Private Sub VerTicketRadMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerTicketRadMenuItem.Click
-        ' Indexing Rows(oFila) assumes the grid still has that row. After a refill with fewer
-        ' rows, or on an empty grid, it throws.
-        If oFila >= 0 Then
+        ' Rows(oFila) is indexed only while the grid still has that row. After a refill with
+        ' fewer rows, or on an empty grid, nothing is raised.
+        If oFila >= 0 AndAlso oFila < TicketsDataGridView.Rows.Count Then
             RaiseEvent VerTicket(TicketsDataGridView.Rows(oFila).Cells(0).Value, TicketsDataGridView.Rows(oFila).Cells(1).Value, TicketsDataGridView.Rows(oFila).Cells(2).Value, TicketsDataGridView.Rows(oFila).Cells(3).Value)
         End If
 
     End Sub
 
     Private Sub VisualizaTicketRadMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VisualizaTicketRadMenuItem.Click
-        If oFila >= 0 Then
+        If oFila >= 0 AndAlso oFila < TicketsDataGridView.Rows.Count Then
             RaiseEvent VisualizaTicket(TicketsDataGridView.Rows(oFila).Cells(0).Value, TicketsDataGridView.Rows(oFila).Cells(1).Value, TicketsDataGridView.Rows(oFila).Cells(2).Value, TicketsDataGridView.Rows(oFila).Cells(3).Value)
         End If
     End Sub
@@ -758,20 +761,15 @@ Public Class UserControl1
                     ' The connection string is reapplied on every tab change, so a later change to
                     ' CadenaConexion takes effect the next time a tab is opened.
                     TicketsTableAdapter.Connection.ConnectionString = Trim(Me.Cadena)
-                    ' Builds midnight of FechaDia as a "day/month/year" string and parses it back
-                    ' with the current culture, so it relies on a culture that reads the day
-                    ' first. For 4 March under a month-first culture the text "4/3/2024 00:00 Am"
-                    ' would come back as 3 April.
-                    Dim oFecha As String = CStr("" + CStr(FechaDia.Day) + "/" + CStr(FechaDia.Month) + "/" + CStr(FechaDia.Year) + " 00:00 Am")
-                    ' FechaDia itself is overwritten with the truncated date, so callers reading
-                    ' it afterwards get midnight, not the time they set.
-                    FechaDia = Date.Parse(oFecha)
-                    ' Any error while loading is swallowed, and the tab simply shows whatever the
-                    ' table holds.
+                    ' FechaDia itself is overwritten with its midnight, so callers reading it
+                    ' afterwards get midnight, not the time they set.
+                    FechaDia = FechaDia.Date
+                    ' Any error while loading is shown in a message, and the tab then shows
+                    ' whatever the table holds.
                     TicketsTableAdapter.Fill(DSTickets.tickets, FechaDia, True)
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Case 2 ' Stock
@@ -780,7 +778,7 @@ Public Class UserControl1
                     StockTableAdapter.Fill(DSStockMinimo.stock)
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Case 3 ' Caducidad
@@ -788,34 +786,31 @@ Public Class UserControl1
                 ' the Try, so a failure here escapes the Selected handler.
                 CaducidadTableAdapter.Connection.ConnectionString = Trim(Me.Cadena)
                 ' The window runs from today at midnight to 60 days ahead at midnight. On 10
-                ' January of a non-leap year it ends on 11 March. It uses the same day-first
-                ' parsing as the Tickets tab.
-                Dim FechaCaducidad As String = CStr("" + CStr(Date.Now.AddDays(60).Day) + "/" + CStr(Date.Now.AddDays(60).Month) + "/" + CStr(Date.Now.AddDays(60).Year) + " 00:00 Am")
-                Dim FechaCaducidadInicial As String = CStr("" + CStr(Date.Now.Day) + "/" + CStr(Date.Now.Month) + "/" + CStr(Date.Now.Year) + " 00:00 Am")
+                ' January of a non-leap year it ends on 11 March.
                 Dim FinCaducidad As DateTimePicker = New DateTimePicker
                 ' The pickers only carry the two dates into Fill. Their Value setter rejects dates
                 ' outside their MinDate and MaxDate.
                 Dim InicioCaducidad As DateTimePicker = New DateTimePicker()
                 Try
-                    InicioCaducidad.Value() = Date.Parse(FechaCaducidadInicial)
-                    FinCaducidad.Value() = Date.Parse(FechaCaducidad)
+                    InicioCaducidad.Value() = Date.Now.Date
+                    FinCaducidad.Value() = Date.Now.AddDays(60).Date
                     CaducidadTableAdapter.Fill(DSCaducidad.caducidad, InicioCaducidad.Value, FinCaducidad.Value)
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
 
             Case 4 ' Top
 
                 TicketsTableAdapter1.Connection.ConnectionString = Trim(Me.Cadena)
-                ' This is the same day-first midnight truncation as the Tickets tab, and it also
-                ' rewrites FechaDia.
-                Dim oFecha As String = CStr("" + CStr(FechaDia.Day) + "/" + CStr(FechaDia.Month) + "/" + CStr(FechaDia.Year) + " 00:00 Am")
-                FechaDia = Date.Parse(oFecha)
+                ' This is the same midnight truncation as the Tickets tab, and it also rewrites
+                ' FechaDia.
+                FechaDia = FechaDia.Date
                 Try
                     TicketsTableAdapter1.Fill(Me.DSTopVentas.tickets, 1, True, FechaDia)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 End Try
         End Select
     End Sub
