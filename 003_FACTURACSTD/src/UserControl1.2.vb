@@ -373,13 +373,13 @@ Partial Public Class UserControl1
 
         Try
 
-            ' Fill returns the number of rows loaded. If it throws, oLineasFactura keeps its
-            ' earlier value, and the tab states below follow that value.
+            ' Fill returns the number of rows loaded. If it throws, oLineasFactura is set to 0,
+            ' and the tab states below follow that value.
             oLineasFactura = Me.Factura2cTableAdapter.Fill(Me.DSFactura2c.factura2c, Ejercicio, Centro, Serie, Numero)
 
 
         Catch ex As Exception
-
+            oLineasFactura = 0
         End Try
 
 
@@ -445,9 +445,12 @@ Partial Public Class UserControl1
             oSerie = FacturacRadGridView.Rows(e.RowIndex).Cells(3).Value
             oNumero = FacturacRadGridView.Rows(e.RowIndex).Cells(4).Value
 
-            ' CantidadOld is a Double, so a DBNull in cell 8 throws here. The article code, the
-            ' line fill and ExisteArticulo are then skipped, but Estado still becomes 3.
-            CantidadOld = FacturacRadGridView.Rows(e.RowIndex).Cells(8).Value
+            ' CantidadOld is a Double, so a missing value in cell 8 is read as 0.
+            If IsDBNull(FacturacRadGridView.Rows(e.RowIndex).Cells(8).Value) Then
+                CantidadOld = 0
+            Else
+                CantidadOld = FacturacRadGridView.Rows(e.RowIndex).Cells(8).Value
+            End If
 
             CodigoArticulo = FacturacRadGridView.Rows(e.RowIndex).Cells(5).Value
             ' A missing value in cell 17 means no serial number control.
@@ -462,25 +465,25 @@ Partial Public Class UserControl1
             Me.Factura2cTableAdapter1.Fill(Me.DSFactura2cRegistro.factura2c, oEjercicio, oCentro, oSerie, oNumero, oNli)
             ' Runs after the clicked line's article code has been placed in GTexboxArticulo.
             ExisteArticulo()
+            ' Set only when the line was loaded.
+            Estado = 3
         Catch ex As Exception
-
+            Estado = 1
 
         End Try
-
-        ' Set even when loading the line failed.
-        Estado = 3
 
 
         GTexboxArticulo.Focus()
     End Sub
 
     ''' <summary>
-    ''' Cell elements are reused as the grid scrolls. Each branch therefore sets the color back to
-    ''' black for non-zero values, or a recycled white could hide real amounts.
+    ''' Cell elements are reused as the grid scrolls. The color is therefore reset first and each
+    ''' branch sets black for non-zero values, or a recycled white could hide real amounts.
     ''' </summary>
     Private Sub FacturacRadGridView_CellFormatting(ByVal sender As Object, ByVal e As CellFormattingEventArgs) Handles FacturacRadGridView.CellFormatting
-        ' A value CDbl cannot convert throws, and the cell keeps whatever color it already had.
+        ' A value CDbl cannot convert throws, and the cell keeps the default color.
         Try
+            e.CellElement.ResetValue(Telerik.WinControls.UI.LightVisualElement.ForeColorProperty, Telerik.WinControls.ValueResetFlags.Local)
 
             If e.CellElement.ColumnInfo.Index = 8 Then
                 ' A zero amount is drawn in white so it does not show on the grid.
