@@ -41,6 +41,7 @@ Namespace Telerik.WinControls.UI
         Public Shared ReadOnly BackColorProperty As New RadProperty("BackColor")
         Public Shared ReadOnly GradientStyleProperty As New RadProperty("GradientStyle")
         Public Shared ReadOnly DrawFillProperty As New RadProperty("DrawFill")
+        Public Shared ReadOnly ForeColorProperty As New RadProperty("ForeColor")
 
         Public Property BackColor As Color = Color.Empty
         Public Property ForeColor As Color = Color.Empty
@@ -58,6 +59,8 @@ Namespace Telerik.WinControls.UI
                 GradientStyle = GradientStyles.Solid
             ElseIf [Property] Is DrawFillProperty Then
                 DrawFill = True
+            ElseIf [Property] Is ForeColorProperty Then
+                ForeColor = Color.Empty
             End If
         End Sub
     End Class
