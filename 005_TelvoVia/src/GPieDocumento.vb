@@ -762,7 +762,7 @@ Public Class GPieDocumento
         Set(ByVal valor As String)
             ' A numeric value is re-rendered through Double, so under a comma culture "21,00" is
             ' shown as "21".
-            GlabelBITipo1.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelBITipo1.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -772,7 +772,7 @@ Public Class GPieDocumento
             Return GlabelBITipo2.Text
         End Get
         Set(ByVal valor As String)
-            GlabelBITipo2.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelBITipo2.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -782,7 +782,7 @@ Public Class GPieDocumento
             Return GlabelBITipo3.Text
         End Get
         Set(ByVal valor As String)
-            GlabelBITipo3.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelBITipo3.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -792,7 +792,7 @@ Public Class GPieDocumento
             Return GlabelBITipo4.Text
         End Get
         Set(ByVal valor As String)
-            GlabelBITipo4.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelBITipo4.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -802,7 +802,7 @@ Public Class GPieDocumento
             Return GlabelIVATipo11.Text
         End Get
         Set(ByVal valor As String)
-            GlabelIVATipo11.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelIVATipo11.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -812,7 +812,7 @@ Public Class GPieDocumento
             Return GlabelIVATipo22.Text
         End Get
         Set(ByVal valor As String)
-            GlabelIVATipo22.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelIVATipo22.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -822,7 +822,7 @@ Public Class GPieDocumento
             Return GlabelIVATipo33.Text
         End Get
         Set(ByVal valor As String)
-            GlabelIVATipo33.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelIVATipo33.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
@@ -832,7 +832,7 @@ Public Class GPieDocumento
             Return GlabelIVATipo44.Text
         End Get
         Set(ByVal valor As String)
-            GlabelIVATipo44.Text = CStr(IIf(IsNumeric(valor), CDbl(valor), ""))
+            GlabelIVATipo44.Text = If(IsNumeric(valor), CStr(CDbl(valor)), "")
         End Set
     End Property
 
