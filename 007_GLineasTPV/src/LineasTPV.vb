@@ -187,7 +187,7 @@ Public Class LineasTPV
         End Set
     End Property
 
-    <Category("ZalreRa"), DefaultValue(0), Description("Ejercicio")> _
+    <Category("ZalreRa"), Description("Ejercicio")> _
     Public Property Ejercicio() As Int16
         Get
             Return intEjercicio
@@ -196,6 +196,10 @@ Public Class LineasTPV
             intEjercicio = value
         End Set
     End Property
+
+    Private Function ShouldSerializeEjercicio() As Boolean
+        Return intEjercicio <> Date.Now.Year
+    End Function
 
     <Category("ZalreRa"), DefaultValue(0), Description("Centro")> _
     Public Property Centro() As Integer
