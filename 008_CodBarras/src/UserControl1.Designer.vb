@@ -276,7 +276,7 @@ Partial Class UserControl1
         '
         Me.GBotonOk.AutoSize = True
         Me.GBotonOk.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.GBotonOk.DisplayStyle = Telerik.WinControls.DisplayStyle.Text
+        Me.GBotonOk.DisplayStyle = Telerik.WinControls.DisplayStyle.Image
         Me.GBotonOk.Image = CType(resources.GetObject("GBotonOk.Image"), System.Drawing.Image)
         Me.GBotonOk.ImageAlignment = System.Drawing.ContentAlignment.MiddleCenter
         Me.GBotonOk.Location = New System.Drawing.Point(456, 10)
