@@ -5,7 +5,7 @@ Imports Telerik.WinControls.UI
 Imports Zalrera
 
 Public Class UserControl1
-    Private oNli As Int16
+    Private oNli As Int32
     Private oLineas As Int16
     Private oFila As Int16
     Private intEstado As Int16 = 1
@@ -25,10 +25,12 @@ Public Class UserControl1
     Public Sub Inicia()
 
         Try
-            ' Fill returns the row count. If it throws, oLineas keeps its previous value, and so
-            ' does the Borrar button's visibility.
+            ' Fill returns the row count. If it throws, oLineas is reset to 0 and the error is
+            ' shown.
             oLineas = CodbarrasTableAdapter.Fill(DSCodBarras.codbarras, Articulo)
         Catch ex As Exception
+            oLineas = 0
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -132,6 +134,7 @@ Public Class UserControl1
                     Exit Sub
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
@@ -157,11 +160,11 @@ Public Class UserControl1
                     MessageBox.Show("ya existe este código " & CStr(CodbarrasArticuloDataGridView.Rows(0).Cells(4).Value), "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     If (MessageBox.Show("Desea borrarlo de la referencia " & CStr(CodbarrasArticuloDataGridView.Rows(0).Cells(4).Value), "Se le informa", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = Windows.Forms.DialogResult.Yes) Then
                         Using sql As New SqlConnection(My.Settings.ConexionGestion)
-                            ' This removes every code of the holding article, not only the one
-                            ' typed in.
-                            Dim strComando As String = "delete from codbarras where idarticulo = @codigo"
+                            ' This removes only the code typed in from the holding article.
+                            Dim strComando As String = "delete from codbarras where idarticulo = @codigo and ean = @ean"
                             Dim cmd As New SqlCommand(strComando, sql)
                             cmd.Parameters.Add("@codigo", SqlDbType.NVarChar).Value = CStr(CodbarrasArticuloDataGridView.Rows(0).Cells(4).Value)
+                            cmd.Parameters.Add("@ean", SqlDbType.NVarChar).Value = txtean.Text.Trim
                             If sql.State <> ConnectionState.Open Then
                                 sql.Open()
                             End If
@@ -178,6 +181,7 @@ Public Class UserControl1
             NuevaLinea(0, "", FechaDateTimePicker.Value, Articulo, txtean.Text.Trim)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -210,71 +214,75 @@ Public Class UserControl1
         txtean.Focus()
     End Sub
     Public Function BorraLinea(ByVal Registro As Int32) As Int32
-        Dim sql As New SqlConnection(My.Settings.ConexionGestion)
-        Try
-            If sql.State <> ConnectionState.Open Then
-                sql.Open()
+        Using sql As New SqlConnection(My.Settings.ConexionGestion)
+            Try
+                If sql.State <> ConnectionState.Open Then
+                    sql.Open()
+                End If
+            Catch ex As SqlException
+                Throw
+            End Try
+            Dim cmdGestion As New SqlCommand
+            cmdGestion.Connection = sql
+            cmdGestion.CommandText = "dbo.gestion_BorraCodBarras"
+            cmdGestion.CommandType = CommandType.StoredProcedure
+            Dim prmnli As New SqlParameter("@Registro", SqlDbType.Int)
+
+
+            prmnli.Value = Registro
+            cmdGestion.Parameters.Add(prmnli)
+            cmdGestion.Parameters.Add("@RETURN_VALUE", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
+
+            cmdGestion.ExecuteNonQuery()
+            Dim valorret As Int32 = 0
+            If Not IsDBNull(cmdGestion.Parameters("@RETURN_VALUE").Value) Then
+                valorret = CInt(cmdGestion.Parameters("@RETURN_VALUE").Value)
             End If
-        Catch ex As SqlException
-        End Try
-        Dim cmdGestion As New SqlCommand
-        cmdGestion.Connection = sql
-        cmdGestion.CommandText = "dbo.gestion_BorraCodBarras"
-        cmdGestion.CommandType = CommandType.StoredProcedure
-        Dim prmnli As New SqlParameter("@Registro", SqlDbType.Int)
-
-
-        prmnli.Value = Registro
-        cmdGestion.Parameters.Add(prmnli)
-        cmdGestion.Parameters.Add("@RETURN_VALUE", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
-
-        cmdGestion.ExecuteNonQuery()
-        Dim valorret As Int32 = 0
-        If Not IsDBNull(cmdGestion.Parameters("@RETURN_VALUE").Value) Then
-            valorret = CInt(cmdGestion.Parameters("@RETURN_VALUE").Value)
-        End If
-        sql.Close()
-        Return valorret
+            sql.Close()
+            Return valorret
+        End Using
     End Function
     Public Function NuevaLinea(ByVal nli As Int32, ByVal descripcion As String, ByVal fecha As Date, ByVal Articulo As String, ByVal ean As String) As Int32
 
 
-        Dim sql As New SqlConnection(My.Settings.ConexionGestion)
-        Try
-            If sql.State <> ConnectionState.Open Then
-                sql.Open()
-            End If
-        Catch ex As SqlException
-        End Try
-        Dim cmdGestion As New SqlCommand
-        cmdGestion.Connection = sql
-        cmdGestion.CommandText = "dbo.gestion_NuevoCodBarras"
-        cmdGestion.CommandType = CommandType.StoredProcedure
-        Dim prmnli As New SqlParameter("@nli", SqlDbType.Int)
-        Dim prmdescripcion As New SqlParameter("@descripcion", SqlDbType.NVarChar)
-        Dim prmfecha As New SqlParameter("@fecha", SqlDbType.DateTime)
-        Dim prmidarticulo As New SqlParameter("@idarticulo", SqlDbType.NVarChar)
-        Dim prmean As New SqlParameter("@ean", SqlDbType.NVarChar)
+        Using sql As New SqlConnection(My.Settings.ConexionGestion)
+            Try
+                If sql.State <> ConnectionState.Open Then
+                    sql.Open()
+                End If
+            Catch ex As SqlException
+                Throw
+            End Try
+            Dim cmdGestion As New SqlCommand
+            cmdGestion.Connection = sql
+            cmdGestion.CommandText = "dbo.gestion_NuevoCodBarras"
+            cmdGestion.CommandType = CommandType.StoredProcedure
+            Dim prmnli As New SqlParameter("@nli", SqlDbType.Int)
+            Dim prmdescripcion As New SqlParameter("@descripcion", SqlDbType.NVarChar)
+            Dim prmfecha As New SqlParameter("@fecha", SqlDbType.DateTime)
+            Dim prmidarticulo As New SqlParameter("@idarticulo", SqlDbType.NVarChar)
+            Dim prmean As New SqlParameter("@ean", SqlDbType.NVarChar)
 
-        prmnli.Value = nli
-        cmdGestion.Parameters.Add(prmnli)
+            prmnli.Value = nli
+            cmdGestion.Parameters.Add(prmnli)
 
-        prmdescripcion.Value = descripcion
-        cmdGestion.Parameters.Add(prmdescripcion)
+            prmdescripcion.Value = descripcion
+            cmdGestion.Parameters.Add(prmdescripcion)
 
-        prmfecha.Value = fecha
-        cmdGestion.Parameters.Add(prmfecha)
+            prmfecha.Value = fecha
+            cmdGestion.Parameters.Add(prmfecha)
 
-        prmidarticulo.Value = Articulo
-        cmdGestion.Parameters.Add(prmidarticulo)
+            prmidarticulo.Value = Articulo
+            cmdGestion.Parameters.Add(prmidarticulo)
 
-        prmean.Value = ean
-        cmdGestion.Parameters.Add(prmean)
-        cmdGestion.ExecuteNonQuery()
-        Dim valorret As Int32 = 0
+            prmean.Value = ean
+            cmdGestion.Parameters.Add(prmean)
+            cmdGestion.ExecuteNonQuery()
+            Dim valorret As Int32 = 0
 
 
-        sql.Close()
-        Return valorret
+            sql.Close()
+            Return valorret
+        End Using
     End Function
 End Class

@@ -54,7 +54,7 @@ Public Class CodBarrasTests
     End Sub
 
     <Fact>
-    Public Sub UnCodigoDeOtroArticuloPasaAEsteYEseLosPierdeTodos()
+    Public Sub UnCodigoDeOtroArticuloPasaAEsteYEseGuardaLosDemas()
         Codigos("CB8D")
         Codigos("CB8D-OTRO", "8400000080041", "8400000080042")
 
@@ -66,7 +66,7 @@ Public Class CodBarrasTests
             End Using
 
             Assert.Equal("CB8D", CStr(Sql("SELECT idarticulo FROM codbarras WHERE ean = '8400000080041'")))
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM codbarras WHERE idarticulo = 'CB8D-OTRO'")))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM codbarras WHERE idarticulo = 'CB8D-OTRO'")))
             Assert.Equal(1, Busca(Of RadGridView)(Control, "CodEANRadGridView").Rows.Count())
         End Using
     End Sub
