@@ -505,7 +505,7 @@ Public Property ToolTipTex() As String
     ''' <summary>
     ''' Reads the commercial address for the current Tipo into the commercial labels. CadenaConexion
     ''' must already be set, because the Codigo setter calls this straight away. An exception from
-    ''' ExecuteNonQuery propagates to whoever set Codigo.
+    ''' opening the connection or from ExecuteNonQuery propagates to whoever set Codigo.
     ''' </summary>
     Private Sub Busca(ByVal Codigo As Integer)
         ' Labels are blanked first so values from the previous code do not survive.
@@ -529,143 +529,148 @@ Public Property ToolTipTex() As String
         Try
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
-        With Cmd
-            .Connection = Cn
-            Select Case Tipo
-                Case TipoCP.Cliente
+        Try
+            With Cmd
+                .Connection = Cn
+                Select Case Tipo
+                    Case TipoCP.Cliente
 
-                    .CommandText = "dbo.gestion_LeeDatosDireccionCliente"
-                    .CommandType = CommandType.StoredProcedure
+                        .CommandText = "dbo.gestion_LeeDatosDireccionCliente"
+                        .CommandType = CommandType.StoredProcedure
 
-                    ' The Integer code is sent as Decimal, which matches the @Codigo type declared
-                    ' for every procedure here.
-                    Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
-                    ParaCodigo.Value = Me.Codigo
-                    .Parameters.Add(ParaCodigo)
+                        ' The Integer code is sent as Decimal, which matches the @Codigo type declared
+                        ' for every procedure here.
+                        Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
+                        ParaCodigo.Value = Me.Codigo
+                        .Parameters.Add(ParaCodigo)
 
-                    Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
-                    ' With no explicit Size, a Char parameter takes its size from the value, so
-                    ' Space(250) reserves 250 characters. An InputOutput value returned by the
-                    ' procedure is cut to that length. For example, @CP gets 5 characters and
-                    ' @Telefono gets 15.
-                    paraDireccion.Value = Space(250)
-                    paraDireccion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraDireccion)
+                        Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
+                        ' With no explicit Size, a Char parameter takes its size from the value, so
+                        ' Space(250) reserves 250 characters. An InputOutput value returned by the
+                        ' procedure is cut to that length. For example, @CP gets 5 characters and
+                        ' @Telefono gets 15.
+                        paraDireccion.Value = Space(250)
+                        paraDireccion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraDireccion)
 
-                    Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
-                    paraCP.Value = Space(5)
-                    paraCP.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCP)
+                        Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
+                        paraCP.Value = Space(5)
+                        paraCP.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCP)
 
-                    Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
-                    paraPoblacion.Value = Space(250)
-                    paraPoblacion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraPoblacion)
+                        Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
+                        paraPoblacion.Value = Space(250)
+                        paraPoblacion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraPoblacion)
 
-                    Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
-                    paraProvincia.Value = Space(25)
-                    paraProvincia.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraProvincia)
+                        Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
+                        paraProvincia.Value = Space(25)
+                        paraProvincia.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraProvincia)
 
-                    Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
-                    paraTelefono.Value = Space(15)
-                    paraTelefono.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraTelefono)
+                        Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
+                        paraTelefono.Value = Space(15)
+                        paraTelefono.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraTelefono)
 
-                    Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
-                    paraFax.Value = Space(15)
-                    paraFax.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraFax)
+                        Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
+                        paraFax.Value = Space(15)
+                        paraFax.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraFax)
 
-                    Dim paraCIF As New SqlParameter("@CIF", SqlDbType.Char)
-                    paraCIF.Value = Space(15)
-                    paraCIF.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCIF)
+                        Dim paraCIF As New SqlParameter("@CIF", SqlDbType.Char)
+                        paraCIF.Value = Space(15)
+                        paraCIF.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCIF)
 
-                    Dim paraMensaje As New SqlParameter("@Mensaje", SqlDbType.[Char])
-                    paraMensaje.Value = Space(250)
-                    paraMensaje.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraMensaje)
+                        Dim paraMensaje As New SqlParameter("@Mensaje", SqlDbType.[Char])
+                        paraMensaje.Value = Space(250)
+                        paraMensaje.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraMensaje)
 
-                    Cmd.ExecuteNonQuery()
+                        Cmd.ExecuteNonQuery()
 
-                    ' The output values are fixed-length Char, so the labels receive them padded
-                    ' with trailing spaces. Converting a DBNull output to String throws, so every
-                    ' output must come back non-null.
-                    DireccionComercial = .Parameters("@Direccion").Value
-                    CPComercial = .Parameters("@CP").Value
-                    PoblacionComercial = .Parameters("@Poblacion").Value
-                    ProvinciaComercial = .Parameters("@Provincia").Value
-                    TelefonoComercial = .Parameters("@Telefono").Value
-                    FaxComercial = .Parameters("@Fax").Value
-                    NIF = .Parameters("@CIF").Value
-                    Mensaje = .Parameters("@Mensaje").Value
-                ' Same parameter layout as the client branch; only the procedure name differs.
-                Case TipoCP.Proveedor
-                    .CommandText = "dbo.gestion_LeeDatosDireccionProveedor"
-                    .CommandType = CommandType.StoredProcedure
+                        ' The output values are fixed-length Char, so the labels receive them padded
+                        ' with trailing spaces. Converting a DBNull output to String throws, so every
+                        ' output must come back non-null.
+                        DireccionComercial = .Parameters("@Direccion").Value
+                        CPComercial = .Parameters("@CP").Value
+                        PoblacionComercial = .Parameters("@Poblacion").Value
+                        ProvinciaComercial = .Parameters("@Provincia").Value
+                        TelefonoComercial = .Parameters("@Telefono").Value
+                        FaxComercial = .Parameters("@Fax").Value
+                        NIF = .Parameters("@CIF").Value
+                        Mensaje = .Parameters("@Mensaje").Value
+                    ' Same parameter layout as the client branch; only the procedure name differs.
+                    Case TipoCP.Proveedor
+                        .CommandText = "dbo.gestion_LeeDatosDireccionProveedor"
+                        .CommandType = CommandType.StoredProcedure
 
-                    Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
-                    ParaCodigo.Value = Me.Codigo
-                    .Parameters.Add(ParaCodigo)
+                        Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
+                        ParaCodigo.Value = Me.Codigo
+                        .Parameters.Add(ParaCodigo)
 
-                    Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
-                    paraDireccion.Value = Space(250)
-                    paraDireccion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraDireccion)
+                        Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
+                        paraDireccion.Value = Space(250)
+                        paraDireccion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraDireccion)
 
-                    Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
-                    paraCP.Value = Space(5)
-                    paraCP.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCP)
+                        Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
+                        paraCP.Value = Space(5)
+                        paraCP.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCP)
 
-                    Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
-                    paraPoblacion.Value = Space(250)
-                    paraPoblacion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraPoblacion)
+                        Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
+                        paraPoblacion.Value = Space(250)
+                        paraPoblacion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraPoblacion)
 
-                    Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
-                    paraProvincia.Value = Space(25)
-                    paraProvincia.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraProvincia)
+                        Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
+                        paraProvincia.Value = Space(25)
+                        paraProvincia.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraProvincia)
 
-                    Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
-                    paraTelefono.Value = Space(15)
-                    paraTelefono.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraTelefono)
+                        Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
+                        paraTelefono.Value = Space(15)
+                        paraTelefono.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraTelefono)
 
-                    Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
-                    paraFax.Value = Space(15)
-                    paraFax.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraFax)
+                        Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
+                        paraFax.Value = Space(15)
+                        paraFax.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraFax)
 
-                    Dim paraCIF As New SqlParameter("@CIF", SqlDbType.Char)
-                    paraCIF.Value = Space(15)
-                    paraCIF.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCIF)
+                        Dim paraCIF As New SqlParameter("@CIF", SqlDbType.Char)
+                        paraCIF.Value = Space(15)
+                        paraCIF.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCIF)
 
-                    Dim paraMensaje As New SqlParameter("@Mensaje", SqlDbType.[Char])
-                    paraMensaje.Value = Space(250)
-                    paraMensaje.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraMensaje)
+                        Dim paraMensaje As New SqlParameter("@Mensaje", SqlDbType.[Char])
+                        paraMensaje.Value = Space(250)
+                        paraMensaje.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraMensaje)
 
-                    Cmd.ExecuteNonQuery()
+                        Cmd.ExecuteNonQuery()
 
-                    DireccionComercial = .Parameters("@Direccion").Value
-                    CPComercial = .Parameters("@CP").Value
-                    PoblacionComercial = .Parameters("@Poblacion").Value
-                    ProvinciaComercial = .Parameters("@Provincia").Value
-                    TelefonoComercial = .Parameters("@Telefono").Value
-                    FaxComercial = .Parameters("@Fax").Value
-                    NIF = .Parameters("@CIF").Value
-                    Mensaje = .Parameters("@Mensaje").Value
-            End Select
-        End With
+                        DireccionComercial = .Parameters("@Direccion").Value
+                        CPComercial = .Parameters("@CP").Value
+                        PoblacionComercial = .Parameters("@Poblacion").Value
+                        ProvinciaComercial = .Parameters("@Provincia").Value
+                        TelefonoComercial = .Parameters("@Telefono").Value
+                        FaxComercial = .Parameters("@Fax").Value
+                        NIF = .Parameters("@CIF").Value
+                        Mensaje = .Parameters("@Mensaje").Value
+                End Select
+            End With
 
-        Cn.Close()
+        Finally
+            Cmd.Dispose()
+            Cn.Close()
+        End Try
     End Sub
     Private Sub BuscaDireccionEnvio(ByVal Codigo As Integer)
         GlabelCPostalEnvio.Text = ""
@@ -679,77 +684,82 @@ Public Property ToolTipTex() As String
         Try
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
-            ' Unlike Busca and the fiscal tab, a failure to open the connection is shown to the
-            ' user here.
+            ' Unlike Busca, a failure to open the connection is shown to the
+            ' user here, and then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
-        With Cmd
-            .Connection = Cn
-            Select Case Tipo
-                Case TipoCP.Cliente
-                    .CommandText = "dbo.gestion_LeeDatosDireccionEnvioCliente"
-                    .CommandType = CommandType.StoredProcedure
+        Try
+            With Cmd
+                .Connection = Cn
+                Select Case Tipo
+                    Case TipoCP.Cliente
+                        .CommandText = "dbo.gestion_LeeDatosDireccionEnvioCliente"
+                        .CommandType = CommandType.StoredProcedure
 
-                    Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
-                    ParaCodigo.Value = Me.Codigo
-                    .Parameters.Add(ParaCodigo)
+                        Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
+                        ParaCodigo.Value = Me.Codigo
+                        .Parameters.Add(ParaCodigo)
 
-                    ' @nli carries DireccionEnvio, the shipping address number, while the argument
-                    ' Codigo goes unused.
-                    Dim ParaDEnvio As New SqlParameter("@nli", SqlDbType.Decimal)
-                    ParaDEnvio.Value = Me.DireccionEnvio
-                    .Parameters.Add(ParaDEnvio)
+                        ' @nli carries DireccionEnvio, the shipping address number, while the argument
+                        ' Codigo goes unused.
+                        Dim ParaDEnvio As New SqlParameter("@nli", SqlDbType.Decimal)
+                        ParaDEnvio.Value = Me.DireccionEnvio
+                        .Parameters.Add(ParaDEnvio)
 
-                    Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
-                    paraDireccion.Value = Space(250)
-                    paraDireccion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraDireccion)
+                        Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
+                        paraDireccion.Value = Space(250)
+                        paraDireccion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraDireccion)
 
-                    Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
-                    paraCP.Value = Space(5)
-                    paraCP.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCP)
+                        Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
+                        paraCP.Value = Space(5)
+                        paraCP.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCP)
 
-                    Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
-                    paraPoblacion.Value = Space(250)
-                    paraPoblacion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraPoblacion)
+                        Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
+                        paraPoblacion.Value = Space(250)
+                        paraPoblacion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraPoblacion)
 
-                    Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
-                    paraProvincia.Value = Space(25)
-                    paraProvincia.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraProvincia)
+                        Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
+                        paraProvincia.Value = Space(25)
+                        paraProvincia.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraProvincia)
 
-                    Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
-                    paraTelefono.Value = Space(15)
-                    paraTelefono.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraTelefono)
+                        Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
+                        paraTelefono.Value = Space(15)
+                        paraTelefono.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraTelefono)
 
-                    Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
-                    paraFax.Value = Space(15)
-                    paraFax.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraFax)
+                        Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
+                        paraFax.Value = Space(15)
+                        paraFax.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraFax)
 
-                    ' @Direccion is requested but never copied to a label; only CP, town,
-                    ' province, phone and fax are shown.
-                    Cmd.ExecuteNonQuery()
+                        ' @Direccion is requested but never copied to a label; only CP, town,
+                        ' province, phone and fax are shown.
+                        Cmd.ExecuteNonQuery()
 
 
-                    GlabelCPostalEnvio.Text = .Parameters("@CP").Value
-                    GlabelPoblacionEnvio.Text = .Parameters("@Poblacion").Value
-                    GlabelProvinciaEnvio.Text = .Parameters("@Provincia").Value
-                    GlabelTelefonoEnvio.Text = .Parameters("@Telefono").Value
-                    GlabelfaxEnvio.Text = .Parameters("@Fax").Value
-                ' For Proveedor no command runs, so the shipping labels stay empty after the
-                ' clearing above.
-                Case TipoCP.Proveedor
-            End Select
+                        GlabelCPostalEnvio.Text = .Parameters("@CP").Value
+                        GlabelPoblacionEnvio.Text = .Parameters("@Poblacion").Value
+                        GlabelProvinciaEnvio.Text = .Parameters("@Provincia").Value
+                        GlabelTelefonoEnvio.Text = .Parameters("@Telefono").Value
+                        GlabelfaxEnvio.Text = .Parameters("@Fax").Value
+                    ' For Proveedor no command runs, so the shipping labels stay empty after the
+                    ' clearing above.
+                    Case TipoCP.Proveedor
+                End Select
 
-        End With
+            End With
 
-        Cn.Close()
+        Finally
+            Cmd.Dispose()
+            Cn.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -791,84 +801,92 @@ Public Property ToolTipTex() As String
             Case 0
 
 
-            ' The fiscal query runs again every time this page is selected. It does not check
-            ' Tipo, and the fiscal labels are not blanked beforehand.
+            ' The fiscal query runs again every time the fiscal page is selected; with Tipo
+            ' Proveedor that page is gone and index 1 is another page, so nothing runs. The fiscal
+            ' labels are not blanked beforehand.
             Case 1
+                If TabControlGeneral.SelectedTab IsNot TabPageFiscal Then Exit Select
                 Dim Cn As New SqlConnection
 
                 Cn = New SqlConnection(CadenaConexion)
                 Try
                     If Cn.State <> ConnectionState.Open Then Cn.Open()
                 Catch ex As SqlException
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
 
                 Dim Cmd As New SqlCommand
-                With Cmd
-                    .Connection = Cn
-                    .CommandText = "dbo.gestion_LeeDatosDireccionFiscalCliente"
-                    .CommandType = CommandType.StoredProcedure
+                Try
+                    With Cmd
+                        .Connection = Cn
+                        .CommandText = "dbo.gestion_LeeDatosDireccionFiscalCliente"
+                        .CommandType = CommandType.StoredProcedure
 
-                    Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
-                    ParaCodigo.Value = Me.Codigo
-                    .Parameters.Add(ParaCodigo)
+                        Dim ParaCodigo As New SqlParameter("@Codigo", SqlDbType.Decimal)
+                        ParaCodigo.Value = Me.Codigo
+                        .Parameters.Add(ParaCodigo)
 
-                    Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
-                    paraDireccion.Value = Space(250)
-                    paraDireccion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraDireccion)
+                        Dim paraDireccion As New SqlParameter("@Direccion", SqlDbType.Char)
+                        paraDireccion.Value = Space(250)
+                        paraDireccion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraDireccion)
 
-                    Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
-                    paraCP.Value = Space(5)
-                    paraCP.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCP)
+                        Dim paraCP As New SqlParameter("@CP", SqlDbType.Char)
+                        paraCP.Value = Space(5)
+                        paraCP.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCP)
 
-                    Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
-                    paraPoblacion.Value = Space(250)
-                    paraPoblacion.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraPoblacion)
+                        Dim paraPoblacion As New SqlParameter("@Poblacion", SqlDbType.Char)
+                        paraPoblacion.Value = Space(250)
+                        paraPoblacion.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraPoblacion)
 
-                    Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
-                    paraProvincia.Value = Space(25)
-                    paraProvincia.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraProvincia)
+                        Dim paraProvincia As New SqlParameter("@Provincia", SqlDbType.Char)
+                        paraProvincia.Value = Space(25)
+                        paraProvincia.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraProvincia)
 
-                    Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
-                    paraTelefono.Value = Space(15)
-                    paraTelefono.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraTelefono)
+                        Dim paraTelefono As New SqlParameter("@Telefono", SqlDbType.Char)
+                        paraTelefono.Value = Space(15)
+                        paraTelefono.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraTelefono)
 
-                    Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
-                    paraFax.Value = Space(15)
-                    paraFax.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraFax)
+                        Dim paraFax As New SqlParameter("@Fax", SqlDbType.Char)
+                        paraFax.Value = Space(15)
+                        paraFax.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraFax)
 
-                    Dim paraCIF As New SqlParameter("@CIF", SqlDbType.Char)
-                    paraCIF.Value = Space(15)
-                    paraCIF.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraCIF)
+                        Dim paraCIF As New SqlParameter("@CIF", SqlDbType.Char)
+                        paraCIF.Value = Space(15)
+                        paraCIF.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraCIF)
 
-                    Dim paraMensaje As New SqlParameter("@Mensaje", SqlDbType.[Char])
-                    paraMensaje.Value = Space(250)
-                    paraMensaje.Direction = ParameterDirection.InputOutput
-                    .Parameters.Add(paraMensaje)
+                        Dim paraMensaje As New SqlParameter("@Mensaje", SqlDbType.[Char])
+                        paraMensaje.Value = Space(250)
+                        paraMensaje.Direction = ParameterDirection.InputOutput
+                        .Parameters.Add(paraMensaje)
 
-                    Cmd.ExecuteNonQuery()
+                        Cmd.ExecuteNonQuery()
 
-                    DireccionFiscal = .Parameters("@Direccion").Value
-                    CPFiscal = .Parameters("@CP").Value
-                    PoblacionFiscal = .Parameters("@Poblacion").Value
-                    ProvinciaFiscal = .Parameters("@Provincia").Value
-                    TelefonoFiscal = .Parameters("@Telefono").Value
-                    FaxFiscal = .Parameters("@Fax").Value
-                    ' NIF and Mensaje write to the labels on the commercial page. After the fiscal
-                    ' page has been viewed, the commercial page shows the fiscal @CIF and @Mensaje
-                    ' values.
-                    NIF = .Parameters("@CIF").Value
-                    Mensaje = .Parameters("@Mensaje").Value
+                        DireccionFiscal = .Parameters("@Direccion").Value
+                        CPFiscal = .Parameters("@CP").Value
+                        PoblacionFiscal = .Parameters("@Poblacion").Value
+                        ProvinciaFiscal = .Parameters("@Provincia").Value
+                        TelefonoFiscal = .Parameters("@Telefono").Value
+                        FaxFiscal = .Parameters("@Fax").Value
+                        ' NIF and Mensaje write to the labels on the commercial page. After the fiscal
+                        ' page has been viewed, the commercial page shows the fiscal @CIF and @Mensaje
+                        ' values.
+                        NIF = .Parameters("@CIF").Value
+                        Mensaje = .Parameters("@Mensaje").Value
 
-                End With
+                    End With
 
-                Cn.Close()
+                Finally
+                    Cmd.Dispose()
+                    Cn.Close()
+                End Try
         End Select
     End Sub
 
