@@ -25,6 +25,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -68,20 +69,23 @@ Namespace Datos
 
             ' Running the command fills the ReturnValue parameter. The affected-row count it
             ' returns is not used.
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            ' SQL Server also returns 0 from a procedure that ends without RETURN, so callers see
-            ' 0 in both cases.
-            BorraLineaPresupuestoVentas = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                ' The Int status is narrowed to Short, which only holds codes from -32768 to
-                ' 32767. A status of 40000 throws OverflowException instead of being returned.
-                BorraLineaPresupuestoVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            ' The status has already been read into the result. Closing returns the connection to
-            ' the pool when the connection string leaves pooling on.
-            Con.Close()
+                ' SQL Server also returns 0 from a procedure that ends without RETURN, so callers see
+                ' 0 in both cases.
+                BorraLineaPresupuestoVentas = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    ' The Int status is narrowed to Short, which only holds codes from -32768 to
+                    ' 32767. A status of 40000 throws OverflowException instead of being returned.
+                    BorraLineaPresupuestoVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                ' The status has already been read into the result. Closing returns the connection to
+                ' the pool when the connection string leaves pooling on.
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -98,6 +102,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -129,14 +134,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaPedidoVentas = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaPedidoVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaPedidoVentas = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaPedidoVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -152,6 +160,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -183,14 +192,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaAlbaranVentas = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaAlbaranVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaAlbaranVentas = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaAlbaranVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -206,6 +218,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -237,14 +250,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaAlbaranCompras = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaAlbaranCompras = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaAlbaranCompras = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaAlbaranCompras = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -260,6 +276,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -291,14 +308,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaFacturaVentas = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaFacturaVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaFacturaVentas = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaFacturaVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -315,6 +335,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -347,14 +368,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaFacturarVentas = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaFacturarVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaFacturarVentas = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaFacturarVentas = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -370,6 +394,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -401,14 +426,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaOrdenFabricacion = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaOrdenFabricacion = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaOrdenFabricacion = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaOrdenFabricacion = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -424,6 +452,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -455,14 +484,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaOrdenTrabajo = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaOrdenTrabajo = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaOrdenTrabajo = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaOrdenTrabajo = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -478,6 +510,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -509,14 +542,17 @@ Namespace Datos
             p6.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p6)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaPedidoCompras = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaPedidoCompras = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaPedidoCompras = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaPedidoCompras = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
 #End Region
@@ -536,6 +572,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -557,14 +594,17 @@ Namespace Datos
             p3.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p3)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaDireccionEnvioCliente = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaDireccionEnvioCliente = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaDireccionEnvioCliente = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaDireccionEnvioCliente = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -580,6 +620,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -601,14 +642,17 @@ Namespace Datos
             p3.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p3)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaGestionAgente = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaGestionAgente = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaGestionAgente = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaGestionAgente = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -624,6 +668,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -645,14 +690,17 @@ Namespace Datos
             p3.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p3)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaKit = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaKit = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaKit = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaKit = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
         Public Function BorraLineaKitModelo(ByVal CadenaConexion As String, ByVal Modelo As Integer, ByVal Nli As Integer) As Integer
@@ -664,6 +712,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmd As New SqlCommand
@@ -685,14 +734,17 @@ Namespace Datos
             p3.Direction = ParameterDirection.ReturnValue
             cmd.Parameters.Add(p3)
 
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
 
-            BorraLineaKitModelo = 0
-            If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
-                BorraLineaKitModelo = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-            End If
-
-            Con.Close()
+                BorraLineaKitModelo = 0
+                If Not (IsDBNull(cmd.Parameters("@RETURN_VALUE").Value)) Then
+                    BorraLineaKitModelo = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+                End If
+            Finally
+                cmd.Dispose()
+                Con.Close()
+            End Try
         End Function
 
 #End Region
