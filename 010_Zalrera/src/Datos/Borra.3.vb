@@ -21,6 +21,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -45,7 +46,11 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         ' This default means callers get 0 when the return parameter holds DBNull.
         BorraLineaCargo = 0
@@ -54,7 +59,6 @@ Partial Public Class Borra
             ' -32768 to 32767 therefore raise an OverflowException instead of being returned.
             BorraLineaCargo = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -66,6 +70,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -101,14 +106,17 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaEntradaAlmacen = 0
 
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineaEntradaAlmacen = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -121,6 +129,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -146,7 +155,11 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaApunte = 0
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
@@ -154,7 +167,6 @@ Partial Public Class Borra
             ' passes without the Short range limit.
             BorraLineaApunte = CInt(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -167,6 +179,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -198,13 +211,16 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaDepositoCliente = 0
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineaDepositoCliente = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -216,6 +232,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -235,13 +252,16 @@ Partial Public Class Borra
         RETURNp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURNp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaEscandalloModelo = 0
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineaEscandalloModelo = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
 #End Region
@@ -256,6 +276,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -279,14 +300,16 @@ Partial Public Class Borra
         RETURNp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURNp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraCuenta = 0
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraCuenta = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-
-        cn.Close()
     End Function
 
     Function BorraLineaEnvio(ByVal CadenaConexion As String, ByVal ejercicio As Integer, ByVal centro As Integer, ByVal serie As String, ByVal numero As Integer, ByVal nli As Integer) As Integer
@@ -295,6 +318,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -325,13 +349,16 @@ Partial Public Class Borra
         RETURNp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURNp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaEnvio = 0
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineaEnvio = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
 #Region "LINEAS DE TICKET"
@@ -346,6 +373,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -376,13 +404,16 @@ Partial Public Class Borra
         RETURNp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURNp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaTicket = 0
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineaTicket = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
 #End Region
@@ -396,6 +427,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -422,12 +454,15 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         ' Here the return value is converted directly, without the DBNull check and 0 default used
         ' by the line deletes. TicketC and BorraApunteDocumento read it the same way.
         SATC = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -440,6 +475,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -470,14 +506,17 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineaSAT = 0
 
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineaSAT = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
     ''' <summary>
     ''' Calls dbo.gestion_BorraTicketC with the document key and no line number.
@@ -488,6 +527,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -514,10 +554,13 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         TicketC = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -530,6 +573,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -556,14 +600,17 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraLineasTicket = 0
 
         If Not IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) Then
             BorraLineasTicket = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         End If
-        cn.Close()
     End Function
 
     ''' <summary>
@@ -576,6 +623,7 @@ Partial Public Class Borra
             If Not cn.State = ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -612,11 +660,13 @@ Partial Public Class Borra
         returnp.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(returnp)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         BorraApunteDocumento = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
     End Function
 
 End Class
