@@ -29,6 +29,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -71,13 +72,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        ' CShort narrows the 32-bit return code to 16 bits before it widens back to Integer. Codes
-        ' outside -32768..32767 raise OverflowException, so 40000 would throw while -1 or 300 pass
-        ' through unchanged.
-        BorraApuntesDocumento = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        ConnServidor.Close()
+            ' CShort narrows the 32-bit return code to 16 bits before it widens back to Integer. Codes
+            ' outside -32768..32767 raise OverflowException, so 40000 would throw while -1 or 300 pass
+            ' through unchanged.
+            BorraApuntesDocumento = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -101,6 +105,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -136,10 +141,13 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        EntradaAlmacenVentasC = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        ConnServidor.Close()
+            EntradaAlmacenVentasC = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -166,6 +174,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -198,16 +207,18 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        ' The result starts at 0 so that a DBNull return still gives a defined value. Callers
-        ' cannot tell that case apart from a procedure that returned 0.
-        BorraLineaMovimientoAlmacen = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraLineaMovimientoAlmacen = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            ' The result starts at 0 so that a DBNull return still gives a defined value. Callers
+            ' cannot tell that case apart from a procedure that returned 0.
+            BorraLineaMovimientoAlmacen = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraLineaMovimientoAlmacen = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -233,6 +244,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -265,14 +277,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraLineaInventarioAlmacen = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraLineaInventarioAlmacen = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraLineaInventarioAlmacen = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraLineaInventarioAlmacen = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -295,6 +309,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -315,14 +330,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraLineaM347 = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraLineaM347 = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraLineaM347 = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraLineaM347 = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -344,6 +361,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -360,14 +378,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraDeclaradosM347 = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraDeclaradosM347 = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraDeclaradosM347 = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraDeclaradosM347 = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -392,6 +412,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -418,14 +439,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraDeclaradosM347 = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraDeclaradosM347 = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraDeclaradosM347 = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraDeclaradosM347 = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -450,6 +473,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -480,14 +504,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraFacturasAntiguas = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraFacturasAntiguas = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraFacturasAntiguas = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraFacturasAntiguas = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -506,6 +532,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -526,14 +553,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraProcedimientoAlmacenado = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraProcedimientoAlmacenado = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraProcedimientoAlmacenado = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraProcedimientoAlmacenado = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -556,6 +585,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -590,14 +620,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraCobroFactura = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraCobroFactura = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraCobroFactura = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraCobroFactura = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -624,6 +656,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -656,14 +689,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraPagoFactura = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraPagoFactura = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraPagoFactura = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraPagoFactura = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -688,6 +723,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -716,14 +752,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraCobroFacturaProveedor = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraCobroFacturaProveedor = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraCobroFacturaProveedor = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraCobroFacturaProveedor = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 
@@ -750,6 +788,7 @@ Partial Public Class Borra
             End If
         Catch Err As SqlClient.SqlException
             MessageBox.Show(Err.Message)
+            Throw
 
         End Try
 
@@ -778,14 +817,16 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmdServidor.Parameters.Add(PRETURN_VALUE)
 
-        cmdServidor.ExecuteNonQuery()
+        Try
+            cmdServidor.ExecuteNonQuery()
 
-        BorraCobro = 0
-        If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
-            BorraCobro = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        ConnServidor.Close()
+            BorraCobro = 0
+            If Not IsDBNull(cmdServidor.Parameters("@RETURN_VALUE").Value) Then
+                BorraCobro = CShort(cmdServidor.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConnServidor.Close()
+        End Try
 
     End Function
 End Class
