@@ -19,9 +19,10 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             ' Only a SqlException from Open is caught here. The message is shown to the user and
-            ' the method carries on to build and run the command on the unopened connection, so
-            ' the caller sees an exception from ExecuteNonQuery.
+            ' the exception is then passed on to the caller, so no command runs on the unopened
+            ' connection.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -41,17 +42,20 @@ Partial Public Class Borra
         cm.Parameters.Add(param)
         ' No result set is read, and the row count ExecuteNonQuery returns is discarded. Only the
         ' RETURN status reaches the caller.
-        cm.ExecuteNonQuery()
-        ' 0 is the result whenever the status is DBNull, so callers cannot tell that case apart
-        ' from a procedure that returned 0.
-        BorraNserie = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            ' The Int status is narrowed with CShort. Values from -32768 to 32767 pass through
-            ' unchanged; anything outside, such as 40000, throws OverflowException instead of
-            ' returning.
-            BorraNserie = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' 0 is the result whenever the status is DBNull, so callers cannot tell that case apart
+            ' from a procedure that returned 0.
+            BorraNserie = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                ' The Int status is narrowed with CShort. Values from -32768 to 32767 pass through
+                ' unchanged; anything outside, such as 40000, throws OverflowException instead of
+                ' returning.
+                BorraNserie = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -71,6 +75,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -87,12 +92,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraLineaRemesa = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraLineaRemesa = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraLineaRemesa = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraLineaRemesa = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function RemesaC(ByVal CadenaConexion As String, ByVal Numero As Integer) As Integer
@@ -108,6 +116,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -119,11 +128,14 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        ' There is no DBNull check here. If the status comes back as DBNull, CShort throws
-        ' InvalidCastException rather than returning 0 as the other methods do.
-        RemesaC = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' There is no DBNull check here. If the status comes back as DBNull, CShort throws
+            ' InvalidCastException rather than returning 0 as the other methods do.
+            RemesaC = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraSolicitud(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
@@ -139,6 +151,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -150,12 +163,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraSolicitud = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraSolicitud = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraSolicitud = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraSolicitud = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraExpediente(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
@@ -171,6 +187,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -182,12 +199,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraExpediente = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraExpediente = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraExpediente = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraExpediente = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -207,6 +227,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -220,12 +241,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraCita = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraCita = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraCita = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraCita = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraValoracion(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
@@ -241,6 +265,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -252,12 +277,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraValoracion = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraValoracion = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraValoracion = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraValoracion = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraSMovimientoCaja(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
@@ -273,6 +301,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -284,12 +313,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraSMovimientoCaja = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraSMovimientoCaja = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraSMovimientoCaja = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraSMovimientoCaja = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraContrato(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
@@ -305,6 +337,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -316,12 +349,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraContrato = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraContrato = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraContrato = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraContrato = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraEstanteria(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
@@ -337,6 +373,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -348,12 +385,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraEstanteria = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraEstanteria = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraEstanteria = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraEstanteria = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 
@@ -376,6 +416,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -400,12 +441,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraHueco = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraHueco = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraHueco = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraHueco = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
     Public Function BorraAmarre(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
         Dim cn As SqlClient.SqlConnection
@@ -420,6 +464,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -431,12 +476,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraAmarre = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraAmarre = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraAmarre = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraAmarre = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Deletes a receivable identified by Ejercicio, Centro, Serie and Numero together.
@@ -457,6 +505,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -481,12 +530,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraEfectoCobrar = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraEfectoCobrar = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraEfectoCobrar = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraEfectoCobrar = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraAmortizacion(ByVal CadenaConexion As String, ByVal Codigo As Integer) As Integer
@@ -502,6 +554,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -513,12 +566,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraAmortizacion = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraAmortizacion = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraAmortizacion = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraAmortizacion = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function BorraPlanAmortizacion(ByVal CadenaConexion As String, ByVal Codigo As Integer) As Integer
@@ -534,6 +590,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -545,12 +602,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraPlanAmortizacion = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraPlanAmortizacion = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraPlanAmortizacion = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraPlanAmortizacion = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
     Public Function BorraCharter(ByVal CadenaConexion As String, ByVal Registro As Integer) As Integer
         Dim cn As SqlClient.SqlConnection
@@ -565,6 +625,7 @@ Partial Public Class Borra
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         cm = New SqlClient.SqlCommand
         cm.Connection = cn
@@ -576,12 +637,15 @@ Partial Public Class Borra
         param = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(param)
-        cm.ExecuteNonQuery()
-        BorraCharter = 0
-        If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
-            BorraCharter = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            BorraCharter = 0
+            If Not IsDBNull(cm.Parameters("@RETURN_VALUE").Value) Then
+                BorraCharter = CShort(cm.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 End Class
 End Namespace
