@@ -18,6 +18,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
         'Creamos el objeto tipo comando
         Dim Comando As New SqlCommand
@@ -60,21 +61,25 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraAsiento = 0
-        ' A NULL return value comes back as 0, so callers cannot tell it apart from a procedure
-        ' that returned 0.
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            ' The procedure returns an Int, but CShort narrows it to Short. A return code must lie
-            ' between -32768 and 32767. A code such as 40000 raises an OverflowException here
-            ' instead of being returned.
-            BorraAsiento = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraAsiento = 0
+            ' A NULL return value comes back as 0, so callers cannot tell it apart from a procedure
+            ' that returned 0.
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                ' The procedure returns an Int, but CShort narrows it to Short. A return code must lie
+                ' between -32768 and 32767. A code such as 40000 raises an OverflowException here
+                ' instead of being returned.
+                BorraAsiento = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         ' The function name already holds the result, so this Return gives back the same value.
         Return BorraAsiento
@@ -100,6 +105,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -114,16 +120,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraEtiqueta = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraEtiqueta = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraEtiqueta = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraEtiqueta = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraEtiqueta
 
@@ -141,6 +151,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -160,16 +171,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraEmbarcacion = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraEmbarcacion = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraEmbarcacion = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraEmbarcacion = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraEmbarcacion
 
@@ -187,6 +202,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -207,16 +223,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraTarifaCharter = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraTarifaCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraTarifaCharter = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraTarifaCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraTarifaCharter
 
@@ -234,6 +254,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -253,16 +274,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraDiasCharter = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraDiasCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraDiasCharter = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraDiasCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraDiasCharter
 
@@ -280,6 +305,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -299,16 +325,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraBooking = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraBooking = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraBooking = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraBooking = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraBooking
 
@@ -326,6 +356,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -345,16 +376,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraVentasMes = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraVentasMes = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraVentasMes = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraVentasMes = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraVentasMes
 
@@ -372,6 +407,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -391,16 +427,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraTipoAmarre = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraTipoAmarre = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraTipoAmarre = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraTipoAmarre = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraTipoAmarre
 
@@ -418,6 +458,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -443,16 +484,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraDiasAmarre = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraDiasAmarre = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraDiasAmarre = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraDiasAmarre = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraDiasAmarre
 
@@ -470,6 +515,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -489,16 +535,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraReservaAmarre = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraReservaAmarre = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraReservaAmarre = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraReservaAmarre = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraReservaAmarre
 
@@ -521,6 +571,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -561,16 +612,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraLineaFacturaCompra = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraLineaFacturaCompra = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraLineaFacturaCompra = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraLineaFacturaCompra = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraLineaFacturaCompra
 
@@ -588,6 +643,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -607,16 +663,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraTransferencia = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraTransferencia = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraTransferencia = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraTransferencia = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraTransferencia
 
@@ -635,6 +695,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
 
@@ -657,16 +718,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraEstadoDiasCharter = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraEstadoDiasCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraEstadoDiasCharter = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraEstadoDiasCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraEstadoDiasCharter
 
@@ -685,6 +750,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -704,16 +770,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraPaxCharter = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraPaxCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraPaxCharter = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraPaxCharter = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraPaxCharter
 
@@ -732,6 +802,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -751,16 +822,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraDatosSeguridad = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraDatosSeguridad = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraDatosSeguridad = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraDatosSeguridad = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraDatosSeguridad
 
@@ -779,6 +854,7 @@ Partial Public Class Borra
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
 
         'Creamos el objeto tipo comando
@@ -803,16 +879,20 @@ Partial Public Class Borra
         Comando.Parameters.Add(ParamRet)
 
         'Ejecutamos el Stored Procedure 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        'Recuperamos el valor del parámetro Return Value
-        BorraLineaContrato = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            BorraLineaContrato = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        'Cerramos la conexión
-        Conexion.Close()
+            'Recuperamos el valor del parámetro Return Value
+            BorraLineaContrato = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                BorraLineaContrato = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            'Cerramos la conexión
+            Conexion.Close()
+            Comando.Dispose()
+            Conexion.Dispose()
+        End Try
 
         Return BorraLineaContrato
 
