@@ -19,9 +19,10 @@ Partial Public Class Borra
             'Abre la conexión a la base de datos.
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
-            ' Only a SqlException from Open is caught. Its message is shown and the method goes on
-            ' to build and run the command anyway.
+            ' Only a SqlException from Open is caught. Its message is shown and the exception is
+            ' passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -64,13 +65,16 @@ Partial Public Class Borra
         DeletePaymentCompetence.Parameters.Add(SQLPMValreturn)
         'Ejecutar el SP
 
-        DeletePaymentCompetence.ExecuteNonQuery()
-        ' Stays 0 when the return value is DBNull.
-        BorraEfectoPagar = 0
-        ' The return value is filled only after ExecuteNonQuery completes. CShort narrows it, so a
-        ' code outside -32768..32767 throws OverflowException instead of being returned.
-        If Not IsDBNull(DeletePaymentCompetence.Parameters("@RETURN_VALUE").Value) Then BorraEfectoPagar = CShort(DeletePaymentCompetence.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+        Try
+            DeletePaymentCompetence.ExecuteNonQuery()
+            ' Stays 0 when the return value is DBNull.
+            BorraEfectoPagar = 0
+            ' The return value is filled only after ExecuteNonQuery completes. CShort narrows it, so a
+            ' code outside -32768..32767 throws OverflowException instead of being returned.
+            If Not IsDBNull(DeletePaymentCompetence.Parameters("@RETURN_VALUE").Value) Then BorraEfectoPagar = CShort(DeletePaymentCompetence.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -91,6 +95,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -114,12 +119,15 @@ Partial Public Class Borra
         DeleteTariff.Parameters.Add(SQLPMValreturn)
         'Ejecutar el SP
 
-        DeleteTariff.ExecuteNonQuery()
-        BorraTarifaAmarre = 0
-        ' Same rule as above: the value is read after execution and narrowed by CShort, which
-        ' overflows outside -32768..32767.
-        If Not IsDBNull(DeleteTariff.Parameters("@RETURN_VALUE").Value) Then BorraTarifaAmarre = CShort(DeleteTariff.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+        Try
+            DeleteTariff.ExecuteNonQuery()
+            BorraTarifaAmarre = 0
+            ' Same rule as above: the value is read after execution and narrowed by CShort, which
+            ' overflows outside -32768..32767.
+            If Not IsDBNull(DeleteTariff.Parameters("@RETURN_VALUE").Value) Then BorraTarifaAmarre = CShort(DeleteTariff.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -140,6 +148,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -173,13 +182,16 @@ Partial Public Class Borra
         DeleteSalesInvoiceLine.Parameters.Add(SQLPMValreturn)
 
         'Ejecutar el SP
-        DeleteSalesInvoiceLine.ExecuteNonQuery()
+        Try
+            DeleteSalesInvoiceLine.ExecuteNonQuery()
 
-        BorraLineasFacturaVenta = 0
-        ' CShort narrows the Int return value, so a code outside -32768..32767 throws
-        ' OverflowException.
-        If Not IsDBNull(DeleteSalesInvoiceLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasFacturaVenta = CShort(DeleteSalesInvoiceLine.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+            BorraLineasFacturaVenta = 0
+            ' CShort narrows the Int return value, so a code outside -32768..32767 throws
+            ' OverflowException.
+            If Not IsDBNull(DeleteSalesInvoiceLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasFacturaVenta = CShort(DeleteSalesInvoiceLine.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -200,6 +212,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -233,13 +246,16 @@ Partial Public Class Borra
         DeleteSalesDeliveryNoteLine.Parameters.Add(SQLPMValreturn)
 
         'Ejecutar el SP
-        DeleteSalesDeliveryNoteLine.ExecuteNonQuery()
+        Try
+            DeleteSalesDeliveryNoteLine.ExecuteNonQuery()
 
-        BorraLineasAlbaranVenta = 0
-        ' The return value is narrowed by CShort. A value outside the Short range throws
-        ' OverflowException.
-        If Not IsDBNull(DeleteSalesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasAlbaranVenta = CShort(DeleteSalesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+            BorraLineasAlbaranVenta = 0
+            ' The return value is narrowed by CShort. A value outside the Short range throws
+            ' OverflowException.
+            If Not IsDBNull(DeleteSalesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasAlbaranVenta = CShort(DeleteSalesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -260,6 +276,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -293,11 +310,14 @@ Partial Public Class Borra
         DeletePurchasesInvoiceLine.Parameters.Add(SQLPMValreturn)
 
         'Ejecutar el SP
-        DeletePurchasesInvoiceLine.ExecuteNonQuery()
+        Try
+            DeletePurchasesInvoiceLine.ExecuteNonQuery()
 
-        BorraLineasFacturaCompra = 0
-        If Not IsDBNull(DeletePurchasesInvoiceLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasFacturaCompra = CShort(DeletePurchasesInvoiceLine.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+            BorraLineasFacturaCompra = 0
+            If Not IsDBNull(DeletePurchasesInvoiceLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasFacturaCompra = CShort(DeletePurchasesInvoiceLine.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -318,6 +338,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -351,11 +372,14 @@ Partial Public Class Borra
         DeletePurchasesDeliveryNoteLine.Parameters.Add(SQLPMValreturn)
 
         'Ejecutar el SP
-        DeletePurchasesDeliveryNoteLine.ExecuteNonQuery()
+        Try
+            DeletePurchasesDeliveryNoteLine.ExecuteNonQuery()
 
-        BorraLineasAlbaranCompra = 0
-        If Not IsDBNull(DeletePurchasesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasAlbaranCompra = CShort(DeletePurchasesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+            BorraLineasAlbaranCompra = 0
+            If Not IsDBNull(DeletePurchasesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value) Then BorraLineasAlbaranCompra = CShort(DeletePurchasesDeliveryNoteLine.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -376,6 +400,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -394,9 +419,11 @@ Partial Public Class Borra
         DeleteStudent.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteStudent.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteStudent.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -414,6 +441,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -431,9 +459,11 @@ Partial Public Class Borra
         DeleteStudentCourse.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteStudentCourse.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteStudentCourse.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -454,6 +484,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -471,9 +502,11 @@ Partial Public Class Borra
         DeleteCopyMachine.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteCopyMachine.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteCopyMachine.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -494,6 +527,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -510,9 +544,11 @@ Partial Public Class Borra
         DeleteTypeMachineCounter.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteTypeMachineCounter.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteTypeMachineCounter.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -533,6 +569,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -549,9 +586,11 @@ Partial Public Class Borra
         DeleteMachineCounter.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteMachineCounter.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteMachineCounter.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -572,6 +611,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -588,9 +628,11 @@ Partial Public Class Borra
         DeleteReadCopyMachineCounter.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteReadCopyMachineCounter.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteReadCopyMachineCounter.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -607,6 +649,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -623,9 +666,11 @@ Partial Public Class Borra
         DeleteCourse.Parameters.Add(SQLPMCodigo)
 
         'Ejecutar el SP
-        DeleteCourse.ExecuteNonQuery()
-
-        SQLCn.Close()
+        Try
+            DeleteCourse.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -646,6 +691,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -668,8 +714,11 @@ Partial Public Class Borra
         DeletePracticeLine.Parameters.Add(SQLPMPractica)
 
         'Ejecutar el SP
-        DeletePracticeLine.ExecuteNonQuery()
-        SQLCn.Close()
+        Try
+            DeletePracticeLine.ExecuteNonQuery()
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -690,6 +739,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -723,12 +773,15 @@ Partial Public Class Borra
         DeletePayment.Parameters.Add(SQLPMValreturn)
         'Ejecutar el SP
 
-        DeletePayment.ExecuteNonQuery()
-        BorraPago = 0
-        ' CShort narrows the Int return value, so a code outside -32768..32767 throws
-        ' OverflowException.
-        If Not IsDBNull(DeletePayment.Parameters("@RETURN_VALUE").Value) Then BorraPago = CShort(DeletePayment.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+        Try
+            DeletePayment.ExecuteNonQuery()
+            BorraPago = 0
+            ' CShort narrows the Int return value, so a code outside -32768..32767 throws
+            ' OverflowException.
+            If Not IsDBNull(DeletePayment.Parameters("@RETURN_VALUE").Value) Then BorraPago = CShort(DeletePayment.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -749,6 +802,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -769,12 +823,15 @@ Partial Public Class Borra
         DeleteCashMovement.Parameters.Add(SQLPMValreturn)
         'Ejecutar el SP
 
-        DeleteCashMovement.ExecuteNonQuery()
-        BorraMovimientoCaja = 0
-        ' The return value is read only after execution and narrowed by CShort, which overflows
-        ' outside -32768..32767.
-        If Not IsDBNull(DeleteCashMovement.Parameters("@RETURN_VALUE").Value) Then BorraMovimientoCaja = CShort(DeleteCashMovement.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+        Try
+            DeleteCashMovement.ExecuteNonQuery()
+            BorraMovimientoCaja = 0
+            ' The return value is read only after execution and narrowed by CShort, which overflows
+            ' outside -32768..32767.
+            If Not IsDBNull(DeleteCashMovement.Parameters("@RETURN_VALUE").Value) Then BorraMovimientoCaja = CShort(DeleteCashMovement.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
@@ -791,6 +848,7 @@ Partial Public Class Borra
             If SQLCn.State <> ConnectionState.Open Then SQLCn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear la orden SQL:
@@ -811,12 +869,15 @@ Partial Public Class Borra
         DeleteCash.Parameters.Add(SQLPMValreturn)
         'Ejecutar el SP
 
-        DeleteCash.ExecuteNonQuery()
-        BorraCaja = 0
-        ' CShort narrows the Int return value, so a code outside -32768..32767 throws
-        ' OverflowException.
-        If Not IsDBNull(DeleteCash.Parameters("@RETURN_VALUE").Value) Then BorraCaja = CShort(DeleteCash.Parameters("@RETURN_VALUE").Value)
-        SQLCn.Close()
+        Try
+            DeleteCash.ExecuteNonQuery()
+            BorraCaja = 0
+            ' CShort narrows the Int return value, so a code outside -32768..32767 throws
+            ' OverflowException.
+            If Not IsDBNull(DeleteCash.Parameters("@RETURN_VALUE").Value) Then BorraCaja = CShort(DeleteCash.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLCn.Close()
+        End Try
 
     End Function
 
