@@ -16,6 +16,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
 
@@ -30,9 +31,12 @@ Partial Public Class Borra
         SqlComando.Parameters.Add(PCodigo) 'Se añade el parametro
 
         ' No result is read for this delete. Errors raised by the procedure reach the caller as
-        ' SqlException, because only the Open call is inside the Try.
-        SqlComando.ExecuteNonQuery()
-        ConexionSQLServer.Close()
+        ' SqlException, because no Catch surrounds the execution.
+        Try
+            SqlComando.ExecuteNonQuery()
+        Finally
+            ConexionSQLServer.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -47,6 +51,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
 
@@ -61,8 +66,11 @@ Partial Public Class Borra
         SqlComando.Parameters.Add(PCodigo) 'Se añade el parametro
 
         ' Errors from the procedure are not caught here and reach the caller.
-        SqlComando.ExecuteNonQuery()
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+        Finally
+            ConexionSQLServer.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -77,6 +85,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
 
@@ -91,8 +100,11 @@ Partial Public Class Borra
         PCodigo.Value = Codigo 'Se asigna el valor
         SqlComando.Parameters.Add(PCodigo) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+        Finally
+            ConexionSQLServer.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -108,6 +120,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -144,12 +157,15 @@ Partial Public Class Borra
 
         ' ExecuteNonQuery has to run before the return parameter is read, because its Value is
         ' only populated after execution.
-        SqlComando.ExecuteNonQuery()
-        ' CShort accepts only -32768 to 32767, so the procedure's return code must stay in that
-        ' range or the conversion throws OverflowException. The value is then widened back to
-        ' Integer for the caller. A procedure that ends without an explicit RETURN gives 0.
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            ' CShort accepts only -32768 to 32767, so the procedure's return code must stay in that
+            ' range or the conversion throws OverflowException. The value is then widened back to
+            ' Integer for the caller. A procedure that ends without an explicit RETURN gives 0.
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -166,6 +182,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -193,9 +210,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -212,6 +232,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -239,9 +260,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -258,6 +282,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -285,9 +310,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -304,6 +332,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -331,9 +360,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -350,6 +382,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -377,9 +410,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -397,6 +433,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -424,9 +461,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -443,6 +483,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -470,9 +511,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -489,6 +533,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -516,9 +561,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -534,6 +582,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -564,9 +613,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -582,6 +634,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -609,9 +662,12 @@ Partial Public Class Borra
         PRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
@@ -628,6 +684,7 @@ Partial Public Class Borra
             End If
         Catch sqlex As SqlClient.SqlException
             MessageBox.Show(sqlex.Message)
+            Throw
         End Try
         Dim SqlComando As New SqlClient.SqlCommand
         Dim PResultado As Integer
@@ -658,9 +715,12 @@ Partial Public Class Borra
         SqlComando.Parameters.Add(PRETURN_VALUE) 'Se añade el parametro
 
         ' Procedure errors are not caught and propagate to the caller as SqlException.
-        SqlComando.ExecuteNonQuery()
-        PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        ConexionSQLServer.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            PResultado = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionSQLServer.Close()
+        End Try
         Return (PResultado)
     End Function
 
