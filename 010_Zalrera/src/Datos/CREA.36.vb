@@ -23,10 +23,10 @@ Partial Public Class Crea
 
         Catch ex As SqlException
 
-                ' If Open fails, only the message is shown and the method carries on;
-                ' ExecuteNonQuery then throws InvalidOperationException on the closed connection,
-                ' so the caller gets an exception after the message box.
+                ' If Open fails, the message is shown and the same exception is then passed on
+                ' to the caller.
                 MessageBox.Show(ex.Message)
+                Throw
 
         End Try
 
@@ -159,13 +159,16 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
         ' The return value is only filled in once the call has completed.
-        DbCommand.ExecuteNonQuery()
+        Try
+            DbCommand.ExecuteNonQuery()
 
-        ' The Int return value goes through CShort, so only results from -32768 to 32767 come
-        ' back. Anything outside that range throws OverflowException after the record has already
-        ' been written by the procedure.
-        NuevaIncidencia = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-        DbConnection.Close()
+            ' The Int return value goes through CShort, so only results from -32768 to 32767 come
+            ' back. Anything outside that range throws OverflowException after the record has already
+            ' been written by the procedure.
+            NuevaIncidencia = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -178,8 +181,8 @@ Partial Public Class Crea
 
         Dim DbConnection As New SqlConnection(CadenaConexion)
 
-        ' On a failed Open, the message is shown and ExecuteNonQuery later throws on the closed
-        ' connection.
+        ' On a failed Open, the message is shown and the same exception is then passed on to the
+        ' caller.
         Try
             If (DbConnection.State <> ConnectionState.Open) Then
                 DbConnection.Open()
@@ -188,6 +191,7 @@ Partial Public Class Crea
         Catch ex As SqlException
 
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -245,10 +249,13 @@ Partial Public Class Crea
         RETURN_VALUE = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
-        DbCommand.ExecuteNonQuery()
-        ' CShort limits the result to the Short range; a larger number throws OverflowException.
-        NuevoDireccionEnvioClienteL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-        DbConnection.Close()
+        Try
+            DbCommand.ExecuteNonQuery()
+            ' CShort limits the result to the Short range; a larger number throws OverflowException.
+            NuevoDireccionEnvioClienteL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Saves a sales agent visit through gestion_NuevoGestionAgente and returns the procedure's
@@ -257,8 +264,8 @@ Partial Public Class Crea
     Public Function NuevoGestionComercia(ByVal CadenaConexion As String, ByVal ejercicio As Integer, ByVal centro As Integer, ByVal serie As String, ByVal numero As Integer, ByVal fecha As Date, ByVal nli As Integer, ByVal idcliente As Integer, ByVal dfecha As Date, ByVal hfecha As Date, ByVal observaciones As String, ByVal contacto As String, ByVal telefono As String, ByVal fax As String, ByVal email As String, ByVal web As String, ByVal estado As Integer, ByVal gestion As String, ByVal fpago As Integer, ByVal catalogo As Boolean, ByVal idusuario As Integer, ByVal proximavisita As Date, ByVal idarticulo As String, ByVal idagente As Integer, ByVal idagente2 As Integer) As Integer
         Dim DbConnection As New SqlConnection(CadenaConexion)
 
-        ' On a failed Open, the message is shown and ExecuteNonQuery later throws on the closed
-        ' connection.
+        ' On a failed Open, the message is shown and the same exception is then passed on to the
+        ' caller.
         Try
             If (DbConnection.State <> ConnectionState.Open) Then
                 DbConnection.Open()
@@ -267,6 +274,7 @@ Partial Public Class Crea
         Catch ex As SqlException
 
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -381,16 +389,19 @@ Partial Public Class Crea
         RETURN_VALUE = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
-        DbCommand.ExecuteNonQuery()
-        ' CShort limits the result to the Short range; a larger number throws OverflowException.
-        NuevoGestionComercia = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-        DbConnection.Close()
+        Try
+            DbCommand.ExecuteNonQuery()
+            ' CShort limits the result to the Short range; a larger number throws OverflowException.
+            NuevoGestionComercia = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
     End Function
     Public Function NuevoKitL(ByVal CadenaConexion As String, ByVal Idarticulo As String, ByVal articulo As String, ByVal descripcion As String, ByVal codbarras As String, ByVal cantidad As Double, ByVal pcoste As Double, ByVal margen As Double, ByVal iva As Integer, ByVal pvp As Double) As Integer
         Dim DbConnection As New SqlConnection(CadenaConexion)
 
-        ' On a failed Open, the message is shown and ExecuteNonQuery later throws on the closed
-        ' connection.
+        ' On a failed Open, the message is shown and the same exception is then passed on to the
+        ' caller.
         Try
             If (DbConnection.State <> ConnectionState.Open) Then
                 DbConnection.Open()
@@ -399,6 +410,7 @@ Partial Public Class Crea
         Catch ex As SqlException
 
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -451,10 +463,13 @@ Partial Public Class Crea
         RETURN_VALUE = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
-        DbCommand.ExecuteNonQuery()
-        ' CShort limits the result to the Short range; a larger number throws OverflowException.
-        NuevoKitL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-        DbConnection.Close()
+        Try
+            DbCommand.ExecuteNonQuery()
+            ' CShort limits the result to the Short range; a larger number throws OverflowException.
+            NuevoKitL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Saves line nli of a kit belonging to model modelo through gestion_NuevoKitModelo, and
@@ -463,8 +478,8 @@ Partial Public Class Crea
     Public Function NuevoKitmodeloL(ByVal CadenaConexion As String, ByVal modelo As Integer, ByVal nli As Integer, ByVal articulo As String, ByVal descripcion As String, ByVal codbarras As String, ByVal cantidad As Double, ByVal pcoste As Double, ByVal margen As Double, ByVal iva As Integer, ByVal pvp As Double) As Integer
         Dim DbConnection As New SqlConnection(CadenaConexion)
 
-        ' On a failed Open, the message is shown and ExecuteNonQuery later throws on the closed
-        ' connection.
+        ' On a failed Open, the message is shown and the same exception is then passed on to the
+        ' caller.
         Try
             If (DbConnection.State <> ConnectionState.Open) Then
                 DbConnection.Open()
@@ -473,6 +488,7 @@ Partial Public Class Crea
         Catch ex As SqlException
 
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -527,10 +543,13 @@ Partial Public Class Crea
         RETURN_VALUE = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
-        DbCommand.ExecuteNonQuery()
-        ' CShort limits the result to the Short range; a larger number throws OverflowException.
-        NuevoKitmodeloL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-        DbConnection.Close()
+        Try
+            DbCommand.ExecuteNonQuery()
+            ' CShort limits the result to the Short range; a larger number throws OverflowException.
+            NuevoKitmodeloL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Saves charge line nli through gestion_NuevoCargo and returns the procedure's return value.
@@ -538,8 +557,8 @@ Partial Public Class Crea
     Public Function NuevoCargoL(ByVal CadenaConexion As String, ByVal cargo As Integer, ByVal descripcion As String, ByVal familia As Integer, ByVal iva As Integer, ByVal tipoiva As Integer, ByVal cantidad As Double, ByVal dto As Double, ByVal coste As Double, ByVal pvp As Double, ByVal margen As Double, ByVal nli As Integer) As Integer
         Dim DbConnection As New SqlConnection(CadenaConexion)
 
-        ' On a failed Open, the message is shown and ExecuteNonQuery later throws on the closed
-        ' connection.
+        ' On a failed Open, the message is shown and the same exception is then passed on to the
+        ' caller.
         Try
             If (DbConnection.State <> ConnectionState.Open) Then
                 DbConnection.Open()
@@ -548,6 +567,7 @@ Partial Public Class Crea
         Catch ex As SqlException
 
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -622,13 +642,15 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
 
-        DbCommand.ExecuteNonQuery()
+        Try
+            DbCommand.ExecuteNonQuery()
 
 
-        ' CShort limits the result to the Short range; a larger number throws OverflowException.
-        NuevoCargoL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-
-        DbConnection.Close()
+            ' CShort limits the result to the Short range; a larger number throws OverflowException.
+            NuevoCargoL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -638,8 +660,8 @@ Partial Public Class Crea
     Public Function NuevoEscandalloModeloL(ByVal CadenaConexion As String, ByVal modelo As Integer, ByVal nli As Integer, ByVal cantidad As Double, ByVal grosor As Integer, ByVal alto As Double, ByVal ancho As Double, ByVal placa As Integer, ByVal color As Integer, ByVal descripcion As String) As Integer
         Dim DbConnection As New SqlConnection(CadenaConexion)
 
-        ' On a failed Open, the message is shown and ExecuteNonQuery later throws on the closed
-        ' connection.
+        ' On a failed Open, the message is shown and the same exception is then passed on to the
+        ' caller.
         Try
             If (DbConnection.State <> ConnectionState.Open) Then
                 DbConnection.Open()
@@ -648,6 +670,7 @@ Partial Public Class Crea
         Catch ex As SqlException
 
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -714,12 +737,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         DbCommand.Parameters.Add(RETURN_VALUE)
 
-        DbCommand.ExecuteNonQuery()
+        Try
+            DbCommand.ExecuteNonQuery()
 
-        ' CShort limits the result to the Short range; a larger number throws OverflowException.
-        NuevoEscandalloModeloL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
-
-        DbConnection.Close()
+            ' CShort limits the result to the Short range; a larger number throws OverflowException.
+            NuevoEscandalloModeloL = CShort(DbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            DbConnection.Close()
+        End Try
 
     End Function
 
