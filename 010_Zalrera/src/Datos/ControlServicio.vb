@@ -16,17 +16,18 @@ Namespace Datos
         Public Function ControlaServicio(ByVal Maquina As String, ByVal Servicio As String, _
                                          ByVal Valor As Integer) As Boolean
             ' The function never assigns a result, so it always returns False.
-            Dim servControler As New ServiceController(Servicio)
+            Using servControler As New ServiceController(Servicio)
 
-            servControler.MachineName = Maquina
-            ' Refresh drops any cached status so the check reads the target machine's current
-            ' state.
-            servControler.Refresh()
-            If servControler.Status = ServiceControllerStatus.Running Then
-                ' Stop only requests the stop and does not wait for the service to reach Stopped.
-                servControler.Stop()
+                servControler.MachineName = Maquina
+                ' Refresh drops any cached status so the check reads the target machine's current
+                ' state.
+                servControler.Refresh()
+                If servControler.Status = ServiceControllerStatus.Running Then
+                    ' Stop only requests the stop and does not wait for the service to reach Stopped.
+                    servControler.Stop()
 
-            End If
+                End If
+            End Using
         End Function
 
     End Class
