@@ -89,10 +89,10 @@ Partial Public Class Crea
                 objetoConexion.Open()
             End If
         Catch errorAlConectar As System.Data.SqlClient.SqlException
-            ' Only SqlException is caught here. After the message box the method carries on with
-            ' the connection still closed, and ExecuteNonQuery then throws
-            ' InvalidOperationException to the caller. No code is returned in that case.
+            ' Only SqlException is caught here. After the message box the exception is passed on
+            ' to the caller. No code is returned in that case.
             MessageBox.Show(errorAlConectar.Message)
+            Throw
         End Try
 
 
@@ -436,16 +436,18 @@ Partial Public Class Crea
         ' The RETURN value only exists after ExecuteNonQuery has run, so it is read from this
         ' parameter afterwards. It is narrowed with CShort and then stored in an Integer, so only
         ' codes from -32768 to 32767 come back. For example, a RETURN of 1 gives 1, while a RETURN
-        ' of 40000 raises OverflowException before the connection is closed. A procedure that ends
-        ' without an explicit RETURN value gives 0.
+        ' of 40000 raises OverflowException; the connection is closed either way. A procedure that
+        ' ends without an explicit RETURN value gives 0.
         codigoSalidaProcedimiento.Direction = ParameterDirection.ReturnValue
         objetoComando.Parameters.Add(codigoSalidaProcedimiento)
         ' ejecutar procedimiento
-        objetoComando.ExecuteNonQuery()
-        ' obtener código
-        CodigoSalida = CShort(objetoComando.Parameters("@RETURN_VALUE").Value)
-
-        objetoConexion.Close()
+        Try
+            objetoComando.ExecuteNonQuery()
+            ' obtener código
+            CodigoSalida = CShort(objetoComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objetoConexion.Close()
+        End Try
 
         ' This is the code the procedure chose to RETURN. This method gives it no meaning of its
         ' own.
