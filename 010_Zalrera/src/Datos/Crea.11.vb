@@ -28,9 +28,8 @@ Partial Public Class Crea
 
         ' A new connection is built for each call. A malformed connection string makes this
         ' constructor throw, and that is not caught below. Only a SqlException from Open is
-        ' caught: its message is shown and execution goes on with the connection still closed.
-        ' ExecuteNonQuery then throws InvalidOperationException, so the caller gets an exception
-        ' rather than a result code.
+        ' caught: its message is shown and the same exception is then rethrown, so the caller
+        ' gets an exception rather than a result code.
         Dim cnn As New SqlConnection(CadenaConexion)
 
         'Declaramos una variable para guardar errores
@@ -45,6 +44,7 @@ Partial Public Class Crea
 
             'Mostramos si existe un error en la conexion
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -390,14 +390,16 @@ Partial Public Class Crea
         Parametro35.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(Parametro35)
 
-        'ejecutamos el procedimiento
-        cmd.ExecuteNonQuery()
-        'Recuperamos el error del procedimiento
-        Resul = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-
-        'Cerramos la conexion
-        cnn.Close()
+        Try
+            'ejecutamos el procedimiento
+            cmd.ExecuteNonQuery()
+            'Recuperamos el error del procedimiento
+            Resul = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Cerramos la conexion
+            cnn.Close()
+            cmd.Dispose()
+        End Try
         ' Resul was set through CShort, so the procedure's code must lie between -32768 and 32767.
         ' A return of 40000 would throw OverflowException instead of being returned. A value in
         ' range, such as -1, comes back unchanged as an Int32.
