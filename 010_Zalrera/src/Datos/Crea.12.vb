@@ -22,14 +22,15 @@ Partial Public Class Crea
         'Open Connection.
         Try
             ' The State check means Open is only called while the connection is not open. A
-            ' SqlException raised while opening is shown to the user in a message box instead of
-            ' being passed up.
+            ' SqlException raised while opening is shown to the user in a message box and then
+            ' passed up.
             If cn.State <> ConnectionState.Open Then
                 cn.Open()
             End If
         Catch ex2 As SqlClient.SqlException
             'Si hubiese error de conexion con la base de datos
             MessageBox.Show(ex2.Message)
+            Throw
         End Try
 
         'Creamos el comando
@@ -490,13 +491,15 @@ Partial Public Class Crea
         cmd.Parameters.Add(pHecho)
 
         ' No rows are read back. The outcome of the call is carried only by the return value.
-        cmd.ExecuteNonQuery()
-        ' CShort narrows the return value to 16 bits. Return codes must stay between -32768 and
-        ' 32767, otherwise an OverflowException is thrown before the connection is closed.
-        NuevoAlbaranVentas1 = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        ' The connection is closed only after the return value has been read.
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort narrows the return value to 16 bits. Return codes must stay between -32768 and
+            ' 32767, otherwise an OverflowException is thrown.
+            NuevoAlbaranVentas1 = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' The connection is closed after the return value has been read, or when execution fails.
+            cn.Close()
+        End Try
     End Function
 
 End Class
