@@ -162,6 +162,7 @@ Partial Public Class Crea
             If scInsercion.State <> ConnectionState.Open Then scInsercion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Inicializamos el objeto Comando
@@ -638,15 +639,19 @@ Partial Public Class Crea
         Comando.Parameters.Add(ret)
 
 
-        ' The return value is filled in only once this call has finished. Reading it before
-        ' execution gives no result from the procedure.
-        Comando.ExecuteNonQuery()
+        Try
+            ' The return value is filled in only once this call has finished. Reading it before
+            ' execution gives no result from the procedure.
+            Comando.ExecuteNonQuery()
 
-        ' Read the return value through the collection. This is the same object as ret.
-        valor = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        ' Close hands the connection back to the ADO.NET pool. It is reached only after the return
-        ' value has been read.
-        scInsercion.Close()
+            ' Read the return value through the collection. This is the same object as ret.
+            valor = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close hands the connection back to the ADO.NET pool. It runs after the return
+            ' value has been read, or when execution fails.
+            scInsercion.Close()
+            Comando.Dispose()
+        End Try
         Return valor
     End Function
 
