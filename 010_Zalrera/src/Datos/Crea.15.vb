@@ -21,10 +21,10 @@ Partial Public Class Crea
                 con.Open()
             End If
         Catch ex As SqlException
-            ' A failed open is only shown to the user and the method carries on, so the command
-            ' later runs on a closed connection and ExecuteNonQuery throws
-            ' InvalidOperationException to the caller.
+            ' A failed open is shown to the user and the SqlException is then passed on to the
+            ' caller, so no command runs on a closed connection.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Creamos el Comando sqlcommand apuntando al SP
@@ -471,14 +471,17 @@ Partial Public Class Crea
         parametroRet.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parametroRet)
         '#################################################
-        ' Ejecutamos
-        cmd.ExecuteNonQuery()
-        ' The return value is narrowed with CShort before being widened back to Integer, so it
-        ' must lie between -32768 and 32767; a procedure returning 40000 raises OverflowException
-        ' here, after the procedure has already run.
-        orden = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        ' Cerramos la conexión
-        con.Close()
+        Try
+            ' Ejecutamos
+            cmd.ExecuteNonQuery()
+            ' The return value is narrowed with CShort before being widened back to Integer, so it
+            ' must lie between -32768 and 32767; a procedure returning 40000 raises OverflowException
+            ' here, after the procedure has already run.
+            orden = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Cerramos la conexión
+            con.Close()
+        End Try
         ' Only reached when the procedure ran without error; a SqlException raised during
         ' execution propagates to the caller and no code is returned.
         Return orden
