@@ -23,10 +23,11 @@ Partial Public Class Crea
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
-        Dim valor As Short
+        Dim valor As Integer
         cm.Connection = cn
         ' The name must match the procedure in the target database exactly, including the dbo
         ' schema.
@@ -492,14 +493,17 @@ Partial Public Class Crea
 
         ' ExecuteNonQuery is used because only the return value is read, not any result sets.
         ' Errors raised by the procedure are not caught in this method and reach the caller.
-        cm.ExecuteNonQuery()
-        ' The return value is filled in only after execution has finished. A procedure that ends
-        ' without an explicit RETURN gives 0. With Option Strict Off, the Object value is
-        ' converted implicitly on assignment.
-        valor = cm.Parameters.Item("@RETURN_VALUE").Value
-        ' Parameter values stay on the SqlParameter objects, so the result is still readable after
-        ' the connection closes.
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The return value is filled in only after execution has finished. A procedure that ends
+            ' without an explicit RETURN gives 0. With Option Strict Off, the Object value is
+            ' converted implicitly on assignment.
+            valor = cm.Parameters.Item("@RETURN_VALUE").Value
+            ' Parameter values stay on the SqlParameter objects, so the result is still readable after
+            ' the connection closes.
+        Finally
+            cn.Close()
+        End Try
         Return valor
 
     End Function
