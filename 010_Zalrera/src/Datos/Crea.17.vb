@@ -31,6 +31,7 @@ Partial Public Class Crea
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cms As New SqlCommand
@@ -463,11 +464,16 @@ Partial Public Class Crea
         RETORNO.Direction = ParameterDirection.ReturnValue
         cms.Parameters.Add(RETORNO)
 
-        cms.ExecuteNonQuery()
-        ' SqlClient fills the return value only after ExecuteNonQuery has finished, so this read
-        ' has to stay after the call.
-        NuevoPedidoCompras1 = CShort(cms.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cms.ExecuteNonQuery()
+            ' SqlClient fills the return value only after ExecuteNonQuery has finished, so this read
+            ' has to stay after the call.
+            NuevoPedidoCompras1 = CInt(cms.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+            cms.Dispose()
+            cn.Dispose()
+        End Try
 
     End Function
 
