@@ -123,6 +123,7 @@ Partial Public Class Crea
             End If
         Catch sqlexc As SqlException
             MessageBox.Show(sqlexc.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -555,13 +556,16 @@ Partial Public Class Crea
 
         ' Runs the procedure. Any rows it selects are ignored, and the rows-affected count this
         ' call returns is discarded. Only the RETURN code is used as this method's result.
-        Comando.ExecuteNonQuery()
-        ' The RETURN value is filled in only after the command has finished, so this read must
-        ' stay after ExecuteNonQuery.
-        NuevoValor = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-
-        'Liberamos recursos
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' The RETURN value is filled in only after the command has finished, so this read must
+            ' stay after ExecuteNonQuery.
+            NuevoValor = CInt(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Liberamos recursos
+            Comando.Dispose()
+            Conexion.Close()
+        End Try
 
         ' The result is the procedure's RETURN code as read just above. Its meaning is set by the
         ' procedure.
