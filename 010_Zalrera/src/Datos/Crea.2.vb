@@ -17,6 +17,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmdAlmacen As New SqlCommand
         cmdAlmacen.Connection = SQLConexion
@@ -69,9 +70,12 @@ Partial Public Class Crea
         param_returnN.Direction = ParameterDirection.ReturnValue
         cmdAlmacen.Parameters.Add(param_returnN)
 
-        cmdAlmacen.ExecuteNonQuery()
-        NuevoAlmacen = CShort(cmdAlmacen.Parameters("@RETURN_VALUE").Value)
-        SQLConexion.Close()
+        Try
+            cmdAlmacen.ExecuteNonQuery()
+            NuevoAlmacen = CInt(cmdAlmacen.Parameters("@RETURN_VALUE").Value)
+        Finally
+            SQLConexion.Close()
+        End Try
 
     End Function
 
