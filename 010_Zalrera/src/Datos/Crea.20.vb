@@ -52,6 +52,7 @@ Partial Public Class Crea
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As SqlCommand = New SqlCommand
@@ -493,15 +494,18 @@ Partial Public Class Crea
 
         ' The insert runs on the connection opened above. Any SqlException thrown by the procedure
         ' propagates to the caller rather than being shown here.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' CShort narrows the return code to the Short range before it is widened back to Integer.
-        ' A code from -32768 to 32767 passes through unchanged, while a code such as 40000 raises
-        ' OverflowException here. A procedure that ends without an explicit RETURN yields 0.
-        NuevoDepositoCliente1 = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+            ' CShort narrows the return code to the Short range before it is widened back to Integer.
+            ' A code from -32768 to 32767 passes through unchanged, while a code such as 40000 raises
+            ' OverflowException here. A procedure that ends without an explicit RETURN yields 0.
+            NuevoDepositoCliente1 = CShort(cmd.Parameters("@RETURN_VALUE").Value)
 
-
-        conn.Close()
+        Finally
+            cmd.Dispose()
+            conn.Close()
+        End Try
 
     End Function
 
