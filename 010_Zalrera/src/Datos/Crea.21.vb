@@ -30,12 +30,13 @@ Partial Public Class Crea
 
         Dim NuevaAcept As Integer
 
-        ' Only a SqlException from Open is caught, and the user sees just its message. Any other
-        ' exception type from Open reaches the caller.
+        ' Only a SqlException from Open is caught. The user sees its message, and it is then passed
+        ' on to the caller. Any other exception type from Open reaches the caller directly.
         Try
             If MiConex1.State <> ConnectionState.Open Then MiConex1.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comando1 As New SqlClient.SqlCommand
         Comando1.Connection = MiConex1
@@ -364,14 +365,18 @@ Partial Public Class Crea
         ' The affected-row count is discarded, and this method returns only the RETURN code.
         ' Errors raised inside the procedure surface here as SqlException and are not caught in
         ' this method.
-        Comando1.ExecuteNonQuery()
-        ' CShort narrows the procedure's int return code to Short before it widens back to
-        ' Integer. A code outside -32768 to 32767 therefore raises OverflowException here instead
-        ' of being returned.
-        NuevaAcept = CShort(Comando1.Parameters.Item("@RETURN_VALUE").Value)
-        ' ExecuteNonQuery has already filled the return parameter and NuevaAcept has been read
-        ' from it, so closing does not change the result.
-        MiConex1.Close()
+        Try
+            Comando1.ExecuteNonQuery()
+            ' CShort narrows the procedure's int return code to Short before it widens back to
+            ' Integer. A code outside -32768 to 32767 therefore raises OverflowException here instead
+            ' of being returned.
+            NuevaAcept = CShort(Comando1.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' ExecuteNonQuery has already filled the return parameter and NuevaAcept has been read
+            ' from it, so closing does not change the result.
+            MiConex1.Close()
+            Comando1.Dispose()
+        End Try
         Return NuevaAcept
 
     End Function
