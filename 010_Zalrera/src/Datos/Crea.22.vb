@@ -40,9 +40,10 @@ Partial Public Class Crea
 
         Catch ex As SqlClient.SqlException
 
-            ' Only SqlException is caught here. The user sees its message and the method goes on
-            ' to build the command.
+            ' Only SqlException is caught here. The user sees its message and the exception is
+            ' passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -469,15 +470,16 @@ Partial Public Class Crea
 
             ' Errors raised inside the procedure are not caught here and reach the caller as
             ' SqlException.
-            .ExecuteNonQuery()         ' execute command
+            Try
+                .ExecuteNonQuery()         ' execute command
 
-            ' The value is converted through Short before being widened to Integer, so it must lie
-            ' between -32768 and 32767. Anything outside that range throws OverflowException.
-            Intresultado = CType(.Parameters("@RETURN_VALUE").Value, Short)
+                ' The value is read as Integer, matching the Int return value parameter.
+                Intresultado = CType(.Parameters("@RETURN_VALUE").Value, Integer)
+            Finally
+                conex.Close()
+            End Try
 
         End With
-
-        conex.Close()
 
         ' The result is whatever the procedure returned, and this method gives it no meaning of
         ' its own.
