@@ -38,15 +38,15 @@ Partial Public Class Crea
         Dim Conexion As New SqlClient.SqlConnection(CadenaConexion)
         Dim retval As Integer
 
-        ' If Open fails with a SqlException, only the message box is shown and execution
-        ' continues. The later ExecuteNonQuery then runs on a closed connection and throws
-        ' InvalidOperationException, so the caller still sees an exception.
+        ' If Open fails with a SqlException, the message box is shown and the same exception
+        ' is then passed on to the caller.
         Try
             If Conexion.State <> ConnectionState.Open Then
                 Conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -390,15 +390,16 @@ Partial Public Class Crea
 
         ' The return value is filled in only after the procedure finishes. Any rows or counts it
         ' produces are ignored; only the return code is used.
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' CShort narrows the Int return code to Short before widening it back to Integer. Codes
-        ' outside -32768..32767 therefore raise OverflowException instead of being returned.
-        retval = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' This Close is reached only when ExecuteNonQuery and the cast both succeed. Any exception
-        ' above leaves the connection unclosed.
-        Conexion.Close()
+            ' CShort narrows the Int return code to Short before widening it back to Integer. Codes
+            ' outside -32768..32767 therefore raise OverflowException instead of being returned.
+            retval = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' This Close runs whether or not ExecuteNonQuery and the cast succeed.
+            Conexion.Close()
+        End Try
 
         Return retval
 
