@@ -98,6 +98,7 @@ ByVal numerofactura As Integer _
             Else : : End If
         Catch excepcion As SqlException
             MessageBox.Show(excepcion.Message)
+            Throw
         End Try
         Dim comando As New SqlCommand
         comando.Connection = conexion
@@ -392,12 +393,16 @@ ByVal numerofactura As Integer _
 
         ' The return value is filled in only after the procedure has run. It can be read only
         ' after this call.
-        comando.ExecuteNonQuery()
-        ' The return code goes through CShort before it is widened back to Integer. It must lie
-        ' between -32768 and 32767, or the conversion throws OverflowException. For example, a
-        ' return of 1 comes back as 1.
-        resultado = CShort(comando.Parameters.Item("@RETURN_VALUE").Value) 'Capturamos el valor de retorno
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            ' The return code goes through CShort before it is widened back to Integer. It must lie
+            ' between -32768 and 32767, or the conversion throws OverflowException. For example, a
+            ' return of 1 comes back as 1.
+            resultado = CShort(comando.Parameters.Item("@RETURN_VALUE").Value) 'Capturamos el valor de retorno
+        Finally
+            conexion.Close()
+            comando.Dispose()
+        End Try
         Return resultado
     End Function
 
