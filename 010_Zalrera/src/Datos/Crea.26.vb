@@ -23,6 +23,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         'Definimos la llamada al procedimiento almacendo
         Dim Comm As New SqlCommand
@@ -291,11 +292,14 @@ Partial Public Class Crea
         prmVR.Direction = ParameterDirection.ReturnValue
         Comm.Parameters.Add(prmVR)
         'Ejecutamos el procedimiento almacenado
-        Comm.ExecuteNonQuery()
-        ' The return value passes through CShort, so only codes from -32768 to 32767 convert. A
-        ' larger code throws OverflowException before the connection is closed.
-        Regs = CShort(Comm.Parameters.Item("@RETURN_VALUE").Value)
-        Conect.Close()
+        Try
+            Comm.ExecuteNonQuery()
+            ' The return value passes through CShort, so only codes from -32768 to 32767 convert. A
+            ' larger code throws OverflowException.
+            Regs = CShort(Comm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conect.Close()
+        End Try
         Return Regs
     End Function
 
