@@ -16,8 +16,8 @@ Partial Public Class Crea
         Dim cnn As New SqlClient.SqlConnection(CadenaConexion)
         Dim devolver As Integer
 
-        ' Only a SqlException from opening is caught, and its message is shown to the user without
-        ' stopping the method. The command below needs an open connection to run.
+        ' Only a SqlException from opening is caught, and its message is shown to the user before
+        ' it is thrown again. The command below needs an open connection to run.
         Try
             'comprobar abierta
             If cnn.State <> ConnectionState.Open Then
@@ -25,6 +25,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cms As New SqlClient.SqlCommand
@@ -355,13 +356,17 @@ Partial Public Class Crea
         cms.Parameters.Add(parReturn)
         ' The row count returned here is not used, because the result comes only from the RETURN
         ' value.
-        cms.ExecuteNonQuery()
+        Try
+            cms.ExecuteNonQuery()
 
-        ' The RETURN value goes through CShort before it is widened back to Integer, so the
-        ' procedure's code must stay between -32768 and 32767 or an OverflowException is thrown.
-        ' The name looked up here must match the one given at 326.
-        devolver = CShort(cms.Parameters("@RETURN_VALUE").Value)
-        cnn.Close()
+            ' The RETURN value goes through CShort before it is widened back to Integer, so the
+            ' procedure's code must stay between -32768 and 32767 or an OverflowException is thrown.
+            ' The name looked up here must match the one given where parReturn is declared.
+            devolver = CShort(cms.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cms.Dispose()
+            cnn.Close()
+        End Try
         Return devolver
 
     End Function
