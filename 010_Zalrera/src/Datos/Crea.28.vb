@@ -80,9 +80,8 @@ Partial Public Class Crea
 
         con = New SqlClient.SqlConnection(CadenaConexion)
 
-        ' A failure to open is only shown to the user in a message box, and the method carries on.
-        ' The connection then stays closed, so ExecuteNonQuery below throws
-        ' InvalidOperationException to the caller rather than returning a code.
+        ' A failure to open is shown to the user in a message box and then thrown again, so the
+        ' caller gets that exception and no command runs on the closed connection.
         Try
             ' A connection created on the line above starts Closed, so Open always runs.
             If con.State <> ConnectionState.Open Then
@@ -90,6 +89,7 @@ Partial Public Class Crea
             End If
         Catch exp As SqlClient.SqlException
             MessageBox.Show(exp.Message)
+            Throw
         End Try
 
         Dim cmd As SqlClient.SqlCommand
@@ -501,16 +501,20 @@ Partial Public Class Crea
 
         ' The line is written inside the procedure, so no rows come back. Any SqlException raised
         ' by the procedure, including a missing or unexpected parameter, leaves this method here.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' CShort narrows the procedure's return value to the range -32768 to 32767 before it
-        ' widens to Integer. A return of 40000 raises OverflowException instead of reaching the
-        ' caller. A procedure that ends without an explicit RETURN gives 0.
-        resultado = CShort(cmd.Parameters.Item("@RETURN_VALUE").Value)
+            ' CShort narrows the procedure's return value to the range -32768 to 32767 before it
+            ' widens to Integer. A return of 40000 raises OverflowException instead of reaching the
+            ' caller. A procedure that ends without an explicit RETURN gives 0.
+            resultado = CShort(cmd.Parameters.Item("@RETURN_VALUE").Value)
 
 
-        ' Only reached when the procedure ran and its return value fit in a Short.
-        con.Close()
+        Finally
+            ' Runs whether or not the procedure ran and its return value fit in a Short.
+            cmd.Dispose()
+            con.Close()
+        End Try
 
         Return resultado
 
