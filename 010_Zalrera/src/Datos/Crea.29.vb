@@ -29,11 +29,12 @@ Namespace Datos
             ' message box.
             Dim newConection As New SqlConnection(CadenaConexion)
             Try
-                ' Only SqlException is caught here, and its message is shown in a dialog. Any
-                ' other exception type propagates to the caller.
+                ' Only SqlException is caught here, and its message is shown in a dialog before
+                ' it is rethrown. Any other exception type propagates to the caller.
                 If newConection.State <> ConnectionState.Open Then newConection.Open()
             Catch err As SqlException
                 MessageBox.Show(err.Message)
+                Throw
             End Try
 
             Dim myCommand As New SqlCommand
@@ -303,14 +304,16 @@ Namespace Datos
             ' The row count returned by ExecuteNonQuery is ignored, and the outcome is taken only
             ' from the return code. Errors raised inside the procedure surface as SqlException and
             ' propagate to the caller.
-            myCommand.ExecuteNonQuery()
+            Try
+                myCommand.ExecuteNonQuery()
 
-            ' The return value is converted with CShort before it is widened to Integer, so only
-            ' codes from -32768 to 32767 come back. A larger code raises an OverflowException
-            ' here. The value is only filled in once ExecuteNonQuery has completed.
-            iResultado = CShort(myCommand.Parameters("@RETURN_VALUE").Value)
-
-            newConection.Close()
+                ' The return value is converted with CShort before it is widened to Integer, so only
+                ' codes from -32768 to 32767 come back. A larger code raises an OverflowException
+                ' here. The value is only filled in once ExecuteNonQuery has completed.
+                iResultado = CShort(myCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                newConection.Close()
+            End Try
             ' What each code means is decided by the procedure. This method only passes the code
             ' on.
             Return iResultado
