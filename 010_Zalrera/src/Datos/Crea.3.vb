@@ -148,9 +148,10 @@ Namespace Datos
             Try
                 If cn.State <> ConnectionState.Open Then cn.Open()
             Catch ex As SqlException
-                ' Only SqlException is caught and shown to the user. Any other exception raised by
-                ' Open goes straight to the caller.
+                ' Only SqlException is caught and shown to the user, then passed on to the caller.
+                ' Any other exception raised by Open goes straight to the caller.
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim cmdInsertar As New SqlCommand()
@@ -583,14 +584,16 @@ Namespace Datos
             ' The row count returned by ExecuteNonQuery is discarded. The only result this
             ' function reports is the procedure's RETURN value. Because no reader is left open,
             ' that value is already filled in once this call returns.
-            cmdInsertar.ExecuteNonQuery()
-
             Dim resultado As Integer
-            resultado = CShort(cmdInsertar.Parameters.Item("@RETURN_VALUE").Value)
+            Try
+                cmdInsertar.ExecuteNonQuery()
 
-            ' Close returns the connection to the ADO.NET pool. It is reached only when the call
-            ' above completes without throwing.
-            cn.Close()
+                resultado = CShort(cmdInsertar.Parameters.Item("@RETURN_VALUE").Value)
+            Finally
+                ' Close returns the connection to the ADO.NET pool. It is reached whether or not
+                ' the call above throws.
+                cn.Close()
+            End Try
 
             ' The meaning of each return code is set by dbo.gestion_NuevoArticulo, so callers must
             ' read it against that procedure's RETURN statements.
