@@ -18,9 +18,9 @@ Partial Public Class Crea
                 cnn.Open()
             End If
         Catch ex As SqlClient.SqlException
-            ' A SqlException while opening is shown to the user and not rethrown, so the caller
-            ' gets no error value from this block.
+            ' A SqlException while opening is shown to the user and then rethrown to the caller.
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
         Dim cmd As New SqlClient.SqlCommand
@@ -359,14 +359,20 @@ Partial Public Class Crea
         cmd.Parameters.Add(retAns)
         ' No result rows are read. The outcome of the insert is reported only through the return
         ' value.
-        cmd.ExecuteNonQuery()
+        Dim retorno As Integer
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' The return value is narrowed through CShort before widening to Integer. A result outside
-        ' -32768..32767 raises OverflowException here, and a null return value raises
-        ' InvalidCastException.
-        Dim retorno As Integer = CShort(cmd.Parameters.Item("@RETURN_VALUE").Value)
-        ' The connection is closed only on this path, after the return value has been copied out.
-        cnn.Close()
+            ' The return value is narrowed through CShort before widening to Integer. A result outside
+            ' -32768..32767 raises OverflowException here, and a null return value raises
+            ' InvalidCastException.
+            retorno = CShort(cmd.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' The connection is closed on every path, after the return value has been copied out
+            ' or an error has been raised.
+            cnn.Close()
+            cmd.Dispose()
+        End Try
         ' Whatever code the procedure returns is passed back unchanged, and its meaning is up to
         ' the procedure and the caller.
         Return retorno
