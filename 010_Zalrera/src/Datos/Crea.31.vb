@@ -8,13 +8,14 @@ Partial Public Class Crea
     ''' </summary>
     Public Function NuevoFacturaVentasComprasL(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Cliente As Integer, ByVal Nli As Integer, ByVal Articulo As String, ByVal Descripcion As String, ByVal Cantidad As Double, ByVal Precio As Double, ByVal Dto As Double, ByVal Dtolinea As Double, ByVal Comision1 As Double, ByVal Comision2 As Double, ByVal Idpverde As Integer, ByVal Iva As Integer, ByVal Idalmacen As Integer, ByVal Dtokilo As Double, ByVal Dtoeuros As Double, ByVal Comisioneuros1 As Double, ByVal Comisioneuros2 As Double, ByVal Canservida As Double, ByVal Lineacompleta As Boolean, ByVal Cajas As Integer, ByVal Largo As Double, ByVal Ancho As Double, ByVal Alto As Double, ByVal Nserie As String, ByVal Idtalla As Integer, ByVal Idcolor As Integer, ByVal idmodelo As Integer, ByVal Idacabado As Integer, ByVal Idplaca As Integer, ByVal Suplemento As Double, ByVal Tipo As Integer, ByVal Cantidadb As Double, ByVal Idpartida As Integer, ByVal Idincidencia As Integer, ByVal Peso As Double, ByVal Idembalaje As Integer, ByVal Descripcion2 As String, ByVal Observaciones As String, ByVal Idarticulo2 As String, ByVal Seriedoc As String, ByVal Numerodoc As Integer, ByVal Idusuario As Integer, ByVal Fijo As Boolean, ByVal Marco As Boolean, ByVal lateralizquierdoalto As Double, ByVal lateralizquierdoancho As Double, ByVal lateralderechoalto As Double, ByVal lateralderechoancho As Double, ByVal frontalalto As Double, ByVal frontalancho As Double, ByVal tipomarco As Integer, ByVal tipoplegable As Integer, ByVal plegablederechoalto As Double, ByVal plegablederechoancho As Double, ByVal plegableizquierdoalto As Double, ByVal plegableizquierdoancho As Double, ByVal ruta As String, ByVal lateralfijoanguloalto As Double, ByVal lateralfijoanguloancho As Double, ByVal lateralfijofrontalalto As Double, ByVal lateralfijofrontalancho As Double, ByVal serieticke As String, ByVal numeroticke As Integer, ByVal serieoferta As String, ByVal numerooferta As Integer, ByVal seriepedido As String, ByVal numeropedido As Integer, ByVal seriealbaran As String, ByVal numeroalbaran As Integer) As Integer
         Dim cn As New SqlClient.SqlConnection(CadenaConexion)
-        ' A failed open is only shown in a message box and not rethrown, so the code below still
-        ' builds and runs the command against this connection.
+        ' A failed open is shown in a message box and then rethrown, so no command is run against
+        ' a closed connection.
         Try
             ' A freshly built connection is closed, so this always opens it.
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cm As New SqlClient.SqlCommand
         cm.Connection = cn
@@ -263,12 +264,16 @@ Partial Public Class Crea
         prmReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(prmReturnValue)
         ' No rows are read, and the return value is filled in once execution finishes.
-        cm.ExecuteNonQuery()
-        ' The procedure's return code is narrowed to Short, so it must lie between -32768 and
-        ' 32767; a larger code throws OverflowException here, after the line has already been
-        ' written.
-        NuevoFacturaVentasComprasL = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The procedure's return code is narrowed to Short, so it must lie between -32768 and
+            ' 32767; a larger code throws OverflowException here, after the line has already been
+            ' written.
+            NuevoFacturaVentasComprasL = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+            cm.Dispose()
+        End Try
     End Function
 
 End Class
