@@ -17,13 +17,13 @@ Partial Public Class Crea
         ' result is returned.
         Dim sqlConexion As New SqlConnection(CadenaConexion)
         Dim Resultado As Integer
-        ' Only a SqlException raised while opening is caught. It is shown to the user, and the
-        ' method then carries on with the connection left unopened. In that case ExecuteNonQuery
-        ' below throws to the caller, which gets an exception rather than a result code. Any
+        ' Only a SqlException raised while opening is caught. It is shown to the user and then
+        ' thrown again, so the caller gets that exception rather than a result code. Any
         ' failure during execution is not caught here and also reaches the caller.
         Try : If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlComando As New SqlCommand
         sqlComando.Connection = sqlConexion
@@ -280,14 +280,18 @@ Partial Public Class Crea
         sqlComando.Parameters.Add(paramRetorno)
         ' The procedure's output rows and affected-row count are ignored. Only the return value is
         ' used.
-        sqlComando.ExecuteNonQuery()
-        ' CShort narrows the Int32 return value to Short before it is widened back into Integer.
-        ' Values from -32768 to 32767 pass through unchanged; for example, 1 becomes 1. A value
-        ' outside that range raises OverflowException in the conversion. If the procedure ends
-        ' without an explicit RETURN, SQL Server returns 0.
-        Resultado = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
-        ' Closing happens only on this success path and after the return value has been read.
-        sqlConexion.Close()
+        Try
+            sqlComando.ExecuteNonQuery()
+            ' CShort narrows the Int32 return value to Short before it is widened back into Integer.
+            ' Values from -32768 to 32767 pass through unchanged; for example, 1 becomes 1. A value
+            ' outside that range raises OverflowException in the conversion. If the procedure ends
+            ' without an explicit RETURN, SQL Server returns 0.
+            Resultado = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Closing happens on every path, after the return value has been read on success.
+            sqlConexion.Close()
+            sqlComando.Dispose()
+        End Try
         Return Resultado
     End Function
 
