@@ -48,6 +48,7 @@ Partial Public Class Crea
             ' Only SqlException is handled here. Any other exception from Open propagates to the
             ' caller.
             MessageBox.Show(prmEx.Message)
+            Throw
         End Try
         'Asignamos la conexión y el procedimiento almacenado a ejecutar
         sqlComando = New SqlClient.SqlCommand
@@ -392,12 +393,15 @@ Partial Public Class Crea
         ' The code is read back below through the name @RETURN_VALUE, so that lookup and this
         ' constructor must use the same spelling.
         sqlComando.Parameters.Add(sqlParametro69)
-        'Ejecutamos la instruccion
-        sqlComando.ExecuteNonQuery()
-        'Recogemos los valores de salida
-        CambioCadena = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
-        'Siempre hay que cerrar la conexión
-        sqlConexion.Close()
+        Try
+            'Ejecutamos la instruccion
+            sqlComando.ExecuteNonQuery()
+            'Recogemos los valores de salida
+            CambioCadena = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Siempre hay que cerrar la conexión
+            sqlConexion.Close()
+        End Try
         'Devolvemos el valor
         NuevoOrdenTrabajoL = CambioCadena
     End Function
@@ -432,6 +436,7 @@ Partial Public Class Crea
         Catch prmEx As SqlClient.SqlException
             ' Only SqlException is handled here. Other exceptions from Open reach the caller.
             MessageBox.Show(prmEx.Message)
+            Throw
         End Try
         'Asignamos la conexión y el procedimiento almacenado a ejecutar
         sqlComando = New SqlClient.SqlCommand
@@ -588,12 +593,15 @@ Partial Public Class Crea
         ' The value is read back below by the name @RETURN_VALUE, which must match the name given
         ' here.
         sqlComando.Parameters.Add(sqlParametro24)
-        'Ejecutamos la instruccion
-        sqlComando.ExecuteNonQuery()
-        'Recogemos los valores de salida
-        CambioCadena = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
-        'Siempre hay que cerrar la conexión
-        sqlConexion.Close()
+        Try
+            'Ejecutamos la instruccion
+            sqlComando.ExecuteNonQuery()
+            'Recogemos los valores de salida
+            CambioCadena = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Siempre hay que cerrar la conexión
+            sqlConexion.Close()
+        End Try
         'Devolvemos el valor
         NuevoEntradaAlmacenL = CambioCadena
     End Function
