@@ -12,14 +12,14 @@ Partial Public Class Crea
     Public Function NuevoAgente(ByVal CadenaConexion As String, ByVal Idagente As Integer, ByVal Nombre As String, ByVal Direccion As String, ByVal Poblacion As String, ByVal Cp As String, ByVal Provincia As String, ByVal Cif As String, ByVal Telefono As String, ByVal Fax As String, ByVal Email As String, ByVal Iva As Integer, ByVal Comision As Double, ByVal Retencion As Double, ByVal Ctacontable As String, ByVal Basefija As Double, ByVal Falta As Date, ByVal Observaciones As String, ByVal Idzona As Integer, ByVal Idruta As Integer, ByVal Banco As String, ByVal Dirban As String, ByVal Poban As String, ByVal Cpban As String, ByVal Proban As String, ByVal Ccc As String, ByVal Movil As String, ByVal Irpf As Boolean, ByVal Tipo As Integer, ByVal Porcentajefijo As Double, ByVal imagen As String, ByVal password As String) As Integer
         Dim Conexion As New SqlConnection(CadenaConexion)
 
-        ' If Open fails, the message is shown in a dialog and execution carries on. The later
-        ' ExecuteNonQuery then throws InvalidOperationException on the unopened connection, so the
-        ' caller gets an exception rather than a return code. Only SqlException is caught here;
-        ' any other exception from Open reaches the caller directly.
+        ' If Open fails, the message is shown in a dialog and the SqlException is thrown again, so
+        ' the caller gets that exception rather than a return code. Only SqlException is caught
+        ' here; any other exception from Open reaches the caller directly.
         Try
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlCommand
@@ -166,11 +166,14 @@ Partial Public Class Crea
         Parvalor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Parvalor)
 
-        Comando.ExecuteNonQuery()
-        ' CShort narrows the Int return code to 16 bits before it widens back to Integer. A code
-        ' outside -32768..32767 throws OverflowException instead of being returned.
-        NuevoAgente = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' CShort narrows the Int return code to 16 bits before it widens back to Integer. A code
+            ' outside -32768..32767 throws OverflowException instead of being returned.
+            NuevoAgente = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 
@@ -181,6 +184,7 @@ Partial Public Class Crea
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlCommand
@@ -252,11 +256,14 @@ Partial Public Class Crea
         Parvalor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Parvalor)
 
-        Comando.ExecuteNonQuery()
-        ' The same 16-bit narrowing applies here: a return code beyond the Short range throws
-        ' instead of being returned.
-        NuevoContador = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' The same 16-bit narrowing applies here: a return code beyond the Short range throws
+            ' instead of being returned.
+            NuevoContador = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -270,6 +277,7 @@ Partial Public Class Crea
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlCommand
@@ -309,9 +317,12 @@ Partial Public Class Crea
         Parvalor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Parvalor)
 
-        Comando.ExecuteNonQuery()
-        NuevaNota = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            NuevaNota = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -327,6 +338,7 @@ Partial Public Class Crea
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlCommand
@@ -464,9 +476,12 @@ Partial Public Class Crea
         Comando.Parameters.Add(Parvalor)
         ' The row count returned by ExecuteNonQuery is discarded; the method's result comes only
         ' from the return value.
-        Comando.ExecuteNonQuery()
-        NuevoEfectoCobrar = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            NuevoEfectoCobrar = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -481,6 +496,7 @@ Partial Public Class Crea
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlCommand
@@ -614,9 +630,12 @@ Partial Public Class Crea
         Comando.Parameters.Add(Parvalor)
         ' As in the receivable method, only the RETURN code is read, and any code outside the
         ' Short range throws in the next line.
-        Comando.ExecuteNonQuery()
-        NuevoEfectoPagar = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            NuevoEfectoPagar = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 
