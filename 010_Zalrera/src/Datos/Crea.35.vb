@@ -10,14 +10,13 @@ Partial Public Class Crea
     ''' <summary>
     ''' Registers a bank through dbo.gestion_NuevoBanco and returns the procedure's RETURN code.
     ''' Every argument is sent as given; nothing is checked here. The method opens its own
-    ''' connection from CadenaConexion and closes it after a normal run.
+    ''' connection from CadenaConexion and closes it when the call ends.
     ''' </summary>
     Public Function NuevoBanco(ByVal CadenaConexion As String, ByVal Nombre As String, ByVal Direccion As String, ByVal Poblacion As String, ByVal Codpostal As String, ByVal provincia As String, ByVal director As String, ByVal pcontacto As String, ByVal sucursal As String, ByVal observaciones As String, ByVal telefono As String, ByVal fax As String, ByVal entidad As String, ByVal oficina As String, ByVal dc As String, ByVal cuenta As String, ByVal ctacontable As String, ByVal ctaahorro As String, ByVal ctariesgo As String, ByVal ctadescuento As String, ByVal ctapagares As String, ByVal ctagastos As String, ByVal Riesgo As Double, ByVal Consumido As Double, ByVal diasdemora As Integer) As Integer
         Dim nCon As SqlConnection = New SqlConnection(CadenaConexion)
-        Dim Salida As Short
-        ' Only SqlException is caught here. Its message is shown and the method carries on.
-        ' ExecuteNonQuery needs an open connection, so after a failed Open it throws
-        ' InvalidOperationException, and the caller gets that exception instead of a result code.
+        Dim Salida As Integer
+        ' Only SqlException is caught here. Its message is shown and the exception is thrown
+        ' again, so the caller gets the original failure instead of a result code.
         ' A malformed connection string fails earlier, in the SqlConnection constructor, with
         ' ArgumentException.
         Try
@@ -26,6 +25,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As SqlCommand = New SqlCommand
@@ -124,13 +124,17 @@ Partial Public Class Crea
         cmd.Parameters.Add(Return_Valor)
 
 
-        cmd.ExecuteNonQuery()
-        ' The procedure's RETURN value can be read only after ExecuteNonQuery has finished. It
-        ' passes through a Short, so result codes must lie between -32768 and 32767. A larger
-        ' value raises OverflowException here. A procedure that ends without an explicit RETURN
-        ' yields 0.
-        Salida = cmd.Parameters("@RETURN_VALUE").Value
-        nCon.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The procedure's RETURN value, the new bank's id, can be read only after
+            ' ExecuteNonQuery has finished. It is kept as Integer, so an id above 32767 reaches the
+            ' caller whole. A procedure that ends without an explicit RETURN yields 0.
+            Salida = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            cmd.Dispose()
+            nCon.Close()
+            nCon.Dispose()
+        End Try
         NuevoBanco = Salida
 
     End Function
@@ -142,20 +146,20 @@ Partial Public Class Crea
     ''' Registers a customer through dbo.gestion_NuevoCliente and returns the procedure's RETURN
     ''' code. Every argument is sent as given, with no checks here. The caller supplies idcliente.
     ''' Booleans, flags passed as strings, and puntoverde all go as Bit. The method uses its own
-    ''' connection, which is closed after a normal run.
+    ''' connection, which is closed when the call ends.
     ''' </summary>
     Public Function NuevoCliente(ByVal CadenaConexion As String, ByVal idcliente As Integer, ByVal nombrefiscal As String, ByVal nombrecomercial As String, ByVal cif As String, ByVal fechaalta As DateTime, ByVal observaciones As String, ByVal idtipocliente As Integer, ByVal idformadepago As Integer, ByVal cuentacontable As String, ByVal recargo As String, ByVal catalogo As String, ByVal muestras As Boolean, ByVal apoyos As Boolean, ByVal maquetas As Boolean, ByVal expositores As Boolean, ByVal pedidominimo As Boolean, ByVal pedminimo As Double, ByVal bloquear As Boolean, ByVal idtransportista As Integer, ByVal tipofactura As Integer, ByVal portes As Integer, ByVal dtohabitual As Double, ByVal dtopp As Double, ByVal facturara As Decimal, ByVal mesvacaciones As Integer, ByVal recargovacaciones As Double, ByVal riesgoconcedido As Double, ByVal riesgodispuesto As Double, ByVal riesgoactual As Double, ByVal modoretencion As Integer, ByVal irpf As Boolean, ByVal clavemailing As Integer, ByVal dia1 As Integer, ByVal dia2 As Integer, ByVal dia3 As Integer, ByVal pendientefacturar As Double, ByVal albaranfactura As Integer, ByVal idzona As Integer, ByVal idruta As Integer, ByVal idagente As Integer, ByVal idagente2 As Integer, ByVal comision As Double, ByVal comision2 As Double, ByVal recargofinanciero As Double, ByVal puntoverde As Integer, ByVal iva As Integer, ByVal polizacredito As String, ByVal impoliza As Double, ByVal motivobloqueo As String, ByVal fnacimiento As DateTime, ByVal sexo As Integer, ByVal nifconyuge As String, ByVal nombreconyuge As String, ByVal lugarnaci As String, ByVal profesion As String, ByVal fcaducidad As DateTime, ByVal tipocarnet As String, ByVal lugar As String, ByVal direccion As String, ByVal cpostal As String, ByVal poblacion As String, ByVal provincia As String, ByVal pais As String, ByVal numero As String, ByVal escalera As String, ByVal piso As String, ByVal puerta As String, ByVal departamento As String, ByVal contacto As String, ByVal telefono As String, ByVal fax As String, ByVal email As String, ByVal extension As String, ByVal titulolicencia As String, ByVal agenciacomisiones As Integer, ByVal paginaweb As String, ByVal seriefactura As String, ByVal banco As String, ByVal bancoccc As String, ByVal bancodireccion As String, ByVal bancopoblacion As String, ByVal bancoprovincia As String, ByVal bancopais As String, ByVal bancotelefono As String, ByVal bancofax As String, ByVal bancocontacto As String, ByVal bancoobs As String, ByVal idtipodto As Integer, ByVal direccionF As String, ByVal poblacionF As String, ByVal provinciaF As String, ByVal cpostalF As String, ByVal telefonoF As String, ByVal contactoF As String, ByVal departamentoF As String, ByVal faxF As String, ByVal telefono2 As String, ByVal telefono3 As String, ByVal telefono4 As String, ByVal telefono5 As String, ByVal telefono6 As String, ByVal movil As String, ByVal cee As Boolean, ByVal extranjero As Boolean, ByVal Tarifa As Integer, ByVal numerofactura As Integer) As Integer
         Dim nCon As SqlConnection = New SqlConnection(CadenaConexion)
         Dim Salida As Short
-        ' As in NuevoBanco, a failed Open is shown to the user and execution continues. The
-        ' exception the caller then sees comes from ExecuteNonQuery, which needs an open
-        ' connection.
+        ' As in NuevoBanco, a failed Open is shown to the user and the SqlException is thrown
+        ' again, so the caller sees the original failure.
         Try
             If nCon.State <> ConnectionState.Open Then
                 nCon.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As SqlCommand = New SqlCommand
@@ -526,12 +530,17 @@ Partial Public Class Crea
         cmd.Parameters.Add(Return_Valor)
 
 
-        cmd.ExecuteNonQuery()
-        ' Same rule as for banks: the RETURN value is read only after execution, and it must fit
-        ' in the Short range (-32768 to 32767) or an OverflowException is raised. A procedure that
-        ' ends without an explicit RETURN yields 0.
-        Salida = cmd.Parameters("@RETURN_VALUE").Value
-        nCon.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The RETURN value is read only after execution, and it passes through a Short, so it
+            ' must fit in the range -32768 to 32767 or an OverflowException is raised. A procedure
+            ' that ends without an explicit RETURN yields 0.
+            Salida = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            cmd.Dispose()
+            nCon.Close()
+            nCon.Dispose()
+        End Try
         NuevoCliente = Salida
 
     End Function
