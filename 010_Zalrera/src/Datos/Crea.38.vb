@@ -25,6 +25,7 @@ Partial Public Class Crea
             End If
         Catch exc As SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
 
@@ -115,13 +116,15 @@ Partial Public Class Crea
 
         'Ejecuto la consulta
 
-        cm.ExecuteNonQuery()
-        ' The return code is narrowed with CShort, so it must lie between -32768 and 32767. A
-        ' larger code throws OverflowException here, even though the result is an Integer.
-        resultado = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
-
-        'cerramos la conexion
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The return code is narrowed with CShort, so it must lie between -32768 and 32767. A
+            ' larger code throws OverflowException here, even though the result is an Integer.
+            resultado = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            'cerramos la conexion
+            cn.Close()
+        End Try
 
 
         Return resultado
@@ -149,6 +152,7 @@ Partial Public Class Crea
             End If
         Catch exc As SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         cm = New SqlCommand
@@ -192,12 +196,14 @@ Partial Public Class Crea
         cm.Parameters.Add(prmRETURN_VALUE)
 
         'Ejecuto la consulta
-        cm.ExecuteNonQuery()
-        ' The code must fit in a Short, as it must in NuevoEnvioL.
-        resultado = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
-
-        'cerramos la conexion
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The code must fit in a Short, as it must in NuevoEnvioL.
+            resultado = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            'cerramos la conexion
+            cn.Close()
+        End Try
 
         Return resultado
 
@@ -227,6 +233,7 @@ Partial Public Class Crea
             End If
         Catch exc As SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         cm = New SqlCommand
@@ -305,12 +312,14 @@ Partial Public Class Crea
         cm.Parameters.Add(prmRETURN_VALUE)
 
         'Ejecuto la consulta
-        cm.ExecuteNonQuery()
-        ' The code must fit in a Short, as it must in the other two methods.
-        resultado = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
-
-        'cerramos la conexion
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The code must fit in a Short, as it must in the other two methods.
+            resultado = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            'cerramos la conexion
+            cn.Close()
+        End Try
 
 
         Return resultado
