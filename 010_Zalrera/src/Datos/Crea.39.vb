@@ -115,9 +115,9 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             ' Only SqlException is caught here. It is shown in a modal box that blocks until the
-            ' user closes it and is not rethrown, so execution goes on to build and run the
-            ' command.
+            ' user closes it and is then rethrown, so the command is not built or run.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -551,18 +551,22 @@ Partial Public Class Crea
 
 
             '' Ejecutar 
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
 
-            ' CShort narrows the procedure's return value to Short before it widens back into the
-            ' Integer result. A code outside -32768..32767 therefore throws OverflowException: -1
-            ' comes back as -1, but 40000 throws. A procedure that ends without RETURN gives 0.
-            ' The value is only filled in after ExecuteNonQuery has finished.
-            intStatus = CShort(.Parameters("@RETURN_VALUE").Value)
+                ' CShort narrows the procedure's return value to Short before it widens back into
+                ' the Integer result. A code outside -32768..32767 therefore throws
+                ' OverflowException: -1 comes back as -1, but 40000 throws. A procedure that ends
+                ' without RETURN gives 0. The value is only filled in after ExecuteNonQuery has
+                ' finished.
+                intStatus = CShort(.Parameters("@RETURN_VALUE").Value)
+
+            Finally
+                ' Cierra la conexion
+                SQLconexion.Close()
+            End Try
 
         End With
-
-        ' Cierra la conexion
-        SQLconexion.Close()
 
         ' Reached only when ExecuteNonQuery did not throw; a SQL error raised while running the
         ' procedure propagates to the caller instead of producing a status.
