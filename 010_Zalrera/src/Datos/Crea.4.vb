@@ -16,12 +16,12 @@ Partial Public Class Crea
         Dim con As New SqlConnection(CadenaConexion)
         Try
             ' A new SqlConnection always starts Closed. Only SqlException from Open is caught.
-            ' After the message box, execution goes on to ExecuteNonQuery, which then throws
-            ' InvalidOperationException on the unopened connection, so callers still receive an
-            ' exception.
+            ' After the message box it is thrown again, so callers receive that exception and no
+            ' command runs on the unopened connection.
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -48,13 +48,17 @@ Partial Public Class Crea
 
         ' The return value is filled in only after this call completes, so it must be read
         ' afterwards.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
-        ' Under Option Strict Off, the Int return value is converted implicitly to Short. Ids must
-        ' therefore lie in -32768..32767: a procedure returning 40000 raises OverflowException
-        ' here. Return then widens the Short back to Integer.
+        ' The Int return value is kept as Integer, so an id above 32767 reaches the caller whole
+        ' and nothing after the call above can throw with the connection still open.
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
         Return id_tipo
@@ -66,6 +70,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -84,9 +89,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -99,6 +109,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -129,9 +140,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -151,6 +167,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -207,9 +224,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -226,6 +248,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -244,9 +267,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -267,6 +295,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -293,9 +322,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_hecho As Short
+        Dim id_hecho As Integer
 
         id_hecho = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -316,6 +350,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -330,9 +365,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_servicio As Short
+        Dim id_servicio As Integer
 
         id_servicio = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -349,6 +389,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -367,9 +408,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -386,6 +432,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -412,9 +459,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -431,6 +483,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -445,9 +498,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_zona As Short
+        Dim id_zona As Integer
 
         id_zona = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -468,6 +526,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -486,7 +545,12 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
         Dim id_cp As Short
 
@@ -509,6 +573,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -539,9 +604,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_zona As Short
+        Dim id_zona As Integer
 
         id_zona = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -558,6 +628,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -572,9 +643,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_ruta As Short
+        Dim id_ruta As Integer
 
         id_ruta = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -591,6 +667,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -633,9 +710,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_centro As Short
+        Dim id_centro As Integer
 
         id_centro = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
@@ -655,6 +737,7 @@ Partial Public Class Crea
             If con.State <> ConnectionState.Open Then con.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         cmd.Connection = con
@@ -677,9 +760,14 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(RETURN_VALUE)
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            con.Close()
+            Throw
+        End Try
 
-        Dim id_tipo As Short
+        Dim id_tipo As Integer
 
         id_tipo = cmd.Parameters("@RETURN_VALUE").Value
         con.Close()
