@@ -13,13 +13,14 @@ Partial Public Class Crea
         Dim Conexion As New SqlClient.SqlConnection(CadenaConexion)
         Dim Devolver As Integer
         Try
-            ' A failed open is reported only through the message box, and execution then carries
-            ' on to build and run the command.
+            ' A failed open is reported through the message box and the exception is then raised
+            ' again to the caller, so the command is never built or run.
             If (Conexion.State <> ConnectionState.Open) Then
                 Conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComs As New SqlClient.SqlCommand
@@ -182,12 +183,16 @@ Partial Public Class Crea
         SqlComs.Parameters.Add(RetVal)
 
         'Ejecuto el comando
-        SqlComs.ExecuteNonQuery()
+        Try
+            SqlComs.ExecuteNonQuery()
 
-        ' CShort narrows the procedure's int return code, so only codes from -32768 to 32767 fit;
-        ' a code such as 40000 throws OverflowException instead of being returned.
-        Devolver = CShort(SqlComs.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+            ' CShort narrows the procedure's int return code, so only codes from -32768 to 32767
+            ' fit; a code such as 40000 throws OverflowException instead of being returned.
+            Devolver = CShort(SqlComs.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+            SqlComs.Dispose()
+        End Try
         Return Devolver
 
     End Function
