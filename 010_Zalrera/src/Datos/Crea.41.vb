@@ -9,8 +9,10 @@ Namespace Datos
         ''' Inserts one technical-service job by calling dbo.gestion_NuevoSAT1 and returns that
         ''' procedure's RETURN code. Only Ejercicio, Centro, Serie and Numero are required. Every
         ''' optional value is sent as given, so an omitted argument reaches the procedure as 0,
-        ''' False, an empty string or 1/1/2000, never as NULL. Each call opens its own connection
-        ''' from CadenaConexion.
+        ''' False, an empty string or 1/1/2000, never as NULL. Seriealbaran and Numeroalbaran are
+        ''' the exception: as in the invoice headers, a service job's header (table sat, and
+        ''' ActualizaSAT1) keeps no delivery note, so they are not sent. Each call opens its own
+        ''' connection from CadenaConexion.
         ''' </summary>
         Public Function NuevoSAT1(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, _
         ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, Optional ByVal serieticke As String = "", Optional ByVal numeroticke As Integer = 0, Optional ByVal serieoferta As String = "", Optional ByVal numerooferta As Integer = 0, Optional ByVal seriepedido As String = "", Optional ByVal numeropedido As Integer = 0, Optional ByVal Seriealbaran As String = "", Optional ByVal Numeroalbaran As Integer = 0, Optional ByVal Seriefactura As String = "", Optional ByVal Numerofactura As Integer = 0, Optional ByVal idcliente As Integer = 0, Optional ByVal Dto As Double = 0, Optional ByVal Dtopp As Double = 0, Optional ByVal Idfpago As Integer = 0, Optional ByVal Fecha As DateTime = #1/1/2000#, Optional ByVal Entregado As Double = 0, Optional ByVal Observaciones As String = "", Optional ByVal Facturado As Boolean = False, Optional ByVal Contabilizado As Boolean = False, Optional ByVal pagado As Boolean = False, Optional ByVal Naturaleza As String = "", Optional ByVal Idcuenta As String = "", Optional ByVal Idcuentaabono As String = "", Optional ByVal Iva As Integer = 0, Optional ByVal Bultos As Integer = 0, Optional ByVal Idagente1 As Integer = 0, Optional ByVal Comision1 As Double = 0, Optional ByVal Idagente2 As Integer = 0, Optional ByVal Comision2 As Double = 0, Optional ByVal Idmoneda As Integer = 0, Optional ByVal Kilos As Double = 0, Optional ByVal Completo As Boolean = False, Optional ByVal idzona As Integer = 0, Optional ByVal Idrepartidor As Integer = 0, Optional ByVal Aceptado As Boolean = False, Optional ByVal Portes As Double = 0, Optional ByVal Suplidos As Double = 0, Optional ByVal Pverde As Boolean = False, Optional ByVal Reqfinanciero As Double = 0, Optional ByVal Fecsalida As Date = #1/1/2000#, Optional ByVal Idtipoportes As Integer = 0, Optional ByVal Idtransporte As Integer = 0, Optional ByVal Expedicion As String = "", Optional ByVal tracking As String = "", Optional ByVal fecprevistasalida As DateTime = #1/1/2000#, Optional ByVal idcodigoespecia As Integer = 0, Optional ByVal fecprevisto As DateTime = #1/1/2000#, Optional ByVal caja As Integer = 0, Optional ByVal feccontable As DateTime = #1/1/2000#, Optional ByVal idincidencias As Integer = 0, Optional ByVal fecservicio As DateTime = #1/1/2000#, Optional ByVal fecvisita As DateTime = #1/1/2000#, Optional ByVal liqcomision1 As Boolean = False, Optional ByVal liqcomision2 As Boolean = False, Optional ByVal idtecnico As Integer = 0, Optional ByVal fecreparacion As DateTime = #1/1/2000#, Optional ByVal bi1 As Double = 0, Optional ByVal bi2 As Double = 0, Optional ByVal bi3 As Double = 0, Optional ByVal bi4 As Double = 0, Optional ByVal bi5 As Double = 0, Optional ByVal bi6 As Double = 0, Optional ByVal bi7 As Double = 0, Optional ByVal iva1 As Double = 0, Optional ByVal iva2 As Double = 0, Optional ByVal iva3 As Double = 0, Optional ByVal iva4 As Double = 0, Optional ByVal iva5 As Double = 0, Optional ByVal iva6 As Double = 0, Optional ByVal iva7 As Double = 0, Optional ByVal irq1 As Double = 0, Optional ByVal irq2 As Double = 0, Optional ByVal irq3 As Double = 0, Optional ByVal irq4 As Double = 0, Optional ByVal irq5 As Double = 0, Optional ByVal irq6 As Double = 0, Optional ByVal irq7 As Double = 0, Optional ByVal irpf1 As Double = 0, Optional ByVal irpf2 As Double = 0, Optional ByVal irpf3 As Double = 0, Optional ByVal irpf4 As Double = 0, Optional ByVal irpf5 As Double = 0, Optional ByVal irpf6 As Double = 0, Optional ByVal irpf7 As Double = 0, Optional ByVal rectificativa As Integer = 0, Optional ByVal serierectificativa As String = "", Optional ByVal numerorectificativa As Integer = 0, Optional ByVal asunto As String = "", Optional ByVal personacontacto As String = "", Optional ByVal feccomienzo As DateTime = #1/1/2000#, Optional ByVal fecfinalizacion As DateTime = #1/1/2000#, Optional ByVal estado As Integer = 0, Optional ByVal fectope As DateTime = #1/1/2000#, Optional ByVal idusuario As Integer = 0, Optional ByVal idproveedor As Integer = 0, Optional ByVal idserviciocontratado As Integer = 0, Optional ByVal idportes As Integer = 0, Optional ByVal idcde As Integer = 0, Optional ByVal idreembolso As Integer = 0, Optional ByVal copia As Boolean = False, Optional ByVal fechacopia As DateTime = #1/1/2000#) As Integer
@@ -20,9 +22,10 @@ Namespace Datos
                 ' always starts Closed, so Open always runs on this path.
                 If cn.State <> 1 Then cn.Open()
             Catch ex As SqlException
-                ' Only SqlException is caught here, and only its message text is shown to the
-                ' user.
+                ' Only SqlException is caught here. Its message text is shown to the user and
+                ' the exception is then passed on to the caller.
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
             Dim cms As SqlCommand = New SqlCommand
             ' This is a Short even though the function returns an Integer. The value read into it
@@ -494,14 +497,17 @@ Namespace Datos
             cms.Parameters.Add(sparam110)
             ' The affected-row count returned by ExecuteNonQuery is not used. The outcome reaches
             ' the caller only through the RETURN value read below.
-            cms.ExecuteNonQuery()
-            ' The RETURN_VALUE parameter is filled only after ExecuteNonQuery has finished, so it
-            ' must be read here and not earlier. The Int result is narrowed to Short and then
-            ' widened back to Integer on return. A code outside -32768 to 32767 raises an
-            ' OverflowException at this line, so the procedure's codes must stay within that
-            ' range.
-            returnvalue = CShort(cms.Parameters("@RETURN_VALUE").Value)
-            cn.Close()
+            Try
+                cms.ExecuteNonQuery()
+                ' The RETURN_VALUE parameter is filled only after ExecuteNonQuery has finished, so
+                ' it must be read here and not earlier. The Int result is narrowed to Short and
+                ' then widened back to Integer on return. A code outside -32768 to 32767 raises an
+                ' OverflowException at this line, so the procedure's codes must stay within that
+                ' range.
+                returnvalue = CShort(cms.Parameters("@RETURN_VALUE").Value)
+            Finally
+                cn.Close()
+            End Try
             Return returnvalue
         End Function
     End Class
