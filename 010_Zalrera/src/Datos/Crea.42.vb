@@ -79,6 +79,7 @@ Namespace Datos
                 ' The message box is modal and blocks the calling thread until it is closed, so
                 ' these methods need a Windows Forms context to show it.
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             'Declaramos el objeto Comando.
@@ -412,12 +413,14 @@ Namespace Datos
 
 
             'Ejecutamos la query.
-            MiComando.ExecuteNonQuery()
-            'Obtenemos el valor de retorno.
-            Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
-
-            'Cerramos la conexión.
-            MiConexion.Close()
+            Try
+                MiComando.ExecuteNonQuery()
+                'Obtenemos el valor de retorno.
+                Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
+            Finally
+                'Cerramos la conexión.
+                MiConexion.Close()
+            End Try
 
             ' The return code was read as Short and then widened, so the procedure must return a
             ' value between -32768 and 32767; a value such as 40000 would raise OverflowException
@@ -455,6 +458,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             'Declaramos el objeto Comando.
@@ -508,12 +512,14 @@ Namespace Datos
 
 
             'Ejecutamos la query.
-            MiComando.ExecuteNonQuery()
-            'Obtenemos el valor de retorno.
-            Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
-
-            'Cerramos la conexión.
-            MiConexion.Close()
+            Try
+                MiComando.ExecuteNonQuery()
+                'Obtenemos el valor de retorno.
+                Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
+            Finally
+                'Cerramos la conexión.
+                MiConexion.Close()
+            End Try
 
             ' As in NuevoSATL, the return code must fit in a Short before it is widened to
             ' Integer.
@@ -552,6 +558,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             'Declaramos el objeto Comando.
@@ -630,12 +637,14 @@ Namespace Datos
 
 
             'Ejecutamos la query.
-            MiComando.ExecuteNonQuery()
-            'Obtenemos el valor de retorno.
-            Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
-
-            'Cerramos la conexión.
-            MiConexion.Close()
+            Try
+                MiComando.ExecuteNonQuery()
+                'Obtenemos el valor de retorno.
+                Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
+            Finally
+                'Cerramos la conexión.
+                MiConexion.Close()
+            End Try
 
             ' The return code must fit in a Short, as in the other methods.
             Return Resultado
@@ -671,6 +680,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             'Declaramos el objeto Comando.
@@ -738,12 +748,14 @@ Namespace Datos
 
 
             'Ejecutamos la query.
-            MiComando.ExecuteNonQuery()
-            'Obtenemos el valor de retorno.
-            Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
-
-            'Cerramos la conexión.
-            MiConexion.Close()
+            Try
+                MiComando.ExecuteNonQuery()
+                'Obtenemos el valor de retorno.
+                Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
+            Finally
+                'Cerramos la conexión.
+                MiConexion.Close()
+            End Try
 
             ' The return code must fit in a Short, as in the other methods.
             Return Resultado
@@ -778,6 +790,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             'Declaramos el objeto Comando.
@@ -824,12 +837,14 @@ Namespace Datos
 
 
             'Ejecutamos la query.
-            MiComando.ExecuteNonQuery()
-            'Obtenemos el valor de retorno.
-            Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
-
-            'Cerramos la conexión.
-            MiConexion.Close()
+            Try
+                MiComando.ExecuteNonQuery()
+                'Obtenemos el valor de retorno.
+                Resultado = CType(MiComando.Parameters.Item("@RETURN_VALUE").Value, Short)
+            Finally
+                'Cerramos la conexión.
+                MiConexion.Close()
+            End Try
 
             ' The return code must fit in a Short, as in the other methods.
             Return Resultado
