@@ -40,6 +40,7 @@ Partial Public Class Crea
             If sql_Cn.State <> ConnectionState.Open Then sql_Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sql_Cm As New SqlCommand
@@ -411,14 +412,16 @@ Partial Public Class Crea
         sql_devuelve.Direction = ParameterDirection.ReturnValue
         sql_Cm.Parameters.Add(sql_devuelve)
 
-        'Ejecutamos el procedimiento almacenado
-        sql_Cm.ExecuteNonQuery()
+        Try
+            'Ejecutamos el procedimiento almacenado
+            sql_Cm.ExecuteNonQuery()
 
-        'Devolvemos el valor retornado
-        NuevoM300 = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
-
-        'Cerramos la conexion
-        sql_Cn.Close()
+            'Devolvemos el valor retornado
+            NuevoM300 = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Cerramos la conexion
+            sql_Cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -443,6 +446,7 @@ Partial Public Class Crea
             If sql_Cn.State <> ConnectionState.Open Then sql_Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sql_Cm As New SqlCommand
@@ -554,14 +558,16 @@ Partial Public Class Crea
         sql_devuelve.Direction = ParameterDirection.ReturnValue
         sql_Cm.Parameters.Add(sql_devuelve)
 
-        'Ejecutamos el procedimiento almacenado
-        sql_Cm.ExecuteNonQuery()
+        Try
+            'Ejecutamos el procedimiento almacenado
+            sql_Cm.ExecuteNonQuery()
 
-        'Devolvemos el valor retornado
-        NuevoM347 = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
-
-        'Cerramos la conexion
-        sql_Cn.Close()
+            'Devolvemos el valor retornado
+            NuevoM347 = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Cerramos la conexion
+            sql_Cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -587,6 +593,7 @@ Partial Public Class Crea
             If sql_Cn.State <> ConnectionState.Open Then sql_Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sql_Cm As New SqlCommand
@@ -680,14 +687,16 @@ Partial Public Class Crea
         sql_devuelve.Direction = ParameterDirection.ReturnValue
         sql_Cm.Parameters.Add(sql_devuelve)
 
-        'Ejecutamos el procedimiento almacenado
-        sql_Cm.ExecuteNonQuery()
+        Try
+            'Ejecutamos el procedimiento almacenado
+            sql_Cm.ExecuteNonQuery()
 
-        'Devolvemos el valor retornado
-        NuevoM347L = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
-
-        'Cerramos la conexion
-        sql_Cn.Close()
+            'Devolvemos el valor retornado
+            NuevoM347L = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Cerramos la conexion
+            sql_Cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -705,6 +714,7 @@ Partial Public Class Crea
             If sql_Cn.State <> ConnectionState.Open Then sql_Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sql_Cm As New SqlCommand
@@ -721,21 +731,23 @@ Partial Public Class Crea
         sql_Descripcion.Value = Descripcion
         sql_Cm.Parameters.Add(sql_Descripcion)
 
-        ' As in the other routines, the RETURN value is read after execution and passes through
-        ' CShort.
+        ' As in the other routines, the RETURN value is read after execution. It is the new
+        ' concept's id, so CInt keeps it whole.
         Dim sql_devuelve As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ' Hay que indicar la direccion 
         sql_devuelve.Direction = ParameterDirection.ReturnValue
         sql_Cm.Parameters.Add(sql_devuelve)
 
-        'Ejecutamos el procedimiento almacenado
-        sql_Cm.ExecuteNonQuery()
+        Try
+            'Ejecutamos el procedimiento almacenado
+            sql_Cm.ExecuteNonQuery()
 
-        'Devolvemos el valor retornado
-        NuevoConcepto = CShort(sql_Cm.Parameters("@RETURN_VALUE").Value)
-
-        'Cerramos la conexion
-        sql_Cn.Close()
+            'Devolvemos el valor retornado
+            NuevoConcepto = CInt(sql_Cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Cerramos la conexion
+            sql_Cn.Close()
+        End Try
 
     End Function
 
