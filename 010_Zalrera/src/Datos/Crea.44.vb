@@ -29,6 +29,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -94,12 +95,15 @@ Partial Public Class Crea
 
         ' The ReturnValue parameter is filled in only after execution completes, so it cannot be
         ' read before this call.
-        Comando.ExecuteNonQuery()                               'Ejecutamos el procedimiento almacenado
-        ' CShort narrows the Integer return code to Short before it widens back to the Integer
-        ' result, so a code outside -32768 to 32767 throws OverflowException. For example, 70000
-        ' fails, while -1 comes through as -1.
-        NuevobalanceS = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()                               'Ejecutamos el procedimiento almacenado
+            ' CShort narrows the Integer return code to Short before it widens back to the Integer
+            ' result, so a code outside -32768 to 32767 throws OverflowException. For example, 70000
+            ' fails, while -1 comes through as -1.
+            NuevobalanceS = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -126,6 +130,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -179,11 +184,14 @@ Partial Public Class Crea
         parRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parRetorno)
 
-        Comando.ExecuteNonQuery()                               'Ejecutamos el procedimiento almacenado
-        ' Same Short narrowing of the return code as in NuevobalanceS; a code outside the Short
-        ' range throws instead of returning.
-        NuevobalanceS2 = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()                               'Ejecutamos el procedimiento almacenado
+            ' Same Short narrowing of the return code as in NuevobalanceS; a code outside the Short
+            ' range throws instead of returning.
+            NuevobalanceS2 = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -215,6 +223,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         'Definimos el comando
         'a ejecutar
@@ -506,10 +515,13 @@ Partial Public Class Crea
         Parret.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Parret)
 
-        Comando.ExecuteNonQuery()                               'Ejecutamos el procedimiento almacenado
-        ' Same Short narrowing of the return code as in NuevobalanceS.
-        NuevoExistencia = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()                               'Ejecutamos el procedimiento almacenado
+            ' Same Short narrowing of the return code as in NuevobalanceS.
+            NuevoExistencia = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 
@@ -556,6 +568,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -674,11 +687,14 @@ Partial Public Class Crea
         Comando.Parameters.Add(parRetorno)
 
         ' The return code is available only after this call returns.
-        Comando.ExecuteNonQuery()
-        ' Same Short narrowing as in NuevobalanceS; for example, a code of 40000 throws
-        ' OverflowException instead of being returned.
-        NuevoCobro = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' Same Short narrowing as in NuevobalanceS; for example, a code of 40000 throws
+            ' OverflowException instead of being returned.
+            NuevoCobro = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 #End Region
