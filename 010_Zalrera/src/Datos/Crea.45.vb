@@ -9,14 +9,15 @@ Partial Public Class Crea
     Public Function NuevoPago(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Centro As Integer, ByVal Cliente As Integer, ByVal Banco As Integer, ByVal importe As Double, ByVal Gastos As Double, ByVal Impcobrado As Double, ByVal Femision As Date, ByVal Fvto As Date, ByVal Tipo As Integer, ByVal Concepto As String, ByVal Cobrado As Boolean, ByVal FP As Integer, ByVal Remesa As Integer, ByVal Cheque As String, ByVal Cta As String, ByVal Nli As Integer, ByVal Ejerciciodoc As Integer, ByVal Centrodoc As Integer, ByVal Seriedoc As String, ByVal numerodoc As Integer) As Integer
         Dim Conexion As New SqlClient.SqlConnection(CadenaConexion)
         ' A new connection always starts Closed, so this check always leads to Open. An
-        ' SqlException from Open is only shown in a message box and is not rethrown, so the method
-        ' carries on to ExecuteNonQuery with the connection in whatever state Open left it.
+        ' SqlException from Open is shown in a message box and then rethrown, so the method
+        ' does not carry on to ExecuteNonQuery without an open connection.
         Try
             If Not Conexion.State = ConnectionState.Open Then
                 Conexion.Open()
             End If
         Catch exception As SqlClient.SqlException
             MessageBox.Show(exception.Message)
+            Throw
         End Try
         Dim comannd As New SqlClient.SqlCommand
         With comannd
@@ -117,14 +118,15 @@ Partial Public Class Crea
         comannd.Parameters.Add(paramRETURNSALIDA)
         ' The return value parameter is filled only after this call completes. Any error raised by
         ' the procedure surfaces here as an exception and is not caught in this method.
-        comannd.ExecuteNonQuery()
-        ' CShort narrows the procedure's Integer return status to Int16, so any status outside
-        ' -32768 to 32767 raises an OverflowException here. A status in range is widened back to
-        ' Integer for the caller. A procedure that ends without an explicit RETURN gives 0.
-        NuevoPago = CShort(comannd.Parameters("@RETURN_VALUE").Value)
-        ' Close is reached only when both ExecuteNonQuery and the CShort conversion above succeed.
-        ' An exception in either leaves this method before this line.
-        Conexion.Close()
+        Try
+            comannd.ExecuteNonQuery()
+            ' CInt keeps the procedure's Integer return status whole for the caller. A procedure
+            ' that ends without an explicit RETURN gives 0.
+            NuevoPago = CInt(comannd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close runs whether or not ExecuteNonQuery or the conversion above throws.
+            Conexion.Close()
+        End Try
     End Function
 #End Region
 
@@ -142,6 +144,7 @@ Partial Public Class Crea
             End If
         Catch exception As SqlClient.SqlException
             MessageBox.Show(exception.Message)
+            Throw
         End Try
         Dim comannd As New SqlClient.SqlCommand
         With comannd
@@ -281,11 +284,14 @@ Partial Public Class Crea
         Dim paramRETURNSALIDA As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramRETURNSALIDA.Direction = ParameterDirection.ReturnValue
         comannd.Parameters.Add(paramRETURNSALIDA)
-        comannd.ExecuteNonQuery()
-        ' The same Int16 narrowing applies: a return status beyond 32767 throws here instead of
-        ' being returned.
-        NuevoNSerie = CShort(comannd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            comannd.ExecuteNonQuery()
+            ' CShort narrows the return status to Int16: a status beyond 32767 throws here instead
+            ' of being returned.
+            NuevoNSerie = CShort(comannd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 #End Region
 
@@ -302,6 +308,7 @@ Partial Public Class Crea
             End If
         Catch exception As SqlClient.SqlException
             MessageBox.Show(exception.Message)
+            Throw
         End Try
         Dim comannd As New SqlClient.SqlCommand
         With comannd
@@ -358,11 +365,13 @@ Partial Public Class Crea
         Dim paramRETURNSALIDA As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramRETURNSALIDA.Direction = ParameterDirection.ReturnValue
         comannd.Parameters.Add(paramRETURNSALIDA)
-        comannd.ExecuteNonQuery()
-        ' The status is narrowed through Int16, so values outside -32768 to 32767 throw an
-        ' OverflowException.
-        NuevoEnvase = CShort(comannd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            comannd.ExecuteNonQuery()
+            ' The status is the new record's id; CInt keeps it whole for the caller.
+            NuevoEnvase = CInt(comannd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 #End Region
 
@@ -380,6 +389,7 @@ Partial Public Class Crea
             End If
         Catch exception As SqlClient.SqlException
             MessageBox.Show(exception.Message)
+            Throw
         End Try
         Dim comannd As New SqlClient.SqlCommand
         With comannd
@@ -423,11 +433,13 @@ Partial Public Class Crea
         Dim paramRETURNSALIDA As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramRETURNSALIDA.Direction = ParameterDirection.ReturnValue
         comannd.Parameters.Add(paramRETURNSALIDA)
-        comannd.ExecuteNonQuery()
-        ' The status is narrowed through Int16, so values outside -32768 to 32767 throw an
-        ' OverflowException.
-        NuevoImpresora = CShort(comannd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            comannd.ExecuteNonQuery()
+            ' The status is the new record's id; CInt keeps it whole for the caller.
+            NuevoImpresora = CInt(comannd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 #End Region
 
@@ -445,6 +457,7 @@ Partial Public Class Crea
             End If
         Catch exception As SqlClient.SqlException
             MessageBox.Show(exception.Message)
+            Throw
         End Try
         Dim comannd As New SqlClient.SqlCommand
         With comannd
@@ -474,11 +487,13 @@ Partial Public Class Crea
         Dim paramRETURNSALIDA As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramRETURNSALIDA.Direction = ParameterDirection.ReturnValue
         comannd.Parameters.Add(paramRETURNSALIDA)
-        comannd.ExecuteNonQuery()
-        ' The status is narrowed through Int16, so values outside -32768 to 32767 throw an
-        ' OverflowException.
-        NuevoPais = CShort(comannd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            comannd.ExecuteNonQuery()
+            ' The status is the new record's id; CInt keeps it whole for the caller.
+            NuevoPais = CInt(comannd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 #End Region
 
@@ -496,6 +511,7 @@ Partial Public Class Crea
             End If
         Catch exception As SqlClient.SqlException
             MessageBox.Show(exception.Message)
+            Throw
         End Try
         Dim comannd As New SqlClient.SqlCommand
         With comannd
@@ -610,11 +626,14 @@ Partial Public Class Crea
         Dim paramRETURNSALIDA As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramRETURNSALIDA.Direction = ParameterDirection.ReturnValue
         comannd.Parameters.Add(paramRETURNSALIDA)
-        comannd.ExecuteNonQuery()
-        ' The status is narrowed through Int16, so values outside -32768 to 32767 throw an
-        ' OverflowException.
-        NuevoM130 = CShort(comannd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            comannd.ExecuteNonQuery()
+            ' The status is narrowed through Int16, so values outside -32768 to 32767 throw an
+            ' OverflowException.
+            NuevoM130 = CShort(comannd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 #End Region
 End Class
