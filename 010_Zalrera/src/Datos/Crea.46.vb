@@ -28,6 +28,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado gestion_NuevoRemesa2.
@@ -165,7 +166,12 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
         ' The RETURN value is an int and is converted to Short here. Codes must lie in
         ' -32768..32767, and a larger one raises OverflowException.
         Dim FinEntrada As Short
@@ -206,6 +212,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado gestion_NuevaRemesa1.
@@ -312,8 +319,13 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
-        Dim FinEntrada As Short
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
+        Dim FinEntrada As Integer
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
         FinEntrada = SqlCm.Parameters("@RETURN_VALUE").Value
@@ -353,6 +365,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado conta_NuevoAmortizacion.
@@ -497,8 +510,13 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
-        Dim FinEntrada As Short
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
+        Dim FinEntrada As Integer
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
         FinEntrada = SqlCm.Parameters("@RETURN_VALUE").Value
@@ -529,6 +547,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado ges_NuevaEmpresa .
@@ -571,7 +590,12 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
         Dim FinEntrada As Short
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
@@ -606,6 +630,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado ges_CreaEmpresa.
@@ -688,8 +713,13 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
-        Dim FinEntrada As Short
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
+        Dim FinEntrada As Integer
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
         FinEntrada = SqlCm.Parameters("@RETURN_VALUE").Value
@@ -722,6 +752,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado gestion_NuevaTitulo.
@@ -794,8 +825,13 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
-        Dim FinEntrada As Short
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
+        Dim FinEntrada As Integer
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
         FinEntrada = SqlCm.Parameters("@RETURN_VALUE").Value
@@ -828,6 +864,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado gestion_NuevaPlazo.
@@ -870,8 +907,13 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
-        Dim FinEntrada As Short
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
+        Dim FinEntrada As Integer
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
         FinEntrada = SqlCm.Parameters("@RETURN_VALUE").Value
@@ -904,6 +946,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado gestion_NuevaIndicativo.
@@ -944,8 +987,13 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
-        Dim FinEntrada As Short
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
+        Dim FinEntrada As Integer
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
         FinEntrada = SqlCm.Parameters("@RETURN_VALUE").Value
@@ -978,6 +1026,7 @@ Partial Public Class Crea
             End If
         Catch ex As System.Data.SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Almacena datos mediante el procedimiento almacenado gestion_NuevoClasificacion.
@@ -1023,7 +1072,12 @@ Partial Public Class Crea
 
 
         'usamos execute no query
-        SqlCm.ExecuteNonQuery()
+        Try
+            SqlCm.ExecuteNonQuery()
+        Catch
+            SqlC.Close()
+            Throw
+        End Try
         Dim FinEntrada As Short
 
         ' Fijar la variable FinEntrada en el valor de los parámetros return. 
