@@ -131,6 +131,34 @@ Public Class BotonesTests
     End Sub
 
     <Fact>
+    Public Sub ElMenuNoFallaCuandoLaFilaPulsadaYaNoEstaEnLaLista()
+        Dim Dia As New Date(2029, 3, 12)
+        Sql("DELETE FROM tickets WHERE serie = 'B02M'")
+        Ticket(1, 1, Dia.AddHours(10), True, 0, "B02M")
+        Ticket(2, 1, Dia.AddHours(11), True, 0, "B02M")
+        Using Botones As UserControl1 = Abre()
+            Botones.FechaDia = Dia
+            Dim Vistos As Integer = 0
+            AddHandler Botones.VerTicket, Sub(e As Integer, c As Integer, s As String, n As Integer) Vistos += 1
+            AddHandler Botones.VisualizaTicket, Sub(e As Integer, c As Integer, s As String, n As Integer) Vistos += 1
+            Dim Grid As DataGridView = Pestana(Botones, 1, "TicketsDataGridView")
+            Llama(Grid, "OnCellClick", New DataGridViewCellEventArgs(4, DelTest(Grid, "SerieDataGridViewTextBoxColumn", "B02M")(1).Index))
+
+            ' The day's tickets go away and the tab is opened again: the grid is empty now.
+            Sql("DELETE FROM tickets WHERE serie = 'B02M'")
+            Pestana(Botones, 0, "TicketsDataGridView")
+            Pestana(Botones, 1, "TicketsDataGridView")
+            Assert.Equal(0, Grid.Rows.Count)
+
+            Llama(Grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 20, 20, 0))
+            Dim Menu As ContextMenuStrip = CType(Miembro(Botones, "RadContextMenu"), ContextMenuStrip)
+            Menu.Items(0).PerformClick()
+            Menu.Items(1).PerformClick()
+            Assert.Equal(0, Vistos)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LaPestanaStockMuestraLoQueEstaPorDebajoDelMinimo()
         Articulo("B02SA", 0)
         Articulo("B02SB", 0)
