@@ -116,6 +116,18 @@ Public Class LineasTPVTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElDisenadorNoEscribeEnElAnfitrionElEjercicioEnCurso()
+        Using Lineas As New LineasTPV()
+            ' What the designer asks before it writes a property into the host form's code.
+            Dim Propiedad As System.ComponentModel.PropertyDescriptor = System.ComponentModel.TypeDescriptor.GetProperties(Lineas)("Ejercicio")
+            Assert.Equal(CShort(Date.Now.Year), Lineas.Ejercicio)
+            Assert.False(Propiedad.ShouldSerializeValue(Lineas))
+            Lineas.Ejercicio = Ejercicio
+            Assert.True(Propiedad.ShouldSerializeValue(Lineas))
+        End Using
+    End Sub
+
     ' The control on a shown form, with the document and connection its host sets.
     Private Shared Function Abre(Numero As Integer) As LineasTPV
         Dim Formulario As New Form()
