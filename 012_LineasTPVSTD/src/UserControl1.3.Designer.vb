@@ -69,8 +69,7 @@ Partial Class UserControl1
 
 #Region "Partes Publicas"
 
-    <System.ComponentModel.DefaultValue(0), _
-    System.ComponentModel.Description("Ejercicio"), _
+    <System.ComponentModel.Description("Ejercicio"), _
     System.ComponentModel.Category("ZalreRa")> _
     Public Property Ejercicio() As Short
         Get
@@ -80,6 +79,10 @@ Partial Class UserControl1
             intEjercicio = value
         End Set
     End Property
+
+    Private Function ShouldSerializeEjercicio() As Boolean
+        Return intEjercicio <> Date.Now().Year
+    End Function
 
     <System.ComponentModel.DefaultValue(0), _
     System.ComponentModel.Description("Centro"), _
