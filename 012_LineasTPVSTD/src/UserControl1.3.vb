@@ -14,15 +14,14 @@ Partial Public Class UserControl1
 
         Dim conexion As New SqlClient.SqlConnection(My.Settings.ConexionGestion)
 
-        ' A SqlException from Open is caught and dropped. A failed open therefore shows up at
-        ' ExecuteNonQuery, which throws InvalidOperationException on a connection that is not
-        ' open. The same pattern repeats in every method below.
+        ' A SqlException from Open is passed on to the caller, so the command never runs on a
+        ' connection that is not open. The same pattern repeats in every method below.
         Try
             If conexion.State <> ConnectionState.Open Then
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
         Dim Comando As New SqlClient.SqlCommand
 
@@ -77,12 +76,14 @@ Partial Public Class UserControl1
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' Unlike ExisteTarjeta, there is no DBNull check here before the conversion to Short.
-        ActualizaNSerieCliente = Comando.Parameters("@RETURN_VALUE").Value
-
-        conexion.Close()
+            ' Unlike ExisteTarjeta, there is no DBNull check here before the conversion to Short.
+            ActualizaNSerieCliente = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            conexion.Close()
+        End Try
         Return ActualizaNSerieCliente
 
     End Function
@@ -101,7 +102,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
         Dim Comando As New SqlClient.SqlCommand
 
@@ -123,15 +124,17 @@ Partial Public Class UserControl1
         Comando.Parameters.Add(parPRetorno)
 
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' The default 0 is what the caller sees when the return value comes back as DBNull.
-        ExisteTarjeta = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
-            ExisteTarjeta = CInt(Comando.Parameters("@RETURN_VALUE").Value)
-        End If
-
-        conexion.Close()
+            ' The default 0 is what the caller sees when the return value comes back as DBNull.
+            ExisteTarjeta = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then
+                ExisteTarjeta = CInt(Comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            conexion.Close()
+        End Try
 
         Return ExisteTarjeta
 
@@ -152,7 +155,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
         Dim Comando As New SqlClient.SqlCommand
 
@@ -191,11 +194,13 @@ Partial Public Class UserControl1
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ActualizaCantidadLinea = Comando.Parameters("@RETURN_VALUE").Value
-
-        conexion.Close()
+            ActualizaCantidadLinea = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            conexion.Close()
+        End Try
 
         Return ActualizaCantidadLinea
 
@@ -213,7 +218,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
         Dim Comando As New SqlClient.SqlCommand
 
@@ -254,11 +259,13 @@ Partial Public Class UserControl1
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ActualizaPrecio = Comando.Parameters("@RETURN_VALUE").Value
-
-        conexion.Close()
+            ActualizaPrecio = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            conexion.Close()
+        End Try
 
 
         Return ActualizaPrecio
@@ -279,7 +286,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
         Dim Comando As New SqlClient.SqlCommand
 
@@ -312,8 +319,11 @@ Partial Public Class UserControl1
 
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
-        Comando.ExecuteNonQuery()
-        conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+        Finally
+            conexion.Close()
+        End Try
 
         ' The procedure's return value is never read, so this method returns 0 whether or not the
         ' procedure did anything.
@@ -373,7 +383,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
 
         Dim Cadena As String = ""
@@ -446,7 +456,12 @@ Partial Public Class UserControl1
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
+        Catch
+            conexion.Close()
+            Throw
+        End Try
 
         ' Every field is reset before its DBNull check. A NULL output therefore leaves 0, "" or
         ' False in the field, never the previous article's value.
@@ -520,7 +535,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
 
         Dim Cadena As String = ""
@@ -582,7 +597,12 @@ Partial Public Class UserControl1
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
+        Catch
+            conexion.Close()
+            Throw
+        End Try
 
 
         ' CodigoEAN is not assigned in this method. It keeps whatever value the last LeeDatosEAN
@@ -653,7 +673,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -670,9 +690,12 @@ Partial Public Class UserControl1
         parPRetorno.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(parPRetorno)
 
-        Comando.ExecuteNonQuery()
-        BorraCaducidad = Comando.Parameters("@RETURN_VALUE").Value
-        conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            BorraCaducidad = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            conexion.Close()
+        End Try
 
         Return BorraCaducidad
 
@@ -690,7 +713,7 @@ Partial Public Class UserControl1
                 conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -708,13 +731,15 @@ Partial Public Class UserControl1
         parPCantidad.Value = Cantidad
         Comando.Parameters.Add(parPCantidad)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
+        Finally
+            conexion.Close()
+        End Try
 
         ' No return-value parameter is added to this command, so the method returns 0 on every
         ' successful call.
         RetornoValue = 0
-
-        conexion.Close()
 
         Return RetornoValue
 
