@@ -305,13 +305,14 @@ Partial Public Class UserControl1
     Public Function ActualizaDto(ByVal Dto As Double, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Short
 
         Dim sqlConexion1 As New SqlClient.SqlConnection(My.Settings.ConexionGestion)
-        ' An open failure is swallowed. ExecuteNonQuery on the closed connection then throws to
-        ' the caller.
+        ' An open failure is passed on to the caller, so the command never runs on a closed
+        ' connection.
         Try
             If sqlConexion1.State <> ConnectionState.Open Then
                 sqlConexion1.Open()
             End If
         Catch myerror As SqlClient.SqlException
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -344,17 +345,18 @@ Partial Public Class UserControl1
         cmd.Parameters.Add(returnValue)
 
 
-        cmd.ExecuteNonQuery()
-
         Dim Retorno As Short = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then
-            ' The return value travels as Decimal and is narrowed to Short, so values outside the
-            ' Short range throw.
-            Retorno = CType(cmd.Parameters("@RETURN_VALUE").Value, Integer)
-        End If
-
-        sqlConexion1.Close()
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then
+                ' The return value travels as Decimal and is narrowed to Short, so values outside the
+                ' Short range throw.
+                Retorno = CType(cmd.Parameters("@RETURN_VALUE").Value, Integer)
+            End If
+        Finally
+            sqlConexion1.Close()
+        End Try
 
         Return Retorno
 
@@ -388,8 +390,11 @@ Partial Public Class UserControl1
                 oConexion.Open()
             End If
 
-            oComando.ExecuteNonQuery()
-            oConexion.Close()
+            Try
+                oComando.ExecuteNonQuery()
+            Finally
+                oConexion.Close()
+            End Try
         Catch ex As Exception
 
         End Try
@@ -406,6 +411,7 @@ Partial Public Class UserControl1
                 sqlConexion1.Open()
             End If
         Catch myerror As SqlClient.SqlException
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -464,15 +470,16 @@ Partial Public Class UserControl1
         cmd.Parameters.Add(returnValue)
 
 
-        cmd.ExecuteNonQuery()
-
         Dim Retorno As Short = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then
-            Retorno = CType(cmd.Parameters("@RETURN_VALUE").Value, Integer)
-        End If
-
-        sqlConexion1.Close()
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then
+                Retorno = CType(cmd.Parameters("@RETURN_VALUE").Value, Integer)
+            End If
+        Finally
+            sqlConexion1.Close()
+        End Try
 
         Return Retorno
 
@@ -489,6 +496,7 @@ Partial Public Class UserControl1
                 sqlConexion1.Open()
             End If
         Catch myerror As SqlClient.SqlException
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -510,15 +518,16 @@ Partial Public Class UserControl1
         cmd.Parameters.Add(returnValue)
 
 
-        cmd.ExecuteNonQuery()
-
         Dim Retorno As Short = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then
-            Retorno = CType(cmd.Parameters("@RETURN_VALUE").Value, Integer)
-        End If
-
-        sqlConexion1.Close()
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then
+                Retorno = CType(cmd.Parameters("@RETURN_VALUE").Value, Integer)
+            End If
+        Finally
+            sqlConexion1.Close()
+        End Try
 
         Return Retorno
 
@@ -624,6 +633,7 @@ Partial Public Class UserControl1
                 sqlConexion1.Open()
             End If
         Catch myerror As SqlClient.SqlException
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -651,10 +661,13 @@ Partial Public Class UserControl1
         cmd.Parameters.Add(Parm6)
 
 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            sqlConexion1.Close()
+        End Try
 
         Dim Retorno As Short = 0
-        sqlConexion1.Close()
 
         Return Retorno
 
