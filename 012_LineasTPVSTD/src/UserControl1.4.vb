@@ -10,7 +10,7 @@ Partial Public Class UserControl1
         Try
             If db2.State <> ConnectionState.Open Then db2.Open()
         Catch ex As SqlException
-
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -32,16 +32,17 @@ Partial Public Class UserControl1
         ParamRetunValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParamRetunValue)
 
-        cmd.ExecuteNonQuery()
-
         Dim Peso As Boolean = False
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' A NULL @peso leaves the result False.
-        If Not IsDBNull(cmd.Parameters("@peso").Value) Then
-            Peso = cmd.Parameters("@peso").Value
-        End If
-
-        db2.Close()
+            ' A NULL @peso leaves the result False.
+            If Not IsDBNull(cmd.Parameters("@peso").Value) Then
+                Peso = cmd.Parameters("@peso").Value
+            End If
+        Finally
+            db2.Close()
+        End Try
 
         Return Peso
 
@@ -55,6 +56,7 @@ Partial Public Class UserControl1
             If db2.State <> ConnectionState.Open Then db2.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -77,16 +79,17 @@ Partial Public Class UserControl1
         ParamRetunPrecio.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(ParamRetunPrecio)
 
-        cmd.ExecuteNonQuery()
-
         Dim Precio As Double = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' A NULL @precio returns 0, which callers cannot tell apart from a real zero price.
-        If Not IsDBNull(cmd.Parameters("@precio").Value) Then
-            Precio = cmd.Parameters("@precio").Value
-        End If
-
-        db2.Close()
+            ' A NULL @precio returns 0, which callers cannot tell apart from a real zero price.
+            If Not IsDBNull(cmd.Parameters("@precio").Value) Then
+                Precio = cmd.Parameters("@precio").Value
+            End If
+        Finally
+            db2.Close()
+        End Try
 
         Return Precio
 
