@@ -106,6 +106,7 @@ Public Class FrmCaducidad
                 cnn.Open()
             End If
         Catch ex As SqlException
+            Throw
         End Try
 
         ' 1. create a command object identifying the stored procedure
@@ -125,10 +126,13 @@ Public Class FrmCaducidad
         cmd.Parameters.Add(returnValue)
 
         'Grabar el maestro
-        cmd.ExecuteNonQuery()
-        '4. Collect the return value of the stored procedure
-        BorraCaducidad = cmd.Parameters("@RETURN_VALUE").Value
-        cnn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            '4. Collect the return value of the stored procedure
+            BorraCaducidad = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            cnn.Close()
+        End Try
 
     End Function
 
@@ -139,6 +143,7 @@ Public Class FrmCaducidad
                 cnn.Open()
             End If
         Catch ex As SqlException
+            Throw
         End Try
 
         ' 1. create a command object identifying the stored procedure
@@ -158,11 +163,13 @@ Public Class FrmCaducidad
         cmd.Parameters.Add(pCantidad)
 
         'Grabar la tabla de Caducidades 
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnn.Close()
+        End Try
         ' Always returns 0. No return value is read from the procedure.
         ActualizaExistenciasCaducidad = 0
-
-        cnn.Close()
     End Function
 
 End Class
