@@ -260,6 +260,18 @@ Public Class TicketTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ElDisenadorNoEscribeEnElAnfitrionElEjercicioEnCurso()
+        Using Ticket As New UserControl1()
+            ' What the designer asks before it writes a property into the host form's code.
+            Dim Propiedad As System.ComponentModel.PropertyDescriptor = System.ComponentModel.TypeDescriptor.GetProperties(Ticket)("Ejercicio")
+            Assert.Equal(CShort(Date.Now.Year), Ticket.Ejercicio)
+            Assert.False(Propiedad.ShouldSerializeValue(Ticket))
+            Ticket.Ejercicio = Ejercicio
+            Assert.True(Propiedad.ShouldSerializeValue(Ticket))
+        End Using
+    End Sub
+
     ' The control on a shown form, with the keys of a ticket of this test's series and the VAT
     ' rates of its year (type 1, 21 %; type 2, 10 %).
     Private Shared Function Abre(Serie As String) As UserControl1
