@@ -154,6 +154,22 @@ Public Class FacturaComprasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SiLasLineasNoSePuedenLeerLaFacturaSeMuestraSinLineas()
+        NuevaFactura("FN1", 1)
+        Linea("FN1", 1, 1, "ART1", "Tornillos", 10, 2.5, 0)
+
+        Using Control As UserControl1 = Abre("FN1", 1)
+            ' The database is no longer reachable when the lines are loaded again.
+            Control.CadenaConexion = "Data Source=localhost;Initial Catalog=gestion_no_existe;Integrated Security=True;Connect Timeout=1"
+            Control.Inicia()
+
+            Assert.Equal(0, Busca(Of RadGridView)(Control, "FacturacRadGridView").Rows.Count())
+            Assert.False(Busca(Of Control)(Control, "EfectosRadPageViewPage").Enabled)
+            Assert.False(Busca(Of Control)(Control, "BorrarRadButton").Visible)
+        End Using
+    End Sub
+
     ' An invoice FL5-style with one line, a supplier and a bank with ledger accounts, and one bill to
     ' pay of 100 for it; the ledger lines of that bill are cleared. Returns the bank's code.
     Private Shared Function Prepara(Serie As String, Numero As Integer, SerieEfecto As String, NumeroEfecto As Integer) As Integer
