@@ -170,6 +170,24 @@ Public Class FacturaComprasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnEfectoSeContabilizaEnSuFechaDeVencimiento()
+        Dim Banco As Integer = Prepara("FN2", 2, "EN2", 2)
+        Dim Cultura As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
+        ' A machine culture that reads dates month first.
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
+        Try
+            Using Control As UserControl1 = Abre("FN2", 2)
+                GuardaEfecto(Control, Banco, "120")
+            End Using
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = Cultura
+        End Try
+
+        ' Both ledger lines fall on the bill's due date, 20 June 2031 (Prepara).
+        Assert.Equal(2, CInt(Sql(Contabilidad, "SELECT COUNT(*) FROM asientos WHERE idcc = 95 AND serie = @p0 AND nfactura = 2 AND ejercicio = 2031 AND fecapunte = @p1", "EN2", New Date(2031, 6, 20))))
+    End Sub
+
     ' An invoice FL5-style with one line, a supplier and a bank with ledger accounts, and one bill to
     ' pay of 100 for it; the ledger lines of that bill are cleared. Returns the bank's code.
     Private Shared Function Prepara(Serie As String, Numero As Integer, SerieEfecto As String, NumeroEfecto As Integer) As Integer
