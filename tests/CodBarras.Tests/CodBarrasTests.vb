@@ -124,6 +124,26 @@ Public Class CodBarrasTests
     End Sub
 
     <Fact>
+    Public Sub UnCodigoPulsadoConNumeroMayorQue32767SeBorra()
+        Codigos("CB8I", "8400000080091")
+        Libre("8400000080092")
+        ' A code whose idcodigo is past 32767; the identity is then put back where it was.
+        Sql("SET IDENTITY_INSERT codbarras ON INSERT INTO codbarras (idcodigo, idarticulo, ean, fecha) VALUES (40000, 'CB8I', '8400000080092', @p0) " &
+            "SET IDENTITY_INSERT codbarras OFF DBCC CHECKIDENT ('codbarras', RESEED, @p1)", New Date(2026, 1, 2), Sql("SELECT IDENT_CURRENT('codbarras')"))
+
+        Using Control As UserControl1 = Abre("CB8I")
+            PulsaFila(Busca(Of RadGridView)(Control, "CodEANRadGridView"), 0)
+            PulsaFila(Busca(Of RadGridView)(Control, "CodEANRadGridView"), 1)
+            Using Cajas As New Mensajes(DialogResult.Yes)
+                Busca(Of Button)(Control, "BorrarRadButton").PerformClick()
+            End Using
+
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM codbarras WHERE idcodigo = 40000")))
+            Assert.Equal("8400000080091", CStr(Sql("SELECT ean FROM codbarras WHERE idarticulo = 'CB8I'")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BorrarSinFilaPulsadaAvisaDelError()
         Codigos("CB8H", "8400000080081")
 
