@@ -36,4 +36,17 @@ Public Class GPieDocumentoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnTipoVacioDejaSuEtiquetaEnBlanco()
+        Using Pie As New TelvoVia.GPieDocumento
+            Pie.IvaTipo1 = "21"
+            Pie.IvaTipo11 = "21"
+            Pie.IvaTipo1 = ""
+            Pie.IvaTipo11 = ""
+
+            Assert.Equal("", Caja(Pie, "GlabelBITipo1"))
+            Assert.Equal("", Caja(Pie, "GlabelIVATipo11"))
+        End Using
+    End Sub
+
 End Class
