@@ -88,4 +88,30 @@ Public Class GDatosDireccionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ConTipoProveedorLaPestanaDeEnvioDejaElNIFDelProveedor()
+        Const Codigo As Integer = 905003
+        Using Cn As New SqlConnection(Cadena)
+            Cn.Open()
+            Ejecuta(Cn, "DELETE FROM proveedores WHERE idproveedor=@p0", Codigo)
+            Ejecuta(Cn, "DELETE FROM clientes WHERE idcliente=@p0", Codigo)
+            Ejecuta(Cn, "INSERT INTO proveedores (idproveedor,cif,direccion) VALUES (@p0,@p1,@p2)", Codigo, "A11223344", "Camino Viejo 11")
+            Ejecuta(Cn, "INSERT INTO clientes (idcliente,cif,direccionf) VALUES (@p0,@p1,@p2)", Codigo, "B99887766", "Avenida del Puerto 9")
+        End Using
+
+        Using Ventana As New Form, Direccion As New TelvoVia.GDatosDireccion
+            Ventana.Controls.Add(Direccion)
+            Ventana.Show()
+            Direccion.CadenaConexion = Cadena
+            Direccion.Tipo = TelvoVia.GDatosDireccion.TipoCP.Proveedor
+            Direccion.Codigo = Codigo
+            Direccion.VisibleTabPageDireccionEnvio = True
+
+            ' Sin la pestaña fiscal, la 1 es la de envío.
+            CType(Direccion.Controls.Find("TabControlGeneral", True)(0), TabControl).SelectedIndex = 1
+            Application.DoEvents()
+            Assert.Equal("A11223344", Direccion.NIF.Trim())
+        End Using
+    End Sub
+
 End Class
