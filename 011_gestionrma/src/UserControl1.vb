@@ -106,6 +106,7 @@ Public Class UserControl1
             Me.NuevoGestionRMA(NSerie, DescripcionRadTextBox.Text.Trim, FechaDateTimePicker.Value, 0, 0, "")
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Public Sub Actualiza()
@@ -115,6 +116,7 @@ Public Class UserControl1
             ' go to nli, idusuario and archivos.
             Me.ActualizaGestionRMA(oNli, NSerie, DescripcionRadTextBox.Text.Trim, FechaDateTimePicker.Value, 0, 0, "")
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -172,12 +174,12 @@ Public Class UserControl1
     Function BorraLineaGestionRMA(ByVal Registro As Integer) As Int16
         Dim conn As SqlConnection = New SqlConnection(My.Settings.ConexionGestion)
         Try
-            ' If Open fails the error is swallowed, and ExecuteNonQuery below then throws because
-            ' the connection is closed.
+            ' If Open fails the error is passed on to the caller.
             If conn.State <> System.Data.ConnectionState.Open Then
                 conn.Open()
             End If
         Catch sqlError As SqlException
+            Throw
         End Try
 
         Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -193,11 +195,14 @@ Public Class UserControl1
         pRetVal.Direction = System.Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(pRetVal)
 
-        cmd.ExecuteNonQuery()
-        ' The procedure's return value comes back as Decimal and is narrowed to Int16 here.
-        Dim Resultado As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+        Dim Resultado As Int16
+        Try
+            cmd.ExecuteNonQuery()
+            ' The procedure's return value comes back as Decimal and is narrowed to Int16 here.
+            Resultado = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
         Return Resultado
     End Function
 
@@ -208,6 +213,7 @@ Public Class UserControl1
                 conn.Open()
             End If
         Catch sqlError As SqlException
+            Throw
         End Try
 
         Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -243,11 +249,14 @@ Public Class UserControl1
         pRetVal.Direction = System.Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(pRetVal)
 
-        cmd.ExecuteNonQuery()
-        ' The procedure's return value comes back as Decimal and is narrowed to Int16 here.
-        Dim Resultado As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+        Dim Resultado As Int16
+        Try
+            cmd.ExecuteNonQuery()
+            ' The procedure's return value comes back as Decimal and is narrowed to Int16 here.
+            Resultado = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
         Return Resultado
     End Function
 
@@ -258,6 +267,7 @@ Public Class UserControl1
                 conn.Open()
             End If
         Catch sqlError As SqlException
+            Throw
         End Try
 
         Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -297,14 +307,17 @@ Public Class UserControl1
         pRetVal.Direction = System.Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(pRetVal)
 
-        cmd.ExecuteNonQuery()
-        ' The procedure's return value comes back as Decimal and is narrowed to Int16 here.
-        Dim Resultado As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+        Dim Resultado As Int16
+        Try
+            cmd.ExecuteNonQuery()
+            ' The procedure's return value comes back as Decimal and is narrowed to Int16 here.
+            Resultado = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
         Return Resultado
     End Function
     ' --- Fin del modulo del Control de Gestión RMA
 
-    Dim oNli As Int16
+    Dim oNli As Int32
 End Class
