@@ -67,6 +67,25 @@ Public Class GestionRMATests
     End Sub
 
     <Fact>
+    Public Sub UnaNotaPulsadaConNumeroMayorQue32767SeCambia()
+        Limpia("RMA11E")
+        Dim Id As Integer = Nota("RMA11E", "Pendiente de revisar", New Date(2026, 7, 1))
+        ' A note whose idcodigo is past 32767; the identity is then put back where it was.
+        Sql("SET IDENTITY_INSERT nserie2 ON INSERT INTO nserie2 (idcodigo, nserie, descripcion, fecha) VALUES (40000, 'RMA11E', 'Sin garantia', @p0) " &
+            "SET IDENTITY_INSERT nserie2 OFF DBCC CHECKIDENT ('nserie2', RESEED, @p1)", New Date(2026, 7, 2), Sql("SELECT IDENT_CURRENT('nserie2')"))
+
+        Using Control As UserControl1 = Abre("RMA11E")
+            PulsaFila(Busca(Of RadGridView)(Control, "GestionRMARadGridView"), 0)
+            PulsaFila(Busca(Of RadGridView)(Control, "GestionRMARadGridView"), 1)
+            Busca(Of Control)(Control, "DescripcionRadTextBox").Text = "Con garantia"
+            Busca(Of Button)(Control, "GBotonOk").PerformClick()
+
+            Assert.Equal("Con garantia", CStr(Sql("SELECT descripcion FROM nserie2 WHERE idcodigo = 40000")))
+            Assert.Equal("Pendiente de revisar", CStr(Sql("SELECT descripcion FROM nserie2 WHERE idcodigo = @p0", Id)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnaNotaSeBorra()
         Limpia("RMA11D")
         Dim Id As Integer = Nota("RMA11D", "Duplicada", New Date(2026, 6, 1))
