@@ -2,7 +2,7 @@ Imports Zalrera.Datos
 
 ''' <summary>
 ''' Purposes 1, 6 and 9: whether a procedure is there, the first and last identity of a table, an amortization plan's
-''' entry, and the lines of the balance-sheet configurations.
+''' entry, an accounting concept's code, and the lines of the balance-sheet configurations.
 ''' </summary>
 Public Class AdministracionTests
 
@@ -32,6 +32,17 @@ Public Class AdministracionTests
         Assert.Equal(1, New Modifica().ActualizaPlanAmortizacion(Contabilidad, Entrada, New Date(2026, 12, 31), 10, 520, 20, True, 1020))
         Assert.Equal(520D, CDec(Escalar(Contabilidad, "SELECT importe FROM planamortizacion WHERE idcodigo = @p0", Entrada)))
         Assert.Equal(1, New Borra().BorraPlanAmortizacion(Contabilidad, Entrada))
+    End Sub
+
+    <Fact>
+    Public Sub UnConceptoPasadoEl32767DevuelveSuCodigo()
+        ' conceptos numbers its rows by identity: once past 32767, NuevoConcepto still returns the new code.
+        Dim Actual As Object = Escalar(Contabilidad, "SELECT IDENT_CURRENT('conceptos')")
+        If IsDBNull(Actual) OrElse CInt(Actual) < 32767 Then Escalar(Contabilidad, "DBCC CHECKIDENT ('conceptos', RESEED, 32767)")
+        Dim Nombre As String = "Concepto " & NuevoId()
+        Dim Codigo As Integer = New Crea().NuevoConcepto(Contabilidad, Nombre)
+        Assert.True(Codigo > 32767)
+        Assert.Equal(Nombre, New Existe().NombreConcepto(Contabilidad, Codigo).Trim())
     End Sub
 
     <Fact>
