@@ -36,6 +36,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -53,13 +54,15 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.ReturnValue
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
+        Try
+            Ejecuta.ExecuteNonQuery()
 
-        ' The procedure's RETURN status is filled in only after ExecuteNonQuery finishes. The
-        ' Object value is converted implicitly to Integer.
-        Resultado = Ejecuta.Parameters("@RETURN_VALUE").Value
-
-        Conexion.Close()
+            ' The procedure's RETURN status is filled in only after ExecuteNonQuery finishes. The
+            ' Object value is converted implicitly to Integer.
+            Resultado = Ejecuta.Parameters("@RETURN_VALUE").Value
+        Finally
+            Conexion.Close()
+        End Try
 
         ' CShort narrows the result to the Short range before it widens back to Integer. A return
         ' value outside -32768 to 32767, such as 40000, raises OverflowException instead of being
@@ -85,6 +88,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -104,11 +108,13 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        ' Closing before the output is read is fine, because ExecuteNonQuery has already copied
-        ' the value into the parameter.
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            ' Closing before the output is read is fine, because ExecuteNonQuery has already copied
+            ' the value into the parameter.
+            Conexion.Close()
+        End Try
 
         ' A DBNull output becomes "", so callers always get a String and never DBNull.
         If IsDBNull(Ejecuta.Parameters("@NombreF").Value) Then
@@ -133,6 +139,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -151,9 +158,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -177,6 +186,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -194,9 +204,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -220,6 +232,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -238,9 +251,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -264,6 +279,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -281,9 +297,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -316,6 +334,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -333,9 +352,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -363,6 +384,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -380,9 +402,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -409,6 +433,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -429,9 +454,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Descripcion").Value) Then
             Return ""
@@ -455,6 +482,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -472,9 +500,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -498,6 +528,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -519,9 +550,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -545,6 +578,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -564,9 +598,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -590,6 +626,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -608,9 +645,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -634,6 +673,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -652,9 +692,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -678,6 +720,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -695,9 +738,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -721,6 +766,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -738,9 +784,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
@@ -764,6 +812,7 @@ Partial Public Class Existe
 
         Catch Err As SqlException
             MessageBox.Show(Err.Message)
+            Throw
         End Try
 
         Ejecuta = New SqlCommand()
@@ -782,9 +831,11 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Ejecuta.Parameters.Add(Parametro2)
 
-        Ejecuta.ExecuteNonQuery()
-
-        Conexion.Close()
+        Try
+            Ejecuta.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         If IsDBNull(Ejecuta.Parameters("@Nombre").Value) Then
             Return ""
