@@ -10,14 +10,14 @@ Partial Public Class Existe
    Function NombreZona(ByVal Cadena As String, ByVal Codigo As Integer) As String
       Dim Conex As New SqlClient.SqlConnection(Cadena)
       Try
-         ' The connection was just created, so Open always runs. A failed open only shows the
-         ' message, and the command below then runs on a connection that is not open, so
-         ' ExecuteNonQuery throws InvalidOperationException.
+         ' The connection was just created, so Open always runs. A failed open shows the
+         ' message and is then passed on to the caller.
          If Conex.State <> ConnectionState.Open Then
             Conex.Open()
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -37,14 +37,18 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      ' DBNull cannot be converted to String, so a NULL output is mapped to "".
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         ' Value is an Object and is converted to String on return.
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         ' DBNull cannot be converted to String, so a NULL output is mapped to "".
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            ' Value is an Object and is converted to String on return.
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
 
    End Function
 
@@ -56,6 +60,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -72,12 +77,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
 
    End Function
 
@@ -89,6 +98,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -106,12 +116,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
 
    End Function
 
@@ -123,6 +137,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -141,13 +156,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
          Conex.Close()
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      End Try
    End Function
 
    Function NombreUsuario(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -158,6 +176,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -174,12 +193,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function NombreComercial(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -190,6 +213,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -206,12 +230,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function Nombrebanco(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -222,6 +250,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -238,12 +267,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
 
    End Function
 
@@ -255,6 +288,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -273,12 +307,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@descripcion").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@descripcion").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@descripcion").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@descripcion").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function NombreTipoHabitacion(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -289,6 +327,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -305,12 +344,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function NombreTurno(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -325,6 +368,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -341,12 +385,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function NombreTerminal(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -361,6 +409,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -377,12 +426,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function NombrePais(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -393,6 +446,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -409,12 +463,16 @@ Partial Public Class Existe
       PNombre.Direction = ParameterDirection.InputOutput
       cmd.Parameters.Add(PNombre)
 
-      cmd.ExecuteNonQuery()
-      If IsDBNull(cmd.Parameters("@Nombre").Value) Then
-         Return ""
-      Else
-         Return cmd.Parameters("@Nombre").Value
-      End If
+      Try
+         cmd.ExecuteNonQuery()
+         If IsDBNull(cmd.Parameters("@Nombre").Value) Then
+            Return ""
+         Else
+            Return cmd.Parameters("@Nombre").Value
+         End If
+      Finally
+         Conex.Close()
+      End Try
    End Function
 
    Function CodigoArticulo(ByVal Cadena As String, ByVal Codigo As String) As Integer
@@ -425,6 +483,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -443,11 +502,15 @@ Partial Public Class Existe
       PReturnValue.Direction = ParameterDirection.ReturnValue
       cmd.Parameters.Add(PReturnValue)
 
-      cmd.ExecuteNonQuery()
-      ' The Int32 return value is narrowed to Short, so anything outside -32768 to 32767 throws
-      ' OverflowException. For example, 40000 fails even though the function returns Integer.
-      Dim Retorno As Short = cmd.Parameters("@RETURN_VALUE").Value
-      Conex.Close()
+      Dim Retorno As Short
+      Try
+         cmd.ExecuteNonQuery()
+         ' The Int32 return value is narrowed to Short, so anything outside -32768 to 32767 throws
+         ' OverflowException. For example, 40000 fails even though the function returns Integer.
+         Retorno = cmd.Parameters("@RETURN_VALUE").Value
+      Finally
+         Conex.Close()
+      End Try
       Return Retorno
    End Function
 
@@ -459,6 +522,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
       Dim cmd As New SqlClient.SqlCommand
@@ -474,10 +538,14 @@ Partial Public Class Existe
       PReturnValue.Direction = ParameterDirection.ReturnValue
       cmd.Parameters.Add(PReturnValue)
 
-      cmd.ExecuteNonQuery()
-      ' Same Short range limit as in CodigoArticulo.
-      Dim Retorno As Short = cmd.Parameters("@RETURN_VALUE").Value
-      Conex.Close()
+      Dim Retorno As Short
+      Try
+         cmd.ExecuteNonQuery()
+         ' Same Short range limit as in CodigoArticulo.
+         Retorno = cmd.Parameters("@RETURN_VALUE").Value
+      Finally
+         Conex.Close()
+      End Try
       Return Retorno
    End Function
 
@@ -490,6 +558,7 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
       Dim cmd As New SqlClient.SqlCommand
       cmd.Connection = Conex
@@ -512,10 +581,14 @@ Partial Public Class Existe
       Dim PReturnValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
       PReturnValue.Direction = ParameterDirection.ReturnValue
       cmd.Parameters.Add(PReturnValue)
-      cmd.ExecuteNonQuery()
-      ' A return value that does not fit in Short throws before the comparison is made.
-      Dim Retorno As Short = cmd.Parameters("@RETURN_VALUE").Value
-      Conex.Close()
+      Dim Retorno As Short
+      Try
+         cmd.ExecuteNonQuery()
+         ' A return value that does not fit in Short throws before the comparison is made.
+         Retorno = cmd.Parameters("@RETURN_VALUE").Value
+      Finally
+         Conex.Close()
+      End Try
       ' Any nonzero return counts as found: 0 gives False, and 1 or -1 gives True.
       Return IIf(Retorno = 0, False, True)
    End Function
@@ -541,25 +614,29 @@ Partial Public Class Existe
          End If
       Catch Excepcion As SqlClient.SqlException
          MessageBox.Show(Excepcion.Message)
+         Throw
       End Try
 
-      Registro = cm.ExecuteReader
-      ' Every matching row runs the Accion branch, not only the first one.
-      While Registro.Read
-         ' Column 0 is CATALOG_NAME. Both sides are trimmed so surrounding spaces do not prevent a
-         ' match.
-         If Trim(Registro.GetSqlString(0).ToString) = Trim(NombreBD) Then
-            Select Case Accion
-               Case 0
-                  Existe = True
-               Case 1
-                  Existe = CreaBD(NombreBD, Servidor, MiConexion)
-               Case 2
-            End Select
-         End If
-      End While
-      Registro.Close()
-      MiConexion.Close()
+      Try
+         Registro = cm.ExecuteReader
+         ' Every matching row runs the Accion branch, not only the first one.
+         While Registro.Read
+            ' Column 0 is CATALOG_NAME. Both sides are trimmed so surrounding spaces do not prevent a
+            ' match.
+            If Trim(Registro.GetSqlString(0).ToString) = Trim(NombreBD) Then
+               Select Case Accion
+                  Case 0
+                     Existe = True
+                  Case 1
+                     Existe = CreaBD(NombreBD, Servidor, MiConexion)
+                  Case 2
+               End Select
+            End If
+         End While
+         Registro.Close()
+      Finally
+         MiConexion.Close()
+      End Try
       Return Existe
    End Function
    ''' <summary>
