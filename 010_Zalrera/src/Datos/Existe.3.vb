@@ -23,11 +23,11 @@ Partial Public Class Existe
             End If
 
         Catch Excepcion As SqlClient.SqlException
-            ' When Open fails, the message is shown and execution carries on with a closed
-            ' connection. The ExecuteNonQuery that follows then throws, so the caller still
-            ' receives an exception after the message box. Every method in this class opens its
+            ' When Open fails, the message is shown and the SqlException is then passed on, so the
+            ' caller receives it after the message box. Every method in this class opens its
             ' connection the same way.
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
 
         Comando = New SqlClient.SqlCommand
@@ -53,14 +53,18 @@ Partial Public Class Existe
                 Comando.Parameters.Add(Codigo)
         End Select
 
-        Comando.ExecuteNonQuery()
-        Ult = 0
-        If Not IsDBNull(Comando.Parameters("@Ultimo").Value) Then
-            ' Under Option Strict Off the Decimal output is converted to Integer implicitly. This
-            ' rounds half to even, so 12.5 becomes 12 and 13.5 becomes 14, and a value beyond the
-            ' Integer range throws OverflowException.
-            Ult = Comando.Parameters("@Ultimo").Value
-        End If
+        Try
+            Comando.ExecuteNonQuery()
+            Ult = 0
+            If Not IsDBNull(Comando.Parameters("@Ultimo").Value) Then
+                ' Under Option Strict Off the Decimal output is converted to Integer implicitly. This
+                ' rounds half to even, so 12.5 becomes 12 and 13.5 becomes 14, and a value beyond the
+                ' Integer range throws OverflowException.
+                Ult = Comando.Parameters("@Ultimo").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
         ' A NULL and a zero from the procedure both come back as 1, so a result of 1 cannot tell
         ' an empty table from a last code of 1. Example: NULL gives 1, 0 gives 1, 57 gives 57.
@@ -83,6 +87,7 @@ Partial Public Class Existe
 
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -91,13 +96,17 @@ Partial Public Class Existe
         Codigo = New SqlClient.SqlParameter("@Codigo", SqlDbType.Decimal)
         Codigo.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(Codigo)
-        Comando.ExecuteNonQuery()
-        Devolver = 0
-        If Not IsDBNull(Comando.Parameters("@Codigo").Value) Then
-            ' The same implicit Decimal to Integer conversion as in Ultimo applies, with the same
-            ' half-to-even rounding and the same overflow limit.
-            Devolver = Comando.Parameters("@Codigo").Value
-        End If
+        Try
+            Comando.ExecuteNonQuery()
+            Devolver = 0
+            If Not IsDBNull(Comando.Parameters("@Codigo").Value) Then
+                ' The same implicit Decimal to Integer conversion as in Ultimo applies, with the same
+                ' half-to-even rounding and the same overflow limit.
+                Devolver = Comando.Parameters("@Codigo").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
         ' Unlike Ultimo, a NULL code is returned here as 0 rather than mapped to 1, so 0 stands
         ' for a NULL result.
@@ -126,6 +135,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -154,14 +164,17 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        ' ExecuteNonQuery is enough because the answer travels only in the return value. Any rows
-        ' the procedure selects are discarded.
-        Comando.ExecuteNonQuery()
-        ' The procedure's return code is narrowed with CShort before being widened back to
-        ' Integer, so any code outside -32768 to 32767 throws OverflowException here instead of
-        ' reaching the caller. The same narrowing happens in every document check in this class.
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            ' ExecuteNonQuery is enough because the answer travels only in the return value. Any rows
+            ' the procedure selects are discarded.
+            Comando.ExecuteNonQuery()
+            ' The procedure's return code is narrowed with CShort before being widened back to
+            ' Integer, so any code outside -32768 to 32767 throws OverflowException here instead of
+            ' reaching the caller. The same narrowing happens in every document check in this class.
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeePresupuestoCliente = Resultado
     End Function
 
@@ -187,6 +200,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -210,9 +224,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeePedidoCliente = Resultado
     End Function
 #End Region
@@ -237,6 +254,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -260,9 +278,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeePedidoCompras = Resultado
     End Function
 #End Region
@@ -287,6 +308,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -310,9 +332,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeAlbaranCliente = Resultado
     End Function
 #End Region
@@ -337,6 +362,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -360,9 +386,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeAlbaranProveedor = Resultado
     End Function
 
@@ -388,6 +417,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -411,9 +441,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeFacturaCliente = Resultado
     End Function
 
@@ -436,6 +469,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -459,9 +493,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeFacturarCliente = Resultado
     End Function
 
@@ -487,6 +524,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -510,9 +548,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeFacturaProveedor = Resultado
     End Function
 
@@ -538,6 +579,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -561,9 +603,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeOrdenFabricacionCliente = Resultado
     End Function
 
@@ -589,6 +634,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -612,9 +658,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeOrdenTrabajoCliente = Resultado
     End Function
 
@@ -640,6 +689,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -663,9 +713,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeEfectoCobrar = Resultado
     End Function
 
@@ -688,6 +741,7 @@ Partial Public Class Existe
             End If
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         Comando = New SqlClient.SqlCommand
         Comando.Connection = Conexion
@@ -711,9 +765,12 @@ Partial Public Class Existe
         ValorDevuelto = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         ValorDevuelto.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(ValorDevuelto)
-        Comando.ExecuteNonQuery()
-        Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            Resultado = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         LeeEfectoPagar = Resultado
     End Function
 
@@ -738,6 +795,7 @@ Partial Public Class Existe
 
         Catch Excepcion As SqlClient.SqlException
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
         'Creamos el commando
         Comando = New SqlClient.SqlCommand
@@ -758,18 +816,21 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(Parametro2)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        Devolver = 0
-        If Not IsDBNull(Comando.Parameters("@Recargo").Value) Then
-            ' A set bit comes back as Boolean True, and Visual Basic converts True to -1, not 1,
-            ' when it is stored in a Double. So a customer with the surcharge yields -1, and a
-            ' clear bit or NULL yields 0.
-            Devolver = Comando.Parameters("@Recargo").Value
-        End If
+            Devolver = 0
+            If Not IsDBNull(Comando.Parameters("@Recargo").Value) Then
+                ' A set bit comes back as Boolean True, and Visual Basic converts True to -1, not 1,
+                ' when it is stored in a Double. So a customer with the surcharge yields -1, and a
+                ' clear bit or NULL yields 0.
+                Devolver = Comando.Parameters("@Recargo").Value
+            End If
 
-        LeeRecargoCliente = Devolver
-        Conexion.Close()
+            LeeRecargoCliente = Devolver
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 #End Region
