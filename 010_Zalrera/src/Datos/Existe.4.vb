@@ -17,9 +17,10 @@ Partial Public Class Existe
                 oConn.Open()
             End If
         Catch ex As SqlException
-            ' If Open fails, the message is shown and execution continues; ExecuteNonQuery then
-            ' throws InvalidOperationException because the connection is still closed.
+            ' If Open fails, the message is shown and the SqlException is then passed on to the
+            ' caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -36,18 +37,20 @@ Partial Public Class Existe
         paramRecargo.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramRecargo)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = 0
-        If Not IsDBNull(oCmd.Parameters("@Recargo").Value) Then
-            ' A bit output parameter comes back as a Boolean, and in Visual Basic CDbl(True) is
-            ' -1. A set flag therefore returns -1.0 and a clear one 0.0, so callers must test for
-            ' non-zero rather than for 1. A NULL flag also returns 0.
-            iRetorno = CDbl(oCmd.Parameters("@Recargo").Value)
-        End If
-
-        ' Close returns the connection to the SqlClient pool unless Cadena turns pooling off.
-        oConn.Close()
+            iRetorno = 0
+            If Not IsDBNull(oCmd.Parameters("@Recargo").Value) Then
+                ' A bit output parameter comes back as a Boolean, and in Visual Basic CDbl(True) is
+                ' -1. A set flag therefore returns -1.0 and a clear one 0.0, so callers must test for
+                ' non-zero rather than for 1. A NULL flag also returns 0.
+                iRetorno = CDbl(oCmd.Parameters("@Recargo").Value)
+            End If
+        Finally
+            ' Close returns the connection to the SqlClient pool unless Cadena turns pooling off.
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -69,6 +72,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -84,15 +88,17 @@ Partial Public Class Existe
         paramIRPF.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramIRPF)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = 0
-        If Not IsDBNull(oCmd.Parameters("@IRPF").Value) Then
-            ' As in LeeRecargoProveedor, a set bit returns -1.0 and a clear or NULL one returns 0.
-            iRetorno = CDbl(oCmd.Parameters("@IRPF").Value)
-        End If
-
-        oConn.Close()
+            iRetorno = 0
+            If Not IsDBNull(oCmd.Parameters("@IRPF").Value) Then
+                ' As in LeeRecargoProveedor, a set bit returns -1.0 and a clear or NULL one returns 0.
+                iRetorno = CDbl(oCmd.Parameters("@IRPF").Value)
+            End If
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -114,6 +120,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -129,15 +136,17 @@ Partial Public Class Existe
         paramIRPF.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramIRPF)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = 0
-        If Not IsDBNull(oCmd.Parameters("@IRPF").Value) Then
-            ' A set bit returns -1.0 and a clear or NULL one returns 0.
-            iRetorno = CDbl(oCmd.Parameters("@IRPF").Value)
-        End If
-
-        oConn.Close()
+            iRetorno = 0
+            If Not IsDBNull(oCmd.Parameters("@IRPF").Value) Then
+                ' A set bit returns -1.0 and a clear or NULL one returns 0.
+                iRetorno = CDbl(oCmd.Parameters("@IRPF").Value)
+            End If
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -159,6 +168,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -174,15 +184,17 @@ Partial Public Class Existe
         paramBloqueo.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramBloqueo)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = 0
-        If Not IsDBNull(oCmd.Parameters("@Bloqueo").Value) Then
-            ' A set bit returns -1.0 and a clear or NULL one returns 0.
-            iRetorno = CDbl(oCmd.Parameters("@Bloqueo").Value)
-        End If
-
-        oConn.Close()
+            iRetorno = 0
+            If Not IsDBNull(oCmd.Parameters("@Bloqueo").Value) Then
+                ' A set bit returns -1.0 and a clear or NULL one returns 0.
+                iRetorno = CDbl(oCmd.Parameters("@Bloqueo").Value)
+            End If
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -204,6 +216,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -219,15 +232,17 @@ Partial Public Class Existe
         paramBloqueo.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramBloqueo)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = 0
-        If Not IsDBNull(oCmd.Parameters("@Bloqueo").Value) Then
-            ' A set bit returns -1.0 and a clear or NULL one returns 0.
-            iRetorno = CDbl(oCmd.Parameters("@Bloqueo").Value)
-        End If
-
-        oConn.Close()
+            iRetorno = 0
+            If Not IsDBNull(oCmd.Parameters("@Bloqueo").Value) Then
+                ' A set bit returns -1.0 and a clear or NULL one returns 0.
+                iRetorno = CDbl(oCmd.Parameters("@Bloqueo").Value)
+            End If
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -256,6 +271,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -287,13 +303,16 @@ Partial Public Class Existe
         paramRetorno.Direction = ParameterDirection.ReturnValue
         oCmd.Parameters.Add(paramRetorno)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' A stored procedure's RETURN value is an int and never NULL, so there is no DBNull check.
-        ' CShort limits it to -32768 to 32767; anything outside throws OverflowException before
-        ' the value widens back to Integer.
-        iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
-        oConn.Close()
+            ' A stored procedure's RETURN value is an int and never NULL, so there is no DBNull check.
+            ' CShort limits it to -32768 to 32767; anything outside throws OverflowException before
+            ' the value widens back to Integer.
+            iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -321,6 +340,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -348,11 +368,14 @@ Partial Public Class Existe
         paramRetorno.Direction = ParameterDirection.ReturnValue
         oCmd.Parameters.Add(paramRetorno)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' Goes through Short as well, so a value outside -32768 to 32767 throws OverflowException.
-        iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
-        oConn.Close()
+            ' Goes through Short as well, so a value outside -32768 to 32767 throws OverflowException.
+            iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -380,6 +403,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -407,10 +431,13 @@ Partial Public Class Existe
         paramRetorno.Direction = ParameterDirection.ReturnValue
         oCmd.Parameters.Add(paramRetorno)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
-        oConn.Close()
+            iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -438,6 +465,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -465,10 +493,13 @@ Partial Public Class Existe
         paramRetorno.Direction = ParameterDirection.ReturnValue
         oCmd.Parameters.Add(paramRetorno)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
-        oConn.Close()
+            iRetorno = CShort(oCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -494,6 +525,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -514,15 +546,17 @@ Partial Public Class Existe
         paramRuta.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramRuta)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        If IsDBNull(oCmd.Parameters("@Ruta").Value) Then
-            sRetorno = ""
-        Else
-            sRetorno = CStr(oCmd.Parameters("@Ruta").Value)
-        End If
-
-        oConn.Close()
+            If IsDBNull(oCmd.Parameters("@Ruta").Value) Then
+                sRetorno = ""
+            Else
+                sRetorno = CStr(oCmd.Parameters("@Ruta").Value)
+            End If
+        Finally
+            oConn.Close()
+        End Try
 
         Return sRetorno
 
@@ -547,6 +581,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -574,13 +609,16 @@ Partial Public Class Existe
         paramNli.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramNli)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' Unlike the flag readers, this has no DBNull check: if the procedure leaves @Nli NULL,
-        ' CShort throws InvalidCastException. The value also passes through Short, so a line
-        ' number above 32767 throws OverflowException.
-        iRetorno = CShort(oCmd.Parameters("@Nli").Value)
-        oConn.Close()
+            ' Unlike the flag readers, this has no DBNull check: if the procedure leaves @Nli NULL,
+            ' CShort throws InvalidCastException. The value also passes through Short, so a line
+            ' number above 32767 throws OverflowException.
+            iRetorno = CShort(oCmd.Parameters("@Nli").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -601,6 +639,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -628,12 +667,15 @@ Partial Public Class Existe
         paramNli.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramNli)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
-        ' OverflowException.
-        iRetorno = CShort(oCmd.Parameters("@Nli").Value)
-        oConn.Close()
+            ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
+            ' OverflowException.
+            iRetorno = CShort(oCmd.Parameters("@Nli").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -655,6 +697,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -682,12 +725,15 @@ Partial Public Class Existe
         paramNli.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramNli)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
-        ' OverflowException.
-        iRetorno = CShort(oCmd.Parameters("@Nli").Value)
-        oConn.Close()
+            ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
+            ' OverflowException.
+            iRetorno = CShort(oCmd.Parameters("@Nli").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -708,6 +754,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -735,12 +782,15 @@ Partial Public Class Existe
         paramNli.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramNli)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
-        ' OverflowException.
-        iRetorno = CShort(oCmd.Parameters("@Nli").Value)
-        oConn.Close()
+            ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
+            ' OverflowException.
+            iRetorno = CShort(oCmd.Parameters("@Nli").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
@@ -761,6 +811,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim oCmd As New SqlCommand
@@ -788,12 +839,15 @@ Partial Public Class Existe
         paramNli.Direction = ParameterDirection.InputOutput
         oCmd.Parameters.Add(paramNli)
 
-        oCmd.ExecuteNonQuery()
+        Try
+            oCmd.ExecuteNonQuery()
 
-        ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
-        ' OverflowException.
-        iRetorno = CShort(oCmd.Parameters("@Nli").Value)
-        oConn.Close()
+            ' A NULL @Nli throws InvalidCastException and a value above 32767 throws
+            ' OverflowException.
+            iRetorno = CShort(oCmd.Parameters("@Nli").Value)
+        Finally
+            oConn.Close()
+        End Try
 
         Return iRetorno
 
