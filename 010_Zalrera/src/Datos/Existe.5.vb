@@ -13,8 +13,8 @@ Partial Public Class Existe
     Public Function UltimaLineaFacturarVentas2(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Integer
         Dim cn As New SqlConnection(Cadena)
 
-        ' If Open fails, the error text is shown and the method carries on. ExecuteNonQuery then
-        ' meets a closed connection and throws InvalidOperationException to the caller.
+        ' If Open fails, the error text is shown and the SqlException is then passed on to the
+        ' caller.
         Try
             If cn.State <> ConnectionState.Open Then
                 cn.Open()
@@ -22,6 +22,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -53,13 +54,16 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        ' A NULL @Nli gives 0 instead of an exception, so callers always get a number here.
-        UltimaLineaFacturarVentas2 = 0
-        If Not IsDBNull(com.Parameters("@Nli").Value) Then
-            UltimaLineaFacturarVentas2 = CInt(com.Parameters("@Nli").Value)
-        End If
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            ' A NULL @Nli gives 0 instead of an exception, so callers always get a number here.
+            UltimaLineaFacturarVentas2 = 0
+            If Not IsDBNull(com.Parameters("@Nli").Value) Then
+                UltimaLineaFacturarVentas2 = CInt(com.Parameters("@Nli").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -76,6 +80,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -103,12 +108,15 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        UltimaLineaFacturaCompras2 = 0
-        If Not IsDBNull(com.Parameters("@Nli").Value) Then
-            UltimaLineaFacturaCompras2 = CInt(com.Parameters("@Nli").Value)
-        End If
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaFacturaCompras2 = 0
+            If Not IsDBNull(com.Parameters("@Nli").Value) Then
+                UltimaLineaFacturaCompras2 = CInt(com.Parameters("@Nli").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 #Region " Ultima Linea Ordenes de Producción "
@@ -127,6 +135,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -154,12 +163,15 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        ' CShort narrows to Int16 before the value widens back to Integer, so only -32768 to 32767
-        ' can be returned. A larger @Nli throws OverflowException even though the function is
-        ' declared As Integer.
-        UltimaLineaOrdenFabricacion2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            ' CShort narrows to Int16 before the value widens back to Integer, so only -32768 to 32767
+            ' can be returned. A larger @Nli throws OverflowException even though the function is
+            ' declared As Integer.
+            UltimaLineaOrdenFabricacion2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -174,6 +186,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand 'Creamos a SqlCommand object  
@@ -202,9 +215,12 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        UltimaLineaOrdenTrabajo2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaOrdenTrabajo2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 #End Region
@@ -224,6 +240,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -251,9 +268,12 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        UltimaLineaPedidoCompras2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaPedidoCompras2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 #End Region
@@ -270,6 +290,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -285,9 +306,12 @@ Partial Public Class Existe
         parametro2.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro2)
 
-        com.ExecuteNonQuery()
-        UltimaLineaDireccionEnvioCliente2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaDireccionEnvioCliente2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -303,6 +327,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -318,9 +343,12 @@ Partial Public Class Existe
         parametro2.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro2)
 
-        com.ExecuteNonQuery()
-        UltimaLineaGestionAgente2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaGestionAgente2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 
@@ -337,6 +365,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -364,9 +393,12 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        UltimaLineaEntradaAlmacen2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaEntradaAlmacen2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -384,6 +416,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -399,9 +432,12 @@ Partial Public Class Existe
         parametro2.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro2)
 
-        com.ExecuteNonQuery()
-        UltimaLineaKitmodelo2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaKitmodelo2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 
@@ -418,6 +454,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -433,9 +470,12 @@ Partial Public Class Existe
         parametro2.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro2)
 
-        com.ExecuteNonQuery()
-        UltimaLineaCargo2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaCargo2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -451,6 +491,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -478,9 +519,12 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        UltimaLineaDepositoCliente2 = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaDepositoCliente2 = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -503,6 +547,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -522,9 +567,12 @@ Partial Public Class Existe
         parametro3.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro3)
 
-        com.ExecuteNonQuery()
-        UltimaLineaApunte = CInt(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaApunte = CInt(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 #Region " Productos Escandallo "
@@ -539,6 +587,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -554,9 +603,12 @@ Partial Public Class Existe
         parametro2.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro2)
 
-        com.ExecuteNonQuery()
-        UltimaLineaEscandalloModelo = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaEscandalloModelo = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 #End Region
@@ -575,6 +627,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -602,9 +655,12 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.InputOutput
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        UltimaLineaEnvio = CShort(com.Parameters("@Nli").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            UltimaLineaEnvio = CShort(com.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 
@@ -625,6 +681,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -662,9 +719,12 @@ Partial Public Class Existe
         parametro5.Direction = ParameterDirection.ReturnValue
         com.Parameters.Add(parametro5)
 
-        com.ExecuteNonQuery()
-        LeeLineaPedidoVentas2 = CShort(com.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            LeeLineaPedidoVentas2 = CShort(com.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 #End Region
@@ -683,6 +743,7 @@ Partial Public Class Existe
 
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim com As New SqlCommand
@@ -702,9 +763,12 @@ Partial Public Class Existe
         parametro2.Direction = ParameterDirection.ReturnValue
         com.Parameters.Add(parametro2)
 
-        com.ExecuteNonQuery()
-        LeeLineaDireccionEnvioCliente2 = CShort(com.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            com.ExecuteNonQuery()
+            LeeLineaDireccionEnvioCliente2 = CShort(com.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 End Class
