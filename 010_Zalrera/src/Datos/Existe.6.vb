@@ -9,9 +9,10 @@ Partial Public Class Existe
             'Abro la conexión en caso de que no lo esté
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
-            ' When Open fails, the message is shown and execution continues. ExecuteNonQuery below
-            ' then throws InvalidOperationException, because the connection is still closed.
+            ' When Open fails, the message is shown and the SqlException is then passed on to the
+            ' caller.
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -33,19 +34,22 @@ Partial Public Class Existe
         prmAgente1.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmAgente1)
 
-        ' Output parameters are filled only once ExecuteNonQuery returns, so the reads below must
-        ' stay after this call.
-        cmd.ExecuteNonQuery()
-
         Dim CodigoAgente As Integer = 0
-        ' A null result gives 0, so the caller cannot tell a missing agent from an agent whose
-        ' code is 0.
-        If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
-            ' CShort narrows to 16 bits. Codes above 32767 raise OverflowException, even though
-            ' both the parameter and the return type are Integer.
-            CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
-        End If
-        cn.Close()
+        Try
+            ' Output parameters are filled only once ExecuteNonQuery returns, so the reads below must
+            ' stay after this call.
+            cmd.ExecuteNonQuery()
+
+            ' A null result gives 0, so the caller cannot tell a missing agent from an agent whose
+            ' code is 0.
+            If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
+                ' CShort narrows to 16 bits. Codes above 32767 raise OverflowException, even though
+                ' both the parameter and the return type are Integer.
+                CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoAgente
 
@@ -57,6 +61,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -74,13 +79,16 @@ Partial Public Class Existe
         prmAgente1.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmAgente1)
 
-        cmd.ExecuteNonQuery()
-
         Dim CodigoAgente As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
-            CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
+                CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoAgente
 
@@ -92,6 +100,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -111,15 +120,18 @@ Partial Public Class Existe
         prmComision.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmComision)
 
-        cmd.ExecuteNonQuery()
-
         Dim CodigoComision As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
-            ' CDbl keeps the Float as it is, so a commission of 4.75 comes back as 4.75. The
-            ' discount reads further down pass through CShort instead and lose the fraction.
-            CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
+                ' CDbl keeps the Float as it is, so a commission of 4.75 comes back as 4.75. The
+                ' discount reads further down pass through CShort instead and lose the fraction.
+                CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoComision
 
@@ -134,6 +146,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -151,13 +164,16 @@ Partial Public Class Existe
         prmComision.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmComision)
 
-        cmd.ExecuteNonQuery()
-
         Dim CodigoComision As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
-            CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
+                CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoComision
 
@@ -170,6 +186,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -192,15 +209,18 @@ Partial Public Class Existe
         Dim prmModo As New SqlParameter("@modo", SqlDbType.Int)
         prmModo.Value = Modo
         cmd.Parameters.Add(prmModo)
-        cmd.ExecuteNonQuery()
-
         Dim CodigoFPago As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
-            ' Same 16-bit limit as the agent code: values outside -32768..32767 throw
-            ' OverflowException.
-            CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
+                ' Same 16-bit limit as the agent code: values outside -32768..32767 throw
+                ' OverflowException.
+                CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoFPago
 
@@ -215,6 +235,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -236,13 +257,16 @@ Partial Public Class Existe
         prmModo.Value = Modo
         cmd.Parameters.Add(prmModo)
 
-        cmd.ExecuteNonQuery()
-
         Dim CodigoFPago As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
-            CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
+                CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoFPago
 
@@ -254,6 +278,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -271,14 +296,17 @@ Partial Public Class Existe
         prmAgencia.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmAgencia)
 
-        cmd.ExecuteNonQuery()
-
         Dim CodigoAgencia As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
-            ' CShort limits the carrier code to -32768..32767; anything outside that range throws.
-            CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
+                ' CShort limits the carrier code to -32768..32767; anything outside that range throws.
+                CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoAgencia
 
@@ -294,6 +322,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -311,13 +340,16 @@ Partial Public Class Existe
         prmAgencia.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmAgencia)
 
-        cmd.ExecuteNonQuery()
-
         Dim CodigoAgencia As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
-            CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
+                CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return CodigoAgencia
 
@@ -329,6 +361,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -346,16 +379,19 @@ Partial Public Class Existe
         prmDto.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDto)
 
-        cmd.ExecuteNonQuery()
-
         Dim Dto As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
-            ' @Dto is a Float, but CShort rounds it to the nearest integer, with ties going to the
-            ' even number. So 7.6 becomes 8, 12.5 becomes 12 and 13.5 becomes 14. Callers never
-            ' see the fractional part.
-            Dto = CShort(cmd.Parameters("@Dto").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
+                ' @Dto is a Float, but CShort rounds it to the nearest integer, with ties going to the
+                ' even number. So 7.6 becomes 8, 12.5 becomes 12 and 13.5 becomes 14. Callers never
+                ' see the fractional part.
+                Dto = CShort(cmd.Parameters("@Dto").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return Dto
 
@@ -370,6 +406,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -387,13 +424,16 @@ Partial Public Class Existe
         prmDto.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDto)
 
-        cmd.ExecuteNonQuery()
-
         Dim Dto As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
-            Dto = CShort(cmd.Parameters("@Dto").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
+                Dto = CShort(cmd.Parameters("@Dto").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return Dto
 
@@ -405,6 +445,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -422,14 +463,17 @@ Partial Public Class Existe
         prmDtopp.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDtopp)
 
-        cmd.ExecuteNonQuery()
-
         Dim Dtopp As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
-            ' Same rounding as the @Dto read: a value of 2.5 comes back as 2 and 3.5 as 4.
-            Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
+                ' Same rounding as the @Dto read: a value of 2.5 comes back as 2 and 3.5 as 4.
+                Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return Dtopp
 
@@ -444,6 +488,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -461,13 +506,16 @@ Partial Public Class Existe
         prmDtopp.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDtopp)
 
-        cmd.ExecuteNonQuery()
-
         Dim Dtopp As Integer = 0
-        If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
-            Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
+                Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return Dtopp
 
@@ -479,6 +527,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -503,13 +552,16 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmImporte)
 
-        cmd.ExecuteNonQuery()
-
         Dim ImporteTotal As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            ImporteTotal = CDbl(cmd.Parameters("@Importe").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                ImporteTotal = CDbl(cmd.Parameters("@Importe").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return ImporteTotal
 
@@ -524,6 +576,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -546,13 +599,16 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmImporte)
 
-        cmd.ExecuteNonQuery()
-
         Dim ImporteTotal As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            ImporteTotal = CDbl(cmd.Parameters("@Importe").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                ImporteTotal = CDbl(cmd.Parameters("@Importe").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return ImporteTotal
 
@@ -564,6 +620,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -586,13 +643,16 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmImporte)
 
-        cmd.ExecuteNonQuery()
-
         Dim ImporteEntregadoTotal As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            ImporteEntregadoTotal = CDbl(cmd.Parameters("@Importe").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                ImporteEntregadoTotal = CDbl(cmd.Parameters("@Importe").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return ImporteEntregadoTotal
 
@@ -609,6 +669,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -631,13 +692,16 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmImporte)
 
-        cmd.ExecuteNonQuery()
-
         Dim ImporteEntregadoTotal As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            ImporteEntregadoTotal = CDbl(cmd.Parameters("@Importe").Value)
-        End If
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                ImporteEntregadoTotal = CDbl(cmd.Parameters("@Importe").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return ImporteEntregadoTotal
 
