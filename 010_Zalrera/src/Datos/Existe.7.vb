@@ -14,11 +14,11 @@ Partial Public Class Existe
     Public Function LeeImporteTotalAlbaranes(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
         Dim cnn As New SqlConnection(Cadena)
         Try
-            ' A failed open is only reported in a message box. The method then carries on, and
-            ' ExecuteNonQuery below throws because the connection is still closed.
+            ' A failed open is reported in a message box and then passed on to the caller.
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -41,12 +41,15 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteTotalAlbaranes = 0
-        ' A NULL total, such as when no document matches, is returned as 0. Without this check,
-        ' assigning DBNull to a Double would throw InvalidCastException.
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalAlbaranes = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteTotalAlbaranes = 0
+            ' A NULL total, such as when no document matches, is returned as 0. Without this check,
+            ' assigning DBNull to a Double would throw InvalidCastException.
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalAlbaranes = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     Public Function LeeImporteTotalAlbaranesCompra(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
         Dim cnn As New SqlConnection(Cadena)
@@ -54,6 +57,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -72,10 +76,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteTotalAlbaranesCompra = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalAlbaranesCompra = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteTotalAlbaranesCompra = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalAlbaranesCompra = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the year's sales invoice total, for one customer or with the code sent as 0.
@@ -86,6 +93,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -104,10 +112,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteTotalFacturas = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalFacturas = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteTotalFacturas = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalFacturas = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     Public Function LeeImporteTotalFacturasCompras(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
         Dim cnn As New SqlConnection(Cadena)
@@ -115,6 +126,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -136,10 +148,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteTotalFacturasCompras = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalFacturasCompras = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteTotalFacturasCompras = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteTotalFacturasCompras = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the amount already paid against sales delivery notes for the year.
@@ -150,6 +165,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -168,10 +184,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteEntregadoTotalAlbaranes = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalAlbaranes = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteEntregadoTotalAlbaranes = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalAlbaranes = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     Public Function LeeImporteEntregadoTotalAlbaranesCompras(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
         Dim cnn As New SqlConnection(Cadena)
@@ -179,6 +198,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -197,10 +217,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteEntregadoTotalAlbaranesCompras = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalAlbaranesCompras = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteEntregadoTotalAlbaranesCompras = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalAlbaranesCompras = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     Public Function LeeImporteEntregadoTotalFacturas(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
         Dim cnn As New SqlConnection(Cadena)
@@ -208,6 +231,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -228,10 +252,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteEntregadoTotalFacturas = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalFacturas = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteEntregadoTotalFacturas = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalFacturas = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     Public Function LeeImporteEntregadoTotalFacturasCompras(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cliente As Integer, ByVal Importe As Double) As Double
         Dim cnn As New SqlConnection(Cadena)
@@ -239,6 +266,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -260,10 +288,13 @@ Partial Public Class Existe
         prmImporte.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmImporte)
 
-        cmddel.ExecuteNonQuery()
-        LeeImporteEntregadoTotalFacturasCompras = 0
-        If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalFacturasCompras = cmddel.Parameters("@Importe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeImporteEntregadoTotalFacturasCompras = 0
+            If Not IsDBNull(cmddel.Parameters("@Importe").Value) Then LeeImporteEntregadoTotalFacturasCompras = cmddel.Parameters("@Importe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' The account lookup procedures in this class take the year, the account as text and a Tipo
@@ -275,6 +306,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -298,11 +330,14 @@ Partial Public Class Existe
         _parameter.Direction = ParameterDirection.ReturnValue
         cmddel.Parameters.Add(_parameter)
 
-        cmddel.ExecuteNonQuery()
-        ' The result comes from the procedure's RETURN statement rather than from a result set or
-        ' an output parameter. That is why @RETURN_VALUE is declared with Direction ReturnValue.
-        LeeCuentaContable = CShort(cmddel.Parameters("@RETURN_VALUE").Value)
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            ' The result comes from the procedure's RETURN statement rather than from a result set or
+            ' an output parameter. That is why @RETURN_VALUE is declared with Direction ReturnValue.
+            LeeCuentaContable = CShort(cmddel.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cnn.Close()
+        End Try
     End Function
     Public Function LeeNombreCuentaContable(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cuenta As String, ByVal Tipo As Integer) As String
         Dim cnn As New SqlConnection(Cadena)
@@ -310,6 +345,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -337,11 +373,14 @@ Partial Public Class Existe
         prmNombre.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmNombre)
 
-        cmddel.ExecuteNonQuery()
-        LeeNombreCuentaContable = ""
-        ' The name is returned as the procedure leaves it. A NULL name becomes an empty string.
-        If Not IsDBNull(cmddel.Parameters("@nombre").Value) Then LeeNombreCuentaContable = cmddel.Parameters("@nombre").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeNombreCuentaContable = ""
+            ' The name is returned as the procedure leaves it. A NULL name becomes an empty string.
+            If Not IsDBNull(cmddel.Parameters("@nombre").Value) Then LeeNombreCuentaContable = cmddel.Parameters("@nombre").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the year's balance of the account in Cuenta as debit minus credit.
@@ -352,6 +391,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -380,13 +420,16 @@ Partial Public Class Existe
         prmHaber.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmHaber)
 
-        cmddel.ExecuteNonQuery()
-        LeeSaldoCuentaContable = 0
         Dim debe As Double = 0
         Dim haber As Double = 0
-        If Not IsDBNull(cmddel.Parameters("@Debe").Value) Then debe = cmddel.Parameters("@Debe").Value
-        If Not IsDBNull(cmddel.Parameters("@Haber").Value) Then haber = cmddel.Parameters("@Haber").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeSaldoCuentaContable = 0
+            If Not IsDBNull(cmddel.Parameters("@Debe").Value) Then debe = cmddel.Parameters("@Debe").Value
+            If Not IsDBNull(cmddel.Parameters("@Haber").Value) Then haber = cmddel.Parameters("@Haber").Value
+        Finally
+            cnn.Close()
+        End Try
         ' The balance is debit minus credit. For example, Debe 1500 and Haber 400 give 1100, and
         ' Haber 400 alone gives -400. A negative result means a credit balance.
         Return debe - haber
@@ -401,6 +444,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -433,13 +477,16 @@ Partial Public Class Existe
         prmHaber.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmHaber)
 
-        cmddel.ExecuteNonQuery()
-        LeeSaldoSubCuentaContable = 0
         Dim debe As Double = 0
         Dim haber As Double = 0
-        If Not IsDBNull(cmddel.Parameters("@Debe").Value) Then debe = cmddel.Parameters("@Debe").Value
-        If Not IsDBNull(cmddel.Parameters("@Haber").Value) Then haber = cmddel.Parameters("@Haber").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeSaldoSubCuentaContable = 0
+            If Not IsDBNull(cmddel.Parameters("@Debe").Value) Then debe = cmddel.Parameters("@Debe").Value
+            If Not IsDBNull(cmddel.Parameters("@Haber").Value) Then haber = cmddel.Parameters("@Haber").Value
+        Finally
+            cnn.Close()
+        End Try
         ' This uses the same sign rule over the DFecha to HFecha range. For example, Debe 200 and
         ' Haber 950 give -750.
         Return debe - haber
@@ -454,6 +501,7 @@ Partial Public Class Existe
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmddel As New SqlCommand
         cmddel.Connection = cnn
@@ -480,12 +528,15 @@ Partial Public Class Existe
         prmDebe.Direction = ParameterDirection.InputOutput
         cmddel.Parameters.Add(prmDebe)
 
-        cmddel.ExecuteNonQuery()
-        LeeSaldoDebeAnteriorSubCuentaContable = 0
-        ' Only the debit side is returned. No @Haber parameter is declared, so this value is not
-        ' netted against any credit.
-        If Not IsDBNull(cmddel.Parameters("@Debe").Value) Then LeeSaldoDebeAnteriorSubCuentaContable = cmddel.Parameters("@Debe").Value
-        cnn.Close()
+        Try
+            cmddel.ExecuteNonQuery()
+            LeeSaldoDebeAnteriorSubCuentaContable = 0
+            ' Only the debit side is returned. No @Haber parameter is declared, so this value is not
+            ' netted against any credit.
+            If Not IsDBNull(cmddel.Parameters("@Debe").Value) Then LeeSaldoDebeAnteriorSubCuentaContable = cmddel.Parameters("@Debe").Value
+        Finally
+            cnn.Close()
+        End Try
     End Function
 End Class
 End Namespace
