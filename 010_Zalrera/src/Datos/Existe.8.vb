@@ -11,12 +11,13 @@ Partial Public Class Existe
 
         Try
             ' A new SqlConnection starts out Closed, so Open always runs here. Only a SqlException
-            ' from Open is caught; it is shown in a message box and not rethrown.
+            ' from Open is caught; it is shown in a message box and then rethrown.
             If Conexion.State <> ConnectionState.Open Then
                 Conexion.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
@@ -51,19 +52,21 @@ Partial Public Class Existe
         Dim ParDebe As New SqlParameter("@Debe", SqlDbType.Money)
         ParDebe.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParDebe)
-        Cmd.ExecuteNonQuery()
-        ' A NULL total, for example when no entries fall in the range, is returned as 0. That is
-        ' the same value as a real zero balance.
-        LeeSaldoDebeSubCuentaIdCC = 0
-        If Not IsDBNull(Cmd.Parameters("@Debe").Value) Then
-            ' Money comes back as Decimal and is converted to Double implicitly, which needs
-            ' Option Strict Off. The amount keeps its four decimals in magnitude but loses exact
-            ' decimal representation.
-            LeeSaldoDebeSubCuentaIdCC = Cmd.Parameters("@Debe").Value
-        End If
-
-        ' Close returns the connection to the SqlClient pool.
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            ' A NULL total, for example when no entries fall in the range, is returned as 0. That is
+            ' the same value as a real zero balance.
+            LeeSaldoDebeSubCuentaIdCC = 0
+            If Not IsDBNull(Cmd.Parameters("@Debe").Value) Then
+                ' Money comes back as Decimal and is converted to Double implicitly, which needs
+                ' Option Strict Off. The amount keeps its four decimals in magnitude but loses exact
+                ' decimal representation.
+                LeeSaldoDebeSubCuentaIdCC = Cmd.Parameters("@Debe").Value
+            End If
+        Finally
+            ' Close returns the connection to the SqlClient pool.
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Credit counterpart of LeeSaldoDebeSubCuentaIdCC with the same arguments, calling
@@ -78,6 +81,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
@@ -108,14 +112,16 @@ Partial Public Class Existe
         Dim ParHaber As New SqlParameter("@haber", SqlDbType.Money)
         ParHaber.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParHaber)
-        Cmd.ExecuteNonQuery()
-        ' A NULL credit total is returned as 0.
-        LeeSaldoHaberSubCuentaIdCC = 0
-        If Not IsDBNull(Cmd.Parameters("@haber").Value) Then
-            LeeSaldoHaberSubCuentaIdCC = Cmd.Parameters("@haber").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            ' A NULL credit total is returned as 0.
+            LeeSaldoHaberSubCuentaIdCC = 0
+            If Not IsDBNull(Cmd.Parameters("@haber").Value) Then
+                LeeSaldoHaberSubCuentaIdCC = Cmd.Parameters("@haber").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Same call shape as LeeSaldoDebeSubCuentaIdCC against conta_LeeSaldoDebeAnteriorSubCuentaSin.
@@ -131,6 +137,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
@@ -161,13 +168,15 @@ Partial Public Class Existe
         Dim ParDebe As New SqlParameter("@Debe", SqlDbType.Money)
         ParDebe.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParDebe)
-        Cmd.ExecuteNonQuery()
-        LeeSaldoDebeAnteriorSubCuentaSin = 0
-        If Not IsDBNull(Cmd.Parameters("@Debe").Value) Then
-            LeeSaldoDebeAnteriorSubCuentaSin = Cmd.Parameters("@Debe").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            LeeSaldoDebeAnteriorSubCuentaSin = 0
+            If Not IsDBNull(Cmd.Parameters("@Debe").Value) Then
+                LeeSaldoDebeAnteriorSubCuentaSin = Cmd.Parameters("@Debe").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Calls conta_LeeSaldoHaberAnteriorSubCuenta with account, dates and Tipo only. No cost centre
@@ -182,6 +191,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
@@ -208,14 +218,16 @@ Partial Public Class Existe
         Dim ParHaber As New SqlParameter("@Haber", SqlDbType.Money)
         ParHaber.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParHaber)
-        Cmd.ExecuteNonQuery()
-        ' A NULL credit total is returned as 0.
-        LeeSaldoHaberAnteriorSubCuentaContable = 0
-        If Not IsDBNull(Cmd.Parameters("@Haber").Value) Then
-            LeeSaldoHaberAnteriorSubCuentaContable = Cmd.Parameters("@Haber").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            ' A NULL credit total is returned as 0.
+            LeeSaldoHaberAnteriorSubCuentaContable = 0
+            If Not IsDBNull(Cmd.Parameters("@Haber").Value) Then
+                LeeSaldoHaberAnteriorSubCuentaContable = Cmd.Parameters("@Haber").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Tipo comes before cc here, as in LeeSaldoDebeAnteriorSubCuentaSin and unlike the IdCC
@@ -230,6 +242,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Cmd As New SqlCommand
@@ -260,13 +273,15 @@ Partial Public Class Existe
         Dim ParHaber As New SqlParameter("@Haber", SqlDbType.Money)
         ParHaber.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParHaber)
-        Cmd.ExecuteNonQuery()
-        LeeSaldoHaberAnteriorSubCuentaSin = 0
-        If Not IsDBNull(Cmd.Parameters("@Haber").Value) Then
-            LeeSaldoHaberAnteriorSubCuentaSin = Cmd.Parameters("@Haber").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            LeeSaldoHaberAnteriorSubCuentaSin = 0
+            If Not IsDBNull(Cmd.Parameters("@Haber").Value) Then
+                LeeSaldoHaberAnteriorSubCuentaSin = Cmd.Parameters("@Haber").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Debit total for a whole fiscal year Ejercicio, read through conta_LeeSaldoDebeEjercicio.
@@ -280,6 +295,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Debe As Double
@@ -296,15 +312,17 @@ Partial Public Class Existe
         Dim ParDebe As New SqlParameter("@Debe", SqlDbType.Money)
         ParDebe.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParDebe)
-        Cmd.ExecuteNonQuery()
-        SaldoD = 0
-        ' Debe stays 0 when the procedure returns NULL.
-        Debe = 0
-        If Not IsDBNull(Cmd.Parameters("@Debe").Value) Then
-            Debe = Cmd.Parameters("@Debe").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            SaldoD = 0
+            ' Debe stays 0 when the procedure returns NULL.
+            Debe = 0
+            If Not IsDBNull(Cmd.Parameters("@Debe").Value) Then
+                Debe = Cmd.Parameters("@Debe").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return Debe
     End Function
     ''' <summary>
@@ -319,6 +337,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Haber As Double
@@ -335,15 +354,17 @@ Partial Public Class Existe
         Dim ParHaber As New SqlParameter("@Haber", SqlDbType.Money)
         ParHaber.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParHaber)
-        Cmd.ExecuteNonQuery()
-        SaldoH = 0
-        ' Haber stays 0 when the procedure returns NULL.
-        Haber = 0
-        If Not IsDBNull(Cmd.Parameters("@Haber").Value) Then
-            Haber = Cmd.Parameters("@Haber").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            SaldoH = 0
+            ' Haber stays 0 when the procedure returns NULL.
+            Haber = 0
+            If Not IsDBNull(Cmd.Parameters("@Haber").Value) Then
+                Haber = Cmd.Parameters("@Haber").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return Haber
     End Function
     Public Function ExisteUsuario(ByVal Cadena As String, ByVal Usuario As String, ByVal Password As String) As Integer
@@ -354,6 +375,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Cmd As New SqlCommand
         Cmd.Connection = Conexion
@@ -372,14 +394,17 @@ Partial Public Class Existe
         ParIdusuario.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParIdusuario)
 
-        Cmd.ExecuteNonQuery()
+        Try
+            Cmd.ExecuteNonQuery()
 
-        ' A NULL id comes back as 0, which cannot be told apart from an id of 0.
-        ExisteUsuario = 0
-        If Not IsDBNull(Cmd.Parameters("@Idusuario").Value) Then
-            ExisteUsuario = Cmd.Parameters("@Idusuario").Value
-        End If
-        Conexion.Close()
+            ' A NULL id comes back as 0, which cannot be told apart from an id of 0.
+            ExisteUsuario = 0
+            If Not IsDBNull(Cmd.Parameters("@Idusuario").Value) Then
+                ExisteUsuario = Cmd.Parameters("@Idusuario").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return ExisteUsuario
     End Function
 
@@ -396,6 +421,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Cmd As New SqlCommand
         Cmd.Connection = Conexion
@@ -416,12 +442,14 @@ Partial Public Class Existe
         ParReturn.Direction = ParameterDirection.ReturnValue
         Cmd.Parameters.Add(ParReturn)
 
-        Cmd.ExecuteNonQuery()
-        ' CShort narrows the value through Short, so a RETURN value outside -32768..32767 throws
-        ' OverflowException before the result is widened back to Integer.
-        LeeEjercicio = CShort(Cmd.Parameters("@RETURN_VALUE").Value)
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            ' CShort narrows the value through Short, so a RETURN value outside -32768..32767 throws
+            ' OverflowException before the result is widened back to Integer.
+            LeeEjercicio = CShort(Cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Total of one sales quote identified by year, centre, series and number, computed by
@@ -436,6 +464,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Cmd As New SqlCommand
         Cmd.Connection = Conexion
@@ -471,14 +500,16 @@ Partial Public Class Existe
         ParTotal.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParTotal)
 
-        Cmd.ExecuteNonQuery()
-        ' A NULL total is returned as 0.
-        TotalTipoPresupuestoVenta = 0
-        If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
-            TotalTipoPresupuestoVenta = Cmd.Parameters("@Total").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            ' A NULL total is returned as 0.
+            TotalTipoPresupuestoVenta = 0
+            If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
+                TotalTipoPresupuestoVenta = Cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Sales order total computed by gestion_CalculaTotalPedido, with the same key and Iva as
@@ -492,6 +523,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Cmd As New SqlCommand
         Cmd.Connection = Conexion
@@ -524,13 +556,15 @@ Partial Public Class Existe
         ParTotal.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParTotal)
 
-        Cmd.ExecuteNonQuery()
-        TotalTipoPedidoventa = 0
-        If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
-            TotalTipoPedidoventa = Cmd.Parameters("@Total").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            TotalTipoPedidoventa = 0
+            If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
+                TotalTipoPedidoventa = Cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Sales delivery note total computed by gestion_CalculaTotalAlbaran.
@@ -543,6 +577,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Cmd As New SqlCommand
         Cmd.Connection = Conexion
@@ -575,13 +610,15 @@ Partial Public Class Existe
         ParTotal.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParTotal)
 
-        Cmd.ExecuteNonQuery()
-        TotalTipoAlbaranVenta = 0
-        If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
-            TotalTipoAlbaranVenta = Cmd.Parameters("@Total").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            TotalTipoAlbaranVenta = 0
+            If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
+                TotalTipoAlbaranVenta = Cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Purchase delivery note total computed by gestion_CalculaTotalAlbaranCompra. It takes the
@@ -595,6 +632,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Cmd As New SqlCommand
         Cmd.Connection = Conexion
@@ -627,13 +665,15 @@ Partial Public Class Existe
         ParTotal.Direction = ParameterDirection.InputOutput
         Cmd.Parameters.Add(ParTotal)
 
-        Cmd.ExecuteNonQuery()
-        TotalTipoAlbaranCompra = 0
-        If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
-            TotalTipoAlbaranCompra = Cmd.Parameters("@Total").Value
-        End If
-
-        Conexion.Close()
+        Try
+            Cmd.ExecuteNonQuery()
+            TotalTipoAlbaranCompra = 0
+            If Not IsDBNull(Cmd.Parameters("@Total").Value) Then
+                TotalTipoAlbaranCompra = Cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 End Class
 End Namespace
