@@ -13,10 +13,10 @@ Partial Public Class Existe
                 Con.Open()
             End If
         Catch ex As SqlException
-            ' If Open fails, the message is shown and the method carries on. ExecuteNonQuery then
-            ' throws InvalidOperationException because the connection is not open, so the caller
-            ' still receives an exception.
+            ' If Open fails, the message is shown and the SqlException is then passed on, so the
+            ' caller still receives an exception.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -71,22 +71,24 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter5)
 
 
-        ' Output and InputOutput values are only filled in after ExecuteNonQuery returns. Reading
-        ' them before this call gives back the value that was sent in.
-        comando.ExecuteNonQuery()
+        Try
+            ' Output and InputOutput values are only filled in after ExecuteNonQuery returns. Reading
+            ' them before this call gives back the value that was sent in.
+            comando.ExecuteNonQuery()
 
 
-        ' The result defaults to 0 so that a NULL total, for example a document with no lines,
-        ' returns 0 instead of failing the conversion.
-        TotalTipoFacturaVenta = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            ' Float maps to the .NET Double, so the value is returned without any conversion loss.
-            TotalTipoFacturaVenta = comando.Parameters("@Total").Value
-        End If
-
-        ' Close returns the connection to the ADO.NET pool. Each call opens its own connection
-        ' from Cadena, so nothing is shared between calls.
-        Con.Close()
+            ' The result defaults to 0 so that a NULL total, for example a document with no lines,
+            ' returns 0 instead of failing the conversion.
+            TotalTipoFacturaVenta = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                ' Float maps to the .NET Double, so the value is returned without any conversion loss.
+                TotalTipoFacturaVenta = comando.Parameters("@Total").Value
+            End If
+        Finally
+            ' Close returns the connection to the ADO.NET pool. Each call opens its own connection
+            ' from Cadena, so nothing is shared between calls.
+            Con.Close()
+        End Try
         Return (TotalTipoFacturaVenta)
 
 
@@ -105,6 +107,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -150,15 +153,17 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter5)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        TotalTipoFacturarVenta = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            TotalTipoFacturarVenta = comando.Parameters("@Total").Value
-        End If
-
-        Con.Close()
+            TotalTipoFacturarVenta = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                TotalTipoFacturarVenta = comando.Parameters("@Total").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoFacturarVenta)
 
 
@@ -177,6 +182,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -222,15 +228,17 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter5)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        TotalTipoFacturaCompra = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            TotalTipoFacturaCompra = comando.Parameters("@Total").Value
-        End If
-
-        Con.Close()
+            TotalTipoFacturaCompra = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                TotalTipoFacturaCompra = comando.Parameters("@Total").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoFacturaCompra)
 
 
@@ -250,6 +258,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -300,15 +309,17 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter6)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        TotalTipoTickets = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            TotalTipoTickets = comando.Parameters("@Total").Value
-        End If
-
-        Con.Close()
+            TotalTipoTickets = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                TotalTipoTickets = comando.Parameters("@Total").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoTickets)
 
 
@@ -328,6 +339,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -356,19 +368,21 @@ Partial Public Class Existe
         parameter6.Direction = ParameterDirection.InputOutput
         comando.Parameters.Add(parameter6)
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        ' Only @TotalCoste is returned. A NULL cost, for example a kit with no components, gives
-        ' 0.
-        TotalTipoCosteKit = 0
-        If IsDBNull(comando.Parameters("@TotalCoste").Value) = False Then
-            TotalTipoCosteKit = comando.Parameters("@TotalCoste").Value
-        Else
+            ' Only @TotalCoste is returned. A NULL cost, for example a kit with no components, gives
+            ' 0.
             TotalTipoCosteKit = 0
-        End If
-
-        Con.Close()
+            If IsDBNull(comando.Parameters("@TotalCoste").Value) = False Then
+                TotalTipoCosteKit = comando.Parameters("@TotalCoste").Value
+            Else
+                TotalTipoCosteKit = 0
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoCosteKit)
 
 
@@ -389,6 +403,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -434,15 +449,17 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter5)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        TotalTipoOrdenTrabajo = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            TotalTipoOrdenTrabajo = comando.Parameters("@Total").Value
-        End If
-
-        Con.Close()
+            TotalTipoOrdenTrabajo = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                TotalTipoOrdenTrabajo = comando.Parameters("@Total").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoOrdenTrabajo)
 
 
@@ -462,6 +479,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -507,15 +525,17 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter5)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        TotalTipoDepositoCliente = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            TotalTipoDepositoCliente = comando.Parameters("@Total").Value
-        End If
-
-        Con.Close()
+            TotalTipoDepositoCliente = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                TotalTipoDepositoCliente = comando.Parameters("@Total").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoDepositoCliente)
 
 
@@ -535,6 +555,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -580,15 +601,17 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter5)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        TotalTipoEntradaAlmacen = 0
-        If IsDBNull(comando.Parameters("@Total").Value) = False Then
-            TotalTipoEntradaAlmacen = comando.Parameters("@Total").Value
-        End If
-
-        Con.Close()
+            TotalTipoEntradaAlmacen = 0
+            If IsDBNull(comando.Parameters("@Total").Value) = False Then
+                TotalTipoEntradaAlmacen = comando.Parameters("@Total").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (TotalTipoEntradaAlmacen)
 
 
@@ -607,6 +630,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -631,19 +655,21 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter1)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        LeeBloqueoCliente = 0
-        If IsDBNull(comando.Parameters("@Bloqueo").Value) = False Then
-            ' The procedure returns a Bit, which arrives as a boxed Boolean. Converting it to
-            ' Double gives -1 for True and 0 for False, so a blocked customer yields -1, not 1.
-            ' Callers should test for a non-zero value rather than compare with 1. NULL also
-            ' yields 0.
-            LeeBloqueoCliente = comando.Parameters("@Bloqueo").Value
-        End If
-
-        Con.Close()
+            LeeBloqueoCliente = 0
+            If IsDBNull(comando.Parameters("@Bloqueo").Value) = False Then
+                ' The procedure returns a Bit, which arrives as a boxed Boolean. Converting it to
+                ' Double gives -1 for True and 0 for False, so a blocked customer yields -1, not 1.
+                ' Callers should test for a non-zero value rather than compare with 1. NULL also
+                ' yields 0.
+                LeeBloqueoCliente = comando.Parameters("@Bloqueo").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (LeeBloqueoCliente)
 
 
@@ -662,6 +688,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -686,17 +713,19 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter1)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        LeeBloqueoProveedor = 0
-        If IsDBNull(comando.Parameters("@Bloqueo").Value) = False Then
-            ' Same Bit-to-Double conversion as for customers: blocked gives -1, not blocked or
-            ' NULL gives 0. Test for a non-zero value.
-            LeeBloqueoProveedor = comando.Parameters("@Bloqueo").Value
-        End If
-
-        Con.Close()
+            LeeBloqueoProveedor = 0
+            If IsDBNull(comando.Parameters("@Bloqueo").Value) = False Then
+                ' Same Bit-to-Double conversion as for customers: blocked gives -1, not blocked or
+                ' NULL gives 0. Test for a non-zero value.
+                LeeBloqueoProveedor = comando.Parameters("@Bloqueo").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (LeeBloqueoProveedor)
 
 
@@ -714,6 +743,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -738,13 +768,16 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter2)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        ' The procedure's RETURN value is an int, but CShort narrows it to Short. Any value
-        ' outside -32768..32767 throws OverflowException before the connection is closed.
-        ExisteFormaPago = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        Con.Close()
+            ' The procedure's RETURN value is an int, but CShort narrows it to Short. Any value
+            ' outside -32768..32767 throws OverflowException.
+            ExisteFormaPago = CShort(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Con.Close()
+        End Try
         Return (ExisteFormaPago)
 
 
@@ -759,6 +792,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -788,15 +822,18 @@ Partial Public Class Existe
         comando.Parameters.Add(parameter2)
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        ExisteCliente = 0
-        If IsDBNull(comando.Parameters("@Existe").Value) = False Then
-            ' The result comes from the @Existe output parameter, and a NULL gives 0.
-            ExisteCliente = comando.Parameters("@Existe").Value
-        End If
-        Con.Close()
+            ExisteCliente = 0
+            If IsDBNull(comando.Parameters("@Existe").Value) = False Then
+                ' The result comes from the @Existe output parameter, and a NULL gives 0.
+                ExisteCliente = comando.Parameters("@Existe").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (ExisteCliente)
 
 
@@ -811,6 +848,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -837,16 +875,18 @@ Partial Public Class Existe
         parameter2.Direction = ParameterDirection.ReturnValue
         comando.Parameters.Add(parameter2)
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        ExisteProveedor = 0
-        If IsDBNull(comando.Parameters("@Existe").Value) = False Then
-            ' The result comes from the @Existe output parameter, and a NULL gives 0.
-            ExisteProveedor = comando.Parameters("@Existe").Value
-        End If
-
-        Con.Close()
+            ExisteProveedor = 0
+            If IsDBNull(comando.Parameters("@Existe").Value) = False Then
+                ' The result comes from the @Existe output parameter, and a NULL gives 0.
+                ExisteProveedor = comando.Parameters("@Existe").Value
+            End If
+        Finally
+            Con.Close()
+        End Try
         Return (ExisteProveedor)
 
 
@@ -865,6 +905,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -903,14 +944,17 @@ Partial Public Class Existe
 
 
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
 
-        ' There is no DBNull check here, unlike the totals. If the procedure leaves @Precio NULL,
-        ' CDbl throws InvalidCastException instead of returning 0. Money arrives as Decimal, so
-        ' 19.9900 becomes the Double 19.99.
-        LeePrecioArticulo = CDbl(comando.Parameters("@Precio").Value)
-        Con.Close()
+            ' There is no DBNull check here, unlike the totals. If the procedure leaves @Precio NULL,
+            ' CDbl throws InvalidCastException instead of returning 0. Money arrives as Decimal, so
+            ' 19.9900 becomes the Double 19.99.
+            LeePrecioArticulo = CDbl(comando.Parameters("@Precio").Value)
+        Finally
+            Con.Close()
+        End Try
         Return (LeePrecioArticulo)
 
 
