@@ -28,14 +28,13 @@ Public Class Existe
 
         Try
             ' A new connection is always closed at this point, so Open is always attempted. An
-            ' SqlException from Open is only shown in a message box and not rethrown. Execution
-            ' continues, and ExecuteNonQuery on the still closed connection then raises
-            ' InvalidOperationException to the caller.
+            ' SqlException from Open is shown in a message box and then rethrown to the caller.
             If Conexion.State <> ConnectionState.Open Then
                 Conexion.Open()
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -102,41 +101,43 @@ Public Class Existe
         ParamNumeroFactura.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(ParamNumeroFactura)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
 
-        'Comprobamos el parámetro que nos interesa 
-        PresupuestoAlbaranadoFacturado = 0
-        Dim Serie2 As String = ""
-        Dim Numero2 As Integer = 0
+            'Comprobamos el parámetro que nos interesa 
+            PresupuestoAlbaranadoFacturado = 0
+            Dim Serie2 As String = ""
+            Dim Numero2 As Integer = 0
 
-        ' Tipo 1 reads the delivery note outputs and Tipo 2 the invoice outputs. Any other value
-        ' leaves Numero2 at zero.
-        Select Case Tipo
-            Case 1
-                If IsDBNull(Comando.Parameters("@SerieAlbaran").Value) = False Then
-                    Serie2 = Comando.Parameters.Item("@SerieAlbaran").Value
-                End If
-                If IsDBNull(Comando.Parameters("@NumeroAlbaran").Value) = False Then
-                    ' The Decimal output is narrowed to Integer by implicit conversion. A fraction
-                    ' rounds to the nearest even number (2.5 becomes 2), and a value above
-                    ' 2,147,483,647 raises OverflowException.
-                    Numero2 = Comando.Parameters.Item("@Numeroalbaran").Value
-                End If
-            Case 2
-                If IsDBNull(Comando.Parameters("@SerieFactura").Value) = False Then
-                    Serie2 = Comando.Parameters.Item("@SerieFactura").Value
-                End If
-                If IsDBNull(Comando.Parameters("@NumeroFactura").Value) = False Then
-                    Numero2 = Comando.Parameters.Item("@NumeroFactura").Value
-                End If
-        End Select
+            ' Tipo 1 reads the delivery note outputs and Tipo 2 the invoice outputs. Any other value
+            ' leaves Numero2 at zero.
+            Select Case Tipo
+                Case 1
+                    If IsDBNull(Comando.Parameters("@SerieAlbaran").Value) = False Then
+                        Serie2 = Comando.Parameters.Item("@SerieAlbaran").Value
+                    End If
+                    If IsDBNull(Comando.Parameters("@NumeroAlbaran").Value) = False Then
+                        ' The Decimal output is narrowed to Integer by implicit conversion. A fraction
+                        ' rounds to the nearest even number (2.5 becomes 2), and a value above
+                        ' 2,147,483,647 raises OverflowException.
+                        Numero2 = Comando.Parameters.Item("@Numeroalbaran").Value
+                    End If
+                Case 2
+                    If IsDBNull(Comando.Parameters("@SerieFactura").Value) = False Then
+                        Serie2 = Comando.Parameters.Item("@SerieFactura").Value
+                    End If
+                    If IsDBNull(Comando.Parameters("@NumeroFactura").Value) = False Then
+                        Numero2 = Comando.Parameters.Item("@NumeroFactura").Value
+                    End If
+            End Select
 
-        ' A zero here means no linked document, a null output or an unsupported Tipo. The caller
-        ' cannot tell these apart.
-        PresupuestoAlbaranadoFacturado = Numero2
-
-        Conexion.Close()
+            ' A zero here means no linked document, a null output or an unsupported Tipo. The caller
+            ' cannot tell these apart.
+            PresupuestoAlbaranadoFacturado = Numero2
+        Finally
+            Conexion.Close()
+        End Try
 
     End Function
 
@@ -153,8 +154,8 @@ Public Class Existe
 
     Public Function PedidoAlbaranadoFacturado(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Tipo As Integer) As Integer
 
-        ' Same flow and rules as PresupuestoAlbaranadoFacturado: an SqlException on Open is only
-        ' shown, and zero comes back for no link, a null output or a Tipo other than 1 or 2.
+        ' Same flow and rules as PresupuestoAlbaranadoFacturado: an SqlException on Open is shown
+        ' and rethrown, and zero comes back for no link, a null output or a Tipo other than 1 or 2.
         Dim Conexion As New SqlClient.SqlConnection(Cadena)
 
         Try
@@ -163,6 +164,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -224,36 +226,38 @@ Public Class Existe
         ParamNumeroFactura.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(ParamNumeroFactura)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
 
-        'Comprobamos el parámetro que nos interesa 
-        PedidoAlbaranadoFacturado = 0
-        Dim Serie2 As String = ""
-        Dim Numero2 As Integer = 0
+            'Comprobamos el parámetro que nos interesa 
+            PedidoAlbaranadoFacturado = 0
+            Dim Serie2 As String = ""
+            Dim Numero2 As Integer = 0
 
-        Select Case Tipo
-            Case 1
-                If IsDBNull(Comando.Parameters("@SerieAlbaran").Value) = False Then
-                    Serie2 = Comando.Parameters.Item("@SerieAlbaran").Value
-                End If
-                If IsDBNull(Comando.Parameters("@NumeroAlbaran").Value) = False Then
-                    ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and
-                    ' a value above 2,147,483,647 raises OverflowException.
-                    Numero2 = Comando.Parameters.Item("@Numeroalbaran").Value
-                End If
-            Case 2
-                If IsDBNull(Comando.Parameters("@SerieFactura").Value) = False Then
-                    Serie2 = Comando.Parameters.Item("@SerieFactura").Value
-                End If
-                If IsDBNull(Comando.Parameters("@NumeroFactura").Value) = False Then
-                    Numero2 = Comando.Parameters.Item("@NumeroFactura").Value
-                End If
-        End Select
+            Select Case Tipo
+                Case 1
+                    If IsDBNull(Comando.Parameters("@SerieAlbaran").Value) = False Then
+                        Serie2 = Comando.Parameters.Item("@SerieAlbaran").Value
+                    End If
+                    If IsDBNull(Comando.Parameters("@NumeroAlbaran").Value) = False Then
+                        ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and
+                        ' a value above 2,147,483,647 raises OverflowException.
+                        Numero2 = Comando.Parameters.Item("@Numeroalbaran").Value
+                    End If
+                Case 2
+                    If IsDBNull(Comando.Parameters("@SerieFactura").Value) = False Then
+                        Serie2 = Comando.Parameters.Item("@SerieFactura").Value
+                    End If
+                    If IsDBNull(Comando.Parameters("@NumeroFactura").Value) = False Then
+                        Numero2 = Comando.Parameters.Item("@NumeroFactura").Value
+                    End If
+            End Select
 
-        PedidoAlbaranadoFacturado = Numero2
-
-        Conexion.Close()
+            PedidoAlbaranadoFacturado = Numero2
+        Finally
+            Conexion.Close()
+        End Try
 
     End Function
 
@@ -280,6 +284,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -339,36 +344,38 @@ Public Class Existe
         ParamNumeroFactura.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(ParamNumeroFactura)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
 
-        'Comprobamos el parámetro que nos interesa 
-        OrdenTrabajoAlbaranadoFacturado = 0
-        Dim Serie2 As String = ""
-        Dim Numero2 As Integer = 0
+            'Comprobamos el parámetro que nos interesa 
+            OrdenTrabajoAlbaranadoFacturado = 0
+            Dim Serie2 As String = ""
+            Dim Numero2 As Integer = 0
 
-        Select Case Tipo
-            Case 1
-                If IsDBNull(Comando.Parameters("@SerieAlbaran").Value) = False Then
-                    Serie2 = Comando.Parameters.Item("@SerieAlbaran").Value
-                End If
-                If IsDBNull(Comando.Parameters("@NumeroAlbaran").Value) = False Then
-                    ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and
-                    ' a value above 2,147,483,647 raises OverflowException.
-                    Numero2 = Comando.Parameters.Item("@Numeroalbaran").Value
-                End If
-            Case 2
-                If IsDBNull(Comando.Parameters("@SerieFactura").Value) = False Then
-                    Serie2 = Comando.Parameters.Item("@SerieFactura").Value
-                End If
-                If IsDBNull(Comando.Parameters("@NumeroFactura").Value) = False Then
-                    Numero2 = Comando.Parameters.Item("@NumeroFactura").Value
-                End If
-        End Select
+            Select Case Tipo
+                Case 1
+                    If IsDBNull(Comando.Parameters("@SerieAlbaran").Value) = False Then
+                        Serie2 = Comando.Parameters.Item("@SerieAlbaran").Value
+                    End If
+                    If IsDBNull(Comando.Parameters("@NumeroAlbaran").Value) = False Then
+                        ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and
+                        ' a value above 2,147,483,647 raises OverflowException.
+                        Numero2 = Comando.Parameters.Item("@Numeroalbaran").Value
+                    End If
+                Case 2
+                    If IsDBNull(Comando.Parameters("@SerieFactura").Value) = False Then
+                        Serie2 = Comando.Parameters.Item("@SerieFactura").Value
+                    End If
+                    If IsDBNull(Comando.Parameters("@NumeroFactura").Value) = False Then
+                        Numero2 = Comando.Parameters.Item("@NumeroFactura").Value
+                    End If
+            End Select
 
-        OrdenTrabajoAlbaranadoFacturado = Numero2
-
-        Conexion.Close()
+            OrdenTrabajoAlbaranadoFacturado = Numero2
+        Finally
+            Conexion.Close()
+        End Try
 
     End Function
 
@@ -397,6 +404,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -437,16 +445,18 @@ Public Class Existe
         ParamTipoIva.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(ParamTipoIva)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        LeeTipoDocumento = 0
-        If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
-            ' Boolean to Double follows Visual Basic rules: True becomes -1 and False becomes 0. A
-            ' set bit therefore returns -1, not 1, and a null output returns 0, the same as False.
-            LeeTipoDocumento = Comando.Parameters.Item("@TipoIva").Value
-        End If
-
-        Conexion.Close()
+            LeeTipoDocumento = 0
+            If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
+                ' Boolean to Double follows Visual Basic rules: True becomes -1 and False becomes 0. A
+                ' set bit therefore returns -1, not 1, and a null output returns 0, the same as False.
+                LeeTipoDocumento = Comando.Parameters.Item("@TipoIva").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -472,6 +482,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -516,16 +527,18 @@ Public Class Existe
         ParamCliente.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(ParamCliente)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        LeeClienteTipoDocumento = 0
-        If IsDBNull(Comando.Parameters("@Cliente").Value) = False Then
-            ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and a code
-            ' above 2,147,483,647 raises OverflowException.
-            LeeClienteTipoDocumento = Comando.Parameters.Item("@Cliente").Value
-        End If
-
-        Conexion.Close()
+            LeeClienteTipoDocumento = 0
+            If IsDBNull(Comando.Parameters("@Cliente").Value) = False Then
+                ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and a code
+                ' above 2,147,483,647 raises OverflowException.
+                LeeClienteTipoDocumento = Comando.Parameters.Item("@Cliente").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
@@ -552,6 +565,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -595,16 +609,18 @@ Public Class Existe
         ParamProveedor.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(ParamProveedor)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        LeeProveedorTipoDocumento = 0
-        If IsDBNull(Comando.Parameters("@Proveedor").Value) = False Then
-            ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and a code
-            ' above 2,147,483,647 raises OverflowException.
-            LeeProveedorTipoDocumento = Comando.Parameters.Item("@Proveedor").Value
-        End If
-
-        Conexion.Close()
+            LeeProveedorTipoDocumento = 0
+            If IsDBNull(Comando.Parameters("@Proveedor").Value) = False Then
+                ' Implicit Decimal to Integer narrowing rounds to the nearest even number, and a code
+                ' above 2,147,483,647 raises OverflowException.
+                LeeProveedorTipoDocumento = Comando.Parameters.Item("@Proveedor").Value
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
@@ -631,6 +647,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -680,13 +697,15 @@ Public Class Existe
         ' code such as 40,000 raises OverflowException even though the function returns Integer.
         Comando.Parameters.Add(Codigo)
 
-        'Ejecutamos el comando
-        Comando.ExecuteNonQuery()
+        Try
+            'Ejecutamos el comando
+            Comando.ExecuteNonQuery()
 
-        'Devolvemos el Valor 
-        LeeIncidenciaCliente = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        Conexion.Close()
+            'Devolvemos el Valor 
+            LeeIncidenciaCliente = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
@@ -708,6 +727,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -736,18 +756,20 @@ Public Class Existe
 
         Comando.Parameters.Add(TipoIva)
 
-        'Ejecutamos el comando
-        Comando.ExecuteNonQuery()
+        Try
+            'Ejecutamos el comando
+            Comando.ExecuteNonQuery()
 
-        'Devolvemos el Valor 
-        LeeTipoIvaCliente = 0
-        If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
-            ' CShort narrows the int output to Short before it widens back to Integer. A VAT code
-            ' outside -32,768 to 32,767 raises OverflowException.
-            LeeTipoIvaCliente = CShort(Comando.Parameters.Item("@TipoIva").Value)
-        End If
-
-        Conexion.Close()
+            'Devolvemos el Valor 
+            LeeTipoIvaCliente = 0
+            If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
+                ' CShort narrows the int output to Short before it widens back to Integer. A VAT code
+                ' outside -32,768 to 32,767 raises OverflowException.
+                LeeTipoIvaCliente = CShort(Comando.Parameters.Item("@TipoIva").Value)
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
@@ -770,6 +792,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -797,18 +820,20 @@ Public Class Existe
 
         Comando.Parameters.Add(TipoIva)
 
-        'Ejecutamos el comando
-        Comando.ExecuteNonQuery()
+        Try
+            'Ejecutamos el comando
+            Comando.ExecuteNonQuery()
 
-        'Devolvemos el Valor 
-        LeeTipoIvaProveedor = 0
-        If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
-            ' CShort narrows the int output to Short before it widens back to Integer. A VAT code
-            ' outside -32,768 to 32,767 raises OverflowException.
-            LeeTipoIvaProveedor = CShort(Comando.Parameters.Item("@TipoIva").Value)
-        End If
-
-        Conexion.Close()
+            'Devolvemos el Valor 
+            LeeTipoIvaProveedor = 0
+            If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
+                ' CShort narrows the int output to Short before it widens back to Integer. A VAT code
+                ' outside -32,768 to 32,767 raises OverflowException.
+                LeeTipoIvaProveedor = CShort(Comando.Parameters.Item("@TipoIva").Value)
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
@@ -834,6 +859,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -881,13 +907,15 @@ Public Class Existe
         ' 32,767 raises OverflowException.
         Comando.Parameters.Add(Agente)
 
-        'Ejecutamos el comando
-        Comando.ExecuteNonQuery()
+        Try
+            'Ejecutamos el comando
+            Comando.ExecuteNonQuery()
 
-        'Devolvemos el Valor 
-        LeeGestionAgente = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        Conexion.Close()
+            'Devolvemos el Valor 
+            LeeGestionAgente = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
@@ -913,6 +941,7 @@ Public Class Existe
             End If
         Catch SQLError As SqlClient.SqlException
             MessageBox.Show(SQLError.Message)
+            Throw
         End Try
 
         'Crear comando
@@ -960,13 +989,15 @@ Public Class Existe
         ' to 32,767 raises OverflowException even though the function returns Integer.
         Comando.Parameters.Add(Agente)
 
-        'Ejecutamos el comando
-        Comando.ExecuteNonQuery()
+        Try
+            'Ejecutamos el comando
+            Comando.ExecuteNonQuery()
 
-        'Devolvemos el Valor 
-        LeeEntradaAlmacen = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        Conexion.Close()
+            'Devolvemos el Valor 
+            LeeEntradaAlmacen = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
 
 
     End Function
