@@ -19,11 +19,11 @@ Partial Public Class Existe
                 conn.Open()
             End If
         Catch ex As SqlException
-            ' If Open fails, only this message box appears and the method carries on.
-            ' ExecuteNonQuery then throws InvalidOperationException on the closed connection, so
+            ' If Open fails, this message box appears and the SqlException is then passed on, so
             ' the caller still gets an exception after the user sees the message. The other
             ' methods here follow the same pattern.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -51,11 +51,14 @@ Partial Public Class Existe
         Dim sqlprmparamRe As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         sqlprmparamRe.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(sqlprmparamRe)
-        sqlcmd.ExecuteNonQuery()
-        ' The return code goes through CShort, so it must fit in -32768..32767 or an
-        ' OverflowException is raised, even though the function is declared As Integer.
-        LeeprevistoCompras = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' The return code goes through CShort, so it must fit in -32768..32767 or an
+            ' OverflowException is raised, even though the function is declared As Integer.
+            LeeprevistoCompras = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Reads the status of the document identified by Ejercicio, Centro, Serie, Numero and TipoDoc.
@@ -68,6 +71,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -101,10 +105,13 @@ Partial Public Class Existe
         Dim sqlprmparamRe As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         sqlprmparamRe.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(sqlprmparamRe)
-        sqlcmd.ExecuteNonQuery()
-        ' Only @Estado is read. A NULL there makes CShort raise InvalidCastException.
-        LeeEstadoDocumento = CShort(sqlcmd.Parameters("@Estado").Value)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' Only @Estado is read. A NULL there makes CShort raise InvalidCastException.
+            LeeEstadoDocumento = CShort(sqlcmd.Parameters("@Estado").Value)
+        Finally
+            conn.Close()
+        End Try
     End Function
     Public Function LeeSupervisorUsuario(ByVal Cadena As String, ByVal Usuario As Integer) As Boolean
         Dim conn As New SqlConnection(Cadena)
@@ -114,6 +121,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -128,15 +136,18 @@ Partial Public Class Existe
         Dim sqlprmparamBue As New SqlParameter("@Bloqueo", SqlDbType.Bit)
         sqlprmparamBue.Direction = ParameterDirection.InputOutput
         sqlcmd.Parameters.Add(sqlprmparamBue)
-        sqlcmd.ExecuteNonQuery()
-        Dim valor As Double = 0
-        If Not IsDBNull(sqlcmd.Parameters("@Bloqueo").Value) Then
-            ' With Option Strict Off the bit comes back as Boolean and converts implicitly. True
-            ' becomes -1, so any set bit leaves valor nonzero.
-            valor = sqlcmd.Parameters("@Bloqueo").Value
-        End If
-        LeeSupervisorUsuario = (valor <> 0)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            Dim valor As Double = 0
+            If Not IsDBNull(sqlcmd.Parameters("@Bloqueo").Value) Then
+                ' With Option Strict Off the bit comes back as Boolean and converts implicitly. True
+                ' becomes -1, so any set bit leaves valor nonzero.
+                valor = sqlcmd.Parameters("@Bloqueo").Value
+            End If
+            LeeSupervisorUsuario = (valor <> 0)
+        Finally
+            conn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Reads the package count for an article. Opens and closes its own connection on every call.
@@ -149,6 +160,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -163,15 +175,18 @@ Partial Public Class Existe
         Dim sqlprmparamBue As New SqlParameter("@Bultos", SqlDbType.Float)
         sqlprmparamBue.Direction = ParameterDirection.InputOutput
         sqlcmd.Parameters.Add(sqlprmparamBue)
-        sqlcmd.ExecuteNonQuery()
-        Dim valor As Double = 0
-        If Not IsDBNull(sqlcmd.Parameters("@Bultos").Value) Then
-            valor = sqlcmd.Parameters("@Bultos").Value
-        End If
-        ' A NULL result reads as 0. Otherwise CShort rounds half to even: a Float of 2.5 gives 2
-        ' and 3.5 gives 4. Values above 32767 raise OverflowException.
-        LeeBultosArticulo = CShort(valor)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            Dim valor As Double = 0
+            If Not IsDBNull(sqlcmd.Parameters("@Bultos").Value) Then
+                valor = sqlcmd.Parameters("@Bultos").Value
+            End If
+            ' A NULL result reads as 0. Otherwise CShort rounds half to even: a Float of 2.5 gives 2
+            ' and 3.5 gives 4. Values above 32767 raise OverflowException.
+            LeeBultosArticulo = CShort(valor)
+        Finally
+            conn.Close()
+        End Try
     End Function
     Public Function LeeKilosArticulo(ByVal Cadena As String, ByVal Articulo As String) As Integer
         Dim conn As New SqlConnection(Cadena)
@@ -181,6 +196,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -195,15 +211,18 @@ Partial Public Class Existe
         Dim sqlprmparamBue As New SqlParameter("@kilos", SqlDbType.Float)
         sqlprmparamBue.Direction = ParameterDirection.InputOutput
         sqlcmd.Parameters.Add(sqlprmparamBue)
-        sqlcmd.ExecuteNonQuery()
-        Dim valor As Double = 0
-        If Not IsDBNull(sqlcmd.Parameters("@kilos").Value) Then
-            valor = sqlcmd.Parameters("@kilos").Value
-        End If
-        ' Same conversion as the package count. Fractional kilos round half to even, so 1.5
-        ' becomes 2 and 0.5 becomes 0. NULL gives 0.
-        LeeKilosArticulo = CShort(valor)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            Dim valor As Double = 0
+            If Not IsDBNull(sqlcmd.Parameters("@kilos").Value) Then
+                valor = sqlcmd.Parameters("@kilos").Value
+            End If
+            ' Same conversion as the package count. Fractional kilos round half to even, so 1.5
+            ' becomes 2 and 0.5 becomes 0. NULL gives 0.
+            LeeKilosArticulo = CShort(valor)
+        Finally
+            conn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Reads the value the procedure returns for Codigo through its return code.
@@ -216,6 +235,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -229,11 +249,14 @@ Partial Public Class Existe
         Dim sqlprmparamRe As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlprmparamRe.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(sqlprmparamRe)
-        sqlcmd.ExecuteNonQuery()
-        ' The return code passes through CShort, so a postal code above 32767 raises
-        ' OverflowException.
-        LeeCP = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' The return code passes through CShort, so a postal code above 32767 raises
+            ' OverflowException.
+            LeeCP = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
     End Function
     Public Function LeeDestino(ByVal Cadena As String, ByVal Codigo As Integer) As Integer
         Dim conn As New SqlConnection(Cadena)
@@ -243,6 +266,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -256,10 +280,13 @@ Partial Public Class Existe
         Dim sqlprmparamRe As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlprmparamRe.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(sqlprmparamRe)
-        sqlcmd.ExecuteNonQuery()
-        ' The return code passes through CShort, so a value above 32767 raises OverflowException.
-        LeeDestino = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' The return code passes through CShort, so a value above 32767 raises OverflowException.
+            LeeDestino = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
     End Function
     Public Function LeePaxHabitacion(ByVal Cadena As String, ByVal Codigo As Integer) As Integer
         Dim conn As New SqlConnection(Cadena)
@@ -269,6 +296,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim SQLcmd As New SqlCommand
         SQLcmd.Connection = conn
@@ -284,20 +312,20 @@ Partial Public Class Existe
         SQLcmd.Parameters.Add(Sqlprmparampax)
 
 
-        SQLcmd.ExecuteNonQuery()
+        Try
+            SQLcmd.ExecuteNonQuery()
 
-        ' A NULL @Pax yields 0. The connection is closed before the early exit so it is not left
-        ' open.
-        If IsDBNull(SQLcmd.Parameters("@pax").Value) Then
-            LeePaxHabitacion = 0
+            ' A NULL @Pax yields 0. The Finally below closes the connection on the early exit too.
+            If IsDBNull(SQLcmd.Parameters("@pax").Value) Then
+                LeePaxHabitacion = 0
+                Exit Function
+            End If
+
+            ' CShort limits the guest count to 32767; anything larger raises OverflowException.
+            LeePaxHabitacion = CShort(SQLcmd.Parameters("@Pax").Value)
+        Finally
             conn.Close()
-            Exit Function
-        End If
-
-        ' CShort limits the guest count to 32767; anything larger raises OverflowException.
-        LeePaxHabitacion = CShort(SQLcmd.Parameters("@Pax").Value)
-
-        conn.Close()
+        End Try
         Exit Function
 
     End Function
@@ -313,6 +341,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -338,15 +367,18 @@ Partial Public Class Existe
         sqlprmparamBultos.Direction = ParameterDirection.InputOutput
         sqlcmd.Parameters.Add(sqlprmparamBultos)
 
-        sqlcmd.ExecuteNonQuery()
-        Dim valor As Double = 0
-        If Not IsDBNull(sqlcmd.Parameters("@Bultos").Value) Then
-            valor = sqlcmd.Parameters("@Bultos").Value
-        End If
-        ' @Bultos is Int on the wire but passes through Double and CShort. A count above 32767
-        ' raises OverflowException, and NULL gives 0.
-        LeeBultosPedido = CShort(valor)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            Dim valor As Double = 0
+            If Not IsDBNull(sqlcmd.Parameters("@Bultos").Value) Then
+                valor = sqlcmd.Parameters("@Bultos").Value
+            End If
+            ' @Bultos is Int on the wire but passes through Double and CShort. A count above 32767
+            ' raises OverflowException, and NULL gives 0.
+            LeeBultosPedido = CShort(valor)
+        Finally
+            conn.Close()
+        End Try
     End Function
 
     Public Function LeeContadorEtiqueta(ByVal CadenaConexion As String, ByVal ejercicio As Integer, ByVal centro As Integer, ByVal serie As String, ByVal numero As Integer, ByVal tipo As Integer, ByVal NumEtiqueta As Integer) As String
@@ -358,6 +390,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -403,13 +436,16 @@ Partial Public Class Existe
         sqlprmparamRe.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(sqlprmparamRe)
 
-        sqlcmd.ExecuteNonQuery()
-        Dim valor As String = ""
-        If Not IsDBNull(sqlcmd.Parameters("@Etiqueta").Value) Then
-            valor = sqlcmd.Parameters("@Etiqueta").Value
-        End If
-        LeeContadorEtiqueta = valor
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            Dim valor As String = ""
+            If Not IsDBNull(sqlcmd.Parameters("@Etiqueta").Value) Then
+                valor = sqlcmd.Parameters("@Etiqueta").Value
+            End If
+            LeeContadorEtiqueta = valor
+        Finally
+            conn.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -423,6 +459,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -449,12 +486,15 @@ Partial Public Class Existe
         sqlcmd.Parameters.Add(sqlprmparamDoc)
 
 
-        sqlcmd.ExecuteNonQuery()
+        Try
+            sqlcmd.ExecuteNonQuery()
 
-        ' The conversion is implicit under Option Strict Off. The Decimal rounds half to even into
-        ' Integer, and a NULL @Numero raises InvalidCastException.
-        UltimaLineaAviso = sqlcmd.Parameters("@Numero").Value
-        conn.Close()
+            ' The conversion is implicit under Option Strict Off. The Decimal rounds half to even into
+            ' Integer, and a NULL @Numero raises InvalidCastException.
+            UltimaLineaAviso = sqlcmd.Parameters("@Numero").Value
+        Finally
+            conn.Close()
+        End Try
     End Function
     Public Function LeeAvisos(ByVal Cadena As String, ByVal Usuario As Integer) As Integer
         Dim conn As New SqlConnection(Cadena)
@@ -464,6 +504,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -483,12 +524,15 @@ Partial Public Class Existe
         sqlcmd.Parameters.Add(sqlprmparamDoc)
 
 
-        sqlcmd.ExecuteNonQuery()
+        Try
+            sqlcmd.ExecuteNonQuery()
 
-        ' As with the last notice number, a NULL @Avisos raises InvalidCastException, and a
-        ' fractional Decimal rounds half to even.
-        LeeAvisos = sqlcmd.Parameters("@Avisos").Value
-        conn.Close()
+            ' As with the last notice number, a NULL @Avisos raises InvalidCastException, and a
+            ' fractional Decimal rounds half to even.
+            LeeAvisos = sqlcmd.Parameters("@Avisos").Value
+        Finally
+            conn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Reads the last ticket number for Ejercicio, Centro and Serie.
@@ -501,6 +545,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -523,11 +568,14 @@ Partial Public Class Existe
         sqlcmd.Parameters.Add(sqlprmparamLin)
 
 
-        sqlcmd.ExecuteNonQuery()
-        ' CShort caps the last ticket number at 32767. A higher number raises OverflowException,
-        ' and a NULL raises InvalidCastException.
-        UltimoTicket = CShort(sqlcmd.Parameters("@Ultimo").Value)
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' CInt keeps the whole Int range of the last ticket number. A NULL raises
+            ' InvalidCastException.
+            UltimoTicket = CInt(sqlcmd.Parameters("@Ultimo").Value)
+        Finally
+            conn.Close()
+        End Try
     End Function
     Public Function UltimaLineaTicket2(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Integer
         Dim conn As New SqlConnection(Cadena)
@@ -537,6 +585,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlCommand
         sqlcmd.Connection = conn
@@ -566,14 +615,16 @@ Partial Public Class Existe
         sqlcmd.Parameters.Add(sqlprmparamLin)
 
 
-        sqlcmd.ExecuteNonQuery()
-        ' Starting from 0 means a NULL @Nli returns 0 rather than raising an exception.
-        UltimaLineaTicket2 = 0
-        If Not IsDBNull(sqlcmd.Parameters("@Nli").Value) Then
-            UltimaLineaTicket2 = sqlcmd.Parameters("@Nli").Value
-        End If
-
-        conn.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' Starting from 0 means a NULL @Nli returns 0 rather than raising an exception.
+            UltimaLineaTicket2 = 0
+            If Not IsDBNull(sqlcmd.Parameters("@Nli").Value) Then
+                UltimaLineaTicket2 = sqlcmd.Parameters("@Nli").Value
+            End If
+        Finally
+            conn.Close()
+        End Try
     End Function
 
     Public Function LeeSeccionesTPV(ByVal Cadena As String) As Integer
@@ -584,6 +635,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim SQLcmd As New SqlCommand
         SQLcmd.Connection = conn
@@ -597,12 +649,14 @@ Partial Public Class Existe
         SQLcmd.Parameters.Add(Sqlprmparamvalor)
 
 
-        SQLcmd.ExecuteNonQuery()
+        Try
+            SQLcmd.ExecuteNonQuery()
 
-        ' A NULL count raises InvalidCastException on the implicit conversion to Integer.
-        LeeSeccionesTPV = SQLcmd.Parameters("@TotalVisibleTpv").Value
-
-        conn.Close()
+            ' A NULL count raises InvalidCastException on the implicit conversion to Integer.
+            LeeSeccionesTPV = SQLcmd.Parameters("@TotalVisibleTpv").Value
+        Finally
+            conn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -616,6 +670,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim SQLcmd As New SqlCommand
         SQLcmd.Connection = conn
@@ -642,12 +697,14 @@ Partial Public Class Existe
         SQLcmd.Parameters.Add(Sqlprmparamvalor)
 
 
-        SQLcmd.ExecuteNonQuery()
+        Try
+            SQLcmd.ExecuteNonQuery()
 
-        ' A NULL count raises InvalidCastException on the implicit conversion to Integer.
-        LeeTicketsAbiertos = SQLcmd.Parameters("@Canticket").Value
-
-        conn.Close()
+            ' A NULL count raises InvalidCastException on the implicit conversion to Integer.
+            LeeTicketsAbiertos = SQLcmd.Parameters("@Canticket").Value
+        Finally
+            conn.Close()
+        End Try
     End Function
 
 End Class
