@@ -3,13 +3,13 @@ Partial Public Class Existe
     Public Function LeeAlmacenCentro(ByVal Cadena As String, ByVal Codigo As Integer) As Integer
         Dim sqlConexion As New SqlClient.SqlConnection(cadena)
 
-        ' If Open fails, only a message box is shown and execution goes on. ExecuteNonQuery then
-        ' throws InvalidOperationException because the connection is not open, so the caller still
-        ' gets an exception. Every method in this class follows the same pattern.
+        ' If Open fails, a message box is shown and the SqlException is then passed on, so the
+        ' caller still gets an exception. Every method in this class follows the same pattern.
         Try
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -26,16 +26,18 @@ Partial Public Class Existe
         Parametro2.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro2)
 
-        SqlComando.ExecuteNonQuery()
-
         Dim dato As Integer = 0
-        If (Not IsDBNull(SqlComando.Parameters("@Almacen").Value)) Then
-            ' CShort limits the warehouse to -32768..32767; a larger value throws
-            ' OverflowException instead of being returned.
-            dato = CShort(SqlComando.Parameters("@Almacen").Value)
-        End If
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        sqlConexion.Close()
+            If (Not IsDBNull(SqlComando.Parameters("@Almacen").Value)) Then
+                ' CShort limits the warehouse to -32768..32767; a larger value throws
+                ' OverflowException instead of being returned.
+                dato = CShort(SqlComando.Parameters("@Almacen").Value)
+            End If
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return CShort(dato)
 
@@ -48,6 +50,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -71,13 +74,16 @@ Partial Public Class Existe
         Parametro5.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro5)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' A null @Nli throws InvalidCastException, and a line number above 32767 throws
-        ' OverflowException. The Short is then widened back to Integer.
-        Dim dato As Integer = CShort(SqlComando.Parameters("@Nli").Value)
-
-        sqlConexion.Close()
+            ' A null @Nli throws InvalidCastException, and a line number above 32767 throws
+            ' OverflowException. The Short is then widened back to Integer.
+            dato = CShort(SqlComando.Parameters("@Nli").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -91,6 +97,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -119,15 +126,18 @@ Partial Public Class Existe
         Parametro6.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro6)
 
-        SqlComando.ExecuteNonQuery()
-
         Dim dato As Double = 0
-        If Not IsDBNull(SqlComando.Parameters("@Total").Value) Then
-            ' Under late binding, the Float output converts to Double. A null total leaves the
-            ' result at 0.
-            dato = SqlComando.Parameters("@Total").Value
-        End If
-        sqlConexion.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+
+            If Not IsDBNull(SqlComando.Parameters("@Total").Value) Then
+                ' Under late binding, the Float output converts to Double. A null total leaves the
+                ' result at 0.
+                dato = SqlComando.Parameters("@Total").Value
+            End If
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -145,6 +155,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -168,12 +179,16 @@ Partial Public Class Existe
         Parametro5.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro5)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' The return value is declared Decimal. CShort rounds it to a whole number and throws
-        ' outside -32768..32767.
-        Dim dato As Integer = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        sqlConexion.Close()
+            ' The return value is declared Decimal. CShort rounds it to a whole number and throws
+            ' outside -32768..32767.
+            dato = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -192,6 +207,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -217,13 +233,16 @@ Partial Public Class Existe
         Dim Parametro6 As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         Parametro6.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro6)
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' The return value is read directly with no DBNull check and narrowed to the -32768..32767
-        ' range.
-        Dim dato As Integer = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-
-        sqlConexion.Close()
+            ' The return value is read directly with no DBNull check and narrowed to the -32768..32767
+            ' range.
+            dato = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -237,6 +256,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -259,13 +279,16 @@ Partial Public Class Existe
         Parametro3.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro3)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As String
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' There is no DBNull check. If the procedure leaves @Cuenta null, assigning it to a String
-        ' throws InvalidCastException.
-        Dim dato As String = SqlComando.Parameters("@Cuenta").Value
-
-        sqlConexion.Close()
+            ' There is no DBNull check. If the procedure leaves @Cuenta null, assigning it to a String
+            ' throws InvalidCastException.
+            dato = SqlComando.Parameters("@Cuenta").Value
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -280,6 +303,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -300,14 +324,16 @@ Partial Public Class Existe
         Parametro3.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro3)
 
-        SqlComando.ExecuteNonQuery()
-
         Dim dato As String = ""
-        If Not IsDBNull(SqlComando.Parameters("@Cuenta").Value) Then
-            dato = SqlComando.Parameters("@Cuenta").Value
-        End If
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        sqlConexion.Close()
+            If Not IsDBNull(SqlComando.Parameters("@Cuenta").Value) Then
+                dato = SqlComando.Parameters("@Cuenta").Value
+            End If
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -321,6 +347,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -340,13 +367,16 @@ Partial Public Class Existe
         Parametro3.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro3)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' A null @PrimerNumero throws InvalidCastException on assignment to Integer; no default
-        ' value is applied.
-        Dim dato As Integer = SqlComando.Parameters("@PrimerNumero").Value
-
-        sqlConexion.Close()
+            ' A null @PrimerNumero throws InvalidCastException on assignment to Integer; no default
+            ' value is applied.
+            dato = SqlComando.Parameters("@PrimerNumero").Value
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -359,6 +389,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -376,13 +407,16 @@ Partial Public Class Existe
         Parametro3.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro3)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' A null @UltimoNumero throws InvalidCastException on assignment to Integer; no default
-        ' value is applied.
-        Dim dato As Integer = SqlComando.Parameters("@UltimoNumero").Value
-
-        sqlConexion.Close()
+            ' A null @UltimoNumero throws InvalidCastException on assignment to Integer; no default
+            ' value is applied.
+            dato = SqlComando.Parameters("@UltimoNumero").Value
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -397,6 +431,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -412,13 +447,17 @@ Partial Public Class Existe
         SqlComando.Parameters.Add(Parametro2)
 
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Double
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' CShort rounds the Float to a whole number, with ties going to the even number, before it
-        ' is widened back to Double. So 12.75 gives 13, 2.5 gives 2 and 3.5 gives 4. A null result
-        ' throws InvalidCastException, and a value outside -32768..32767 throws OverflowException.
-        Dim dato As Double = CShort(SqlComando.Parameters("@Unidades").Value)
-        sqlConexion.Close()
+            ' CShort rounds the Float to a whole number, with ties going to the even number, before it
+            ' is widened back to Double. So 12.75 gives 13, 2.5 gives 2 and 3.5 gives 4. A null result
+            ' throws InvalidCastException, and a value outside -32768..32767 throws OverflowException.
+            dato = CShort(SqlComando.Parameters("@Unidades").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -432,6 +471,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -456,11 +496,14 @@ Partial Public Class Existe
         Parametro5.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro5)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        Dim dato As Integer = CShort(SqlComando.Parameters("@Nli").Value)
-
-        sqlConexion.Close()
+            dato = CShort(SqlComando.Parameters("@Nli").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
     End Function
@@ -477,6 +520,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -500,10 +544,14 @@ Partial Public Class Existe
         Parametro5.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro5)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        Dim dato As Integer = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        sqlConexion.Close()
+            dato = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -518,6 +566,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -535,13 +584,16 @@ Partial Public Class Existe
         Parametro3.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro3)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Double
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        ' A Money output arrives as a Decimal and is converted to Double. A null @PrecioMedio
-        ' throws InvalidCastException.
-        Dim dato As Double = SqlComando.Parameters("@PrecioMedio").Value
-
-        sqlConexion.Close()
+            ' A Money output arrives as a Decimal and is converted to Double. A null @PrecioMedio
+            ' throws InvalidCastException.
+            dato = SqlComando.Parameters("@PrecioMedio").Value
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -554,6 +606,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlComando As New SqlClient.SqlCommand
@@ -577,11 +630,14 @@ Partial Public Class Existe
         Parametro5.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro5)
 
-        SqlComando.ExecuteNonQuery()
+        Dim dato As Integer
+        Try
+            SqlComando.ExecuteNonQuery()
 
-        Dim dato As Integer = CShort(SqlComando.Parameters("@Nli").Value)
-
-        sqlConexion.Close()
+            dato = CShort(SqlComando.Parameters("@Nli").Value)
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -594,6 +650,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlCommand As New SqlClient.SqlCommand
@@ -605,16 +662,18 @@ Partial Public Class Existe
         Parametro1.Direction = ParameterDirection.InputOutput
         SqlCommand.Parameters.Add(Parametro1)
 
-        SqlCommand.ExecuteNonQuery()
-
         Dim dato As Integer = 0
-        If (Not IsDBNull(SqlCommand.Parameters("@Codigo").Value)) Then
-            ' The Decimal code converts to Integer, rounding ties to the even number, and throws
-            ' OverflowException beyond the Integer range. A null code gives 0.
-            dato = SqlCommand.Parameters("@Codigo").Value
-        End If
+        Try
+            SqlCommand.ExecuteNonQuery()
 
-        sqlConexion.Close()
+            If (Not IsDBNull(SqlCommand.Parameters("@Codigo").Value)) Then
+                ' The Decimal code converts to Integer, rounding ties to the even number, and throws
+                ' OverflowException beyond the Integer range. A null code gives 0.
+                dato = SqlCommand.Parameters("@Codigo").Value
+            End If
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
@@ -628,6 +687,7 @@ Partial Public Class Existe
             If sqlConexion.State <> ConnectionState.Open Then sqlConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlCommand As New SqlClient.SqlCommand
@@ -642,14 +702,16 @@ Partial Public Class Existe
         Parametro1.Direction = ParameterDirection.InputOutput
         SqlCommand.Parameters.Add(Parametro1)
 
-        SqlCommand.ExecuteNonQuery()
-
         Dim dato As String = ""
-        If (Not IsDBNull(SqlCommand.Parameters("@Codigo").Value)) Then
-            dato = SqlCommand.Parameters("@Codigo").Value
-        End If
+        Try
+            SqlCommand.ExecuteNonQuery()
 
-        sqlConexion.Close()
+            If (Not IsDBNull(SqlCommand.Parameters("@Codigo").Value)) Then
+                dato = SqlCommand.Parameters("@Codigo").Value
+            End If
+        Finally
+            sqlConexion.Close()
+        End Try
 
         Return dato
 
