@@ -12,13 +12,13 @@ Partial Public Class Existe
         Dim oComando As SqlCommand
         Dim oParametro As SqlParameter
         Try
-            ' If Open fails, the SqlException is only shown in a message box and execution goes on
-            ' with a closed connection, so ExecuteNonQuery below throws InvalidOperationException
-            ' to the caller. A malformed connection string already throws ArgumentException from
-            ' the constructor, outside this Try.
+            ' If Open fails, the SqlException is shown in a message box and then passed on to the
+            ' caller. A malformed connection string already throws ArgumentException from the
+            ' constructor, outside this Try.
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -32,12 +32,15 @@ Partial Public Class Existe
         oParametro.Value = Space(50)
         oParametro.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro)
-        oComando.ExecuteNonQuery()
-        LeeUltimoArticulo = ""
-        If Not IsDBNull(oComando.Parameters("@Ultimo").Value) Then LeeUltimoArticulo = oComando.Parameters("@Ultimo").Value
-        ' Close returns the connection to the ADO.NET pool, so opening a new one on every call
-        ' stays cheap.
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeUltimoArticulo = ""
+            If Not IsDBNull(oComando.Parameters("@Ultimo").Value) Then LeeUltimoArticulo = oComando.Parameters("@Ultimo").Value
+        Finally
+            ' Close returns the connection to the ADO.NET pool, so opening a new one on every call
+            ' stays cheap.
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -53,6 +56,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -78,12 +82,15 @@ Partial Public Class Existe
         oParametro4 = New SqlParameter("@Nli", SqlDbType.Int)
         oParametro4.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro4)
-        oComando.ExecuteNonQuery()
-        ' CShort narrows the Int output to Int16 before it widens back to Integer, so the line
-        ' number must lie between -32768 and 32767; 40000 throws OverflowException. A NULL @Nli
-        ' throws InvalidCastException, as nothing checks for DBNull here.
-        UltimaLineaInventarioAlmacen2 = CShort(oComando.Parameters("@Nli").Value)
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            ' CShort narrows the Int output to Int16 before it widens back to Integer, so the line
+            ' number must lie between -32768 and 32767; 40000 throws OverflowException. A NULL @Nli
+            ' throws InvalidCastException, as nothing checks for DBNull here.
+            UltimaLineaInventarioAlmacen2 = CShort(oComando.Parameters("@Nli").Value)
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -100,6 +107,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -115,12 +123,15 @@ Partial Public Class Existe
         oParametro = New SqlParameter("@stockactual", SqlDbType.Float)
         oParametro.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro)
-        oComando.ExecuteNonQuery()
-        LeeArticuloStock = 0
-        ' A NULL stock and a stock of zero both give 0, so callers cannot tell them apart from
-        ' this result.
-        If Not IsDBNull(oComando.Parameters("@stockactual").Value) Then LeeArticuloStock = oComando.Parameters("@stockactual").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeArticuloStock = 0
+            ' A NULL stock and a stock of zero both give 0, so callers cannot tell them apart from
+            ' this result.
+            If Not IsDBNull(oComando.Parameters("@stockactual").Value) Then LeeArticuloStock = oComando.Parameters("@stockactual").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -139,6 +150,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -155,9 +167,12 @@ Partial Public Class Existe
         ' parameter name; a procedure that ends without an explicit RETURN yields 0.
         oParametro3.Direction = ParameterDirection.ReturnValue
         oComando.Parameters.Add(oParametro3)
-        oComando.ExecuteNonQuery()
-        LeeExisteM300 = oComando.Parameters("@RETURN_VALUE").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeExisteM300 = oComando.Parameters("@RETURN_VALUE").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -172,6 +187,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -197,10 +213,13 @@ Partial Public Class Existe
         oParametro5 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         oParametro5.Direction = ParameterDirection.ReturnValue
         oComando.Parameters.Add(oParametro5)
-        oComando.ExecuteNonQuery()
-        LeeIVAR = 0
-        If Not IsDBNull(oComando.Parameters("@Importe").Value) Then LeeIVAR = oComando.Parameters("@Importe").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeIVAR = 0
+            If Not IsDBNull(oComando.Parameters("@Importe").Value) Then LeeIVAR = oComando.Parameters("@Importe").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function LeeIVAS(ByVal Cadena As String, ByVal DFecha As Date, ByVal HFecha As Date, ByVal Tipo As Integer) As Double
@@ -211,6 +230,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -233,10 +253,13 @@ Partial Public Class Existe
         oParametro5 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         oParametro5.Direction = ParameterDirection.ReturnValue
         oComando.Parameters.Add(oParametro5)
-        oComando.ExecuteNonQuery()
-        LeeIVAS = 0
-        If Not IsDBNull(oComando.Parameters("@Importe").Value) Then LeeIVAS = oComando.Parameters("@Importe").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeIVAS = 0
+            If Not IsDBNull(oComando.Parameters("@Importe").Value) Then LeeIVAS = oComando.Parameters("@Importe").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function UltimoAsiento(ByVal Cadena As String, ByVal Ejercicio As Integer) As Integer
@@ -248,6 +271,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -259,12 +283,15 @@ Partial Public Class Existe
         oParametro1 = New SqlParameter("@Asiento", SqlDbType.Decimal)
         oParametro1.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro1)
-        oComando.ExecuteNonQuery()
-        ' The Decimal output is turned into Integer implicitly, which needs Option Strict Off and
-        ' rounds half to even: 12.5 becomes 12, 13.5 becomes 14. A NULL result throws
-        ' InvalidCastException, since this method has no IsDBNull check.
-        UltimoAsiento = oComando.Parameters("@Asiento").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            ' The Decimal output is turned into Integer implicitly, which needs Option Strict Off and
+            ' rounds half to even: 12.5 becomes 12, 13.5 becomes 14. A NULL result throws
+            ' InvalidCastException, since this method has no IsDBNull check.
+            UltimoAsiento = oComando.Parameters("@Asiento").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -283,6 +310,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -297,13 +325,16 @@ Partial Public Class Existe
         oParametro1.Value = Space(250)
         oParametro1.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro1)
-        oComando.ExecuteNonQuery()
-        If IsDBNull(oComando.Parameters("@Nombre").Value) = True Then
-            NombreConcepto = ""
-        Else
-            NombreConcepto = oComando.Parameters("@Nombre").Value
-        End If
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            If IsDBNull(oComando.Parameters("@Nombre").Value) = True Then
+                NombreConcepto = ""
+            Else
+                NombreConcepto = oComando.Parameters("@Nombre").Value
+            End If
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -320,6 +351,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -334,12 +366,15 @@ Partial Public Class Existe
         oParametro1 = New SqlParameter("@Ejercicio", SqlDbType.Int)
         oParametro1.Value = Ejercicio
         oComando.Parameters.Add(oParametro1)
-        oComando.ExecuteNonQuery()
-        ' Same conversion as in UltimoAsiento: the Decimal goes to Integer with half-to-even
-        ' rounding, a NULL throws InvalidCastException, and a value above 2,147,483,647 throws
-        ' OverflowException.
-        TotalFacturasVentas = oComando.Parameters("@Ultimo").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            ' Same conversion as in UltimoAsiento: the Decimal goes to Integer with half-to-even
+            ' rounding, a NULL throws InvalidCastException, and a value above 2,147,483,647 throws
+            ' OverflowException.
+            TotalFacturasVentas = oComando.Parameters("@Ultimo").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function TotalFacturasrVentas(ByVal Cadena As String, ByVal Ejercicio As Integer) As Integer
@@ -351,6 +386,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -362,10 +398,13 @@ Partial Public Class Existe
         oParametro1 = New SqlParameter("@Ejercicio", SqlDbType.Int)
         oParametro1.Value = Ejercicio
         oComando.Parameters.Add(oParametro1)
-        oComando.ExecuteNonQuery()
-        ' Decimal to Integer as in TotalFacturasVentas; a NULL result throws InvalidCastException.
-        TotalFacturasrVentas = oComando.Parameters("@Ultimo").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            ' Decimal to Integer as in TotalFacturasVentas; a NULL result throws InvalidCastException.
+            TotalFacturasrVentas = oComando.Parameters("@Ultimo").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function TotalApuntes(ByVal Cadena As String, ByVal Ejercicio As Integer) As Integer
@@ -377,6 +416,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -388,10 +428,13 @@ Partial Public Class Existe
         oParametro1 = New SqlParameter("@Ejercicio", SqlDbType.Int)
         oParametro1.Value = Ejercicio
         oComando.Parameters.Add(oParametro1)
-        oComando.ExecuteNonQuery()
-        ' Decimal to Integer as in TotalFacturasVentas; a NULL result throws InvalidCastException.
-        TotalApuntes = oComando.Parameters("@Ultimo").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            ' Decimal to Integer as in TotalFacturasVentas; a NULL result throws InvalidCastException.
+            TotalApuntes = oComando.Parameters("@Ultimo").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function LeeRecibosCobrar(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Integer
@@ -402,6 +445,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -430,10 +474,13 @@ Partial Public Class Existe
         oParametro6 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         oParametro6.Direction = ParameterDirection.ReturnValue
         oComando.Parameters.Add(oParametro6)
-        oComando.ExecuteNonQuery()
-        LeeRecibosCobrar = 0
-        If Not IsDBNull(oComando.Parameters("@Recibos").Value) Then LeeRecibosCobrar = oComando.Parameters("@Recibos").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeRecibosCobrar = 0
+            If Not IsDBNull(oComando.Parameters("@Recibos").Value) Then LeeRecibosCobrar = oComando.Parameters("@Recibos").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -447,6 +494,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -473,10 +521,13 @@ Partial Public Class Existe
         oParametro6 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         oParametro6.Direction = ParameterDirection.ReturnValue
         oComando.Parameters.Add(oParametro6)
-        oComando.ExecuteNonQuery()
-        LeeRecibosPagar = 0
-        If Not IsDBNull(oComando.Parameters("@Recibos").Value) Then LeeRecibosPagar = oComando.Parameters("@Recibos").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeRecibosPagar = 0
+            If Not IsDBNull(oComando.Parameters("@Recibos").Value) Then LeeRecibosPagar = oComando.Parameters("@Recibos").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function UltimoEfectoCobrarVentas(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String) As Integer
@@ -487,6 +538,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -504,11 +556,14 @@ Partial Public Class Existe
         oParametro = New SqlParameter("@Ultimo", SqlDbType.Int)
         oParametro.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro)
-        oComando.ExecuteNonQuery()
-        ' No DBNull check here: a NULL @Ultimo throws InvalidCastException, whereas
-        ' UltimoEfectoFacturaCobrarVentas maps NULL to 0.
-        UltimoEfectoCobrarVentas = oComando.Parameters("@Ultimo").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            ' No DBNull check here: a NULL @Ultimo throws InvalidCastException, whereas
+            ' UltimoEfectoFacturaCobrarVentas maps NULL to 0.
+            UltimoEfectoCobrarVentas = oComando.Parameters("@Ultimo").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
     Public Function UltimoEfectoFacturaCobrarVentas(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Integer
@@ -522,6 +577,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -542,11 +598,14 @@ Partial Public Class Existe
         oParametro4 = New SqlParameter("@Ultimo", SqlDbType.Int)
         oParametro4.Direction = ParameterDirection.InputOutput
         oComando.Parameters.Add(oParametro4)
-        oComando.ExecuteNonQuery()
-        UltimoEfectoFacturaCobrarVentas = 0
-        ' NULL maps to 0 through the default set on the line above.
-        If Not IsDBNull(oComando.Parameters("@Ultimo").Value) Then UltimoEfectoFacturaCobrarVentas = oComando.Parameters("@Ultimo").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            UltimoEfectoFacturaCobrarVentas = 0
+            ' NULL maps to 0 through the default set on the line above.
+            If Not IsDBNull(oComando.Parameters("@Ultimo").Value) Then UltimoEfectoFacturaCobrarVentas = oComando.Parameters("@Ultimo").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
@@ -564,6 +623,7 @@ Partial Public Class Existe
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch myException As SqlException
             MessageBox.Show(myException.Message)
+            Throw
         End Try
         oComando = New SqlCommand
         oComando.Connection = oConexion
@@ -577,9 +637,12 @@ Partial Public Class Existe
         ' is 0.
         oParametro2.Direction = ParameterDirection.ReturnValue
         oComando.Parameters.Add(oParametro2)
-        oComando.ExecuteNonQuery()
-        LeeExisteM347 = oComando.Parameters("@RETURN_VALUE").Value
-        oConexion.Close()
+        Try
+            oComando.ExecuteNonQuery()
+            LeeExisteM347 = oComando.Parameters("@RETURN_VALUE").Value
+        Finally
+            oConexion.Close()
+        End Try
     End Function
 
 #End Region
