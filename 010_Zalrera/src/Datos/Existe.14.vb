@@ -6,6 +6,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -23,15 +24,18 @@ Partial Public Class Existe
         Comando.Parameters.Add(pNli)
 
 
-        ' Only SqlException from Open is caught above. Any error raised here goes straight to the
-        ' caller.
-        Comando.ExecuteNonQuery()
+        Try
+            ' Only SqlException from Open is caught above. Any error raised here goes straight to the
+            ' caller.
+            Comando.ExecuteNonQuery()
 
-        ' CShort narrows the result to the Short range, -32768 to 32767, before it widens back to
-        ' Integer. A larger line number raises OverflowException, and so does a NULL @Nli, because
-        ' it cannot be converted.
-        UltimaLineaM347 = CShort(Comando.Parameters.Item("@Nli").Value)
-        db.Close()
+            ' CShort narrows the result to the Short range, -32768 to 32767, before it widens back to
+            ' Integer. A larger line number raises OverflowException, and so does a NULL @Nli, because
+            ' it cannot be converted.
+            UltimaLineaM347 = CShort(Comando.Parameters.Item("@Nli").Value)
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the RETURN status of conta_LeeExisteCuentaExistencia for the account, exercise and
@@ -44,6 +48,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -68,12 +73,15 @@ Partial Public Class Existe
         Valor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Valor)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' A stored procedure's RETURN status is always an int, so this value can be assigned
-        ' directly without a DBNull check.
-        LeeExisteCuentaExistencias = Comando.Parameters("@RETURN_VALUE").Value
-        db.Close()
+            ' A stored procedure's RETURN status is always an int, so this value can be assigned
+            ' directly without a DBNull check.
+            LeeExisteCuentaExistencias = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the balance that conta_LeeSaldoSCuenta computes for the account range DCuenta to
@@ -86,6 +94,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -134,15 +143,18 @@ Partial Public Class Existe
         Valor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Valor)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' If the procedure leaves @Saldo NULL, the caller gets 0. A missing balance and a zero
-        ' balance cannot be told apart.
-        LeeSaldoSCuenta = 0
-        ' The name looked up must match the one given when the parameter was added, "@Saldo", or
-        ' the lookup fails.
-        If Not IsDBNull(Comando.Parameters.Item("@Saldo").Value) Then LeeSaldoSCuenta = Comando.Parameters.Item("@Saldo").Value
-        db.Close()
+            ' If the procedure leaves @Saldo NULL, the caller gets 0. A missing balance and a zero
+            ' balance cannot be told apart.
+            LeeSaldoSCuenta = 0
+            ' The name looked up must match the one given when the parameter was added, "@Saldo", or
+            ' the lookup fails.
+            If Not IsDBNull(Comando.Parameters.Item("@Saldo").Value) Then LeeSaldoSCuenta = Comando.Parameters.Item("@Saldo").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Same parameters and handling as LeeSaldoSCuenta. Only the procedure differs, here
@@ -155,6 +167,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -195,12 +208,15 @@ Partial Public Class Existe
         Valor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Valor)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' A NULL debit total is reported as 0, the same as in LeeSaldoSCuenta.
-        LeeSaldoSCuentaDebe = 0
-        If Not IsDBNull(Comando.Parameters.Item("@Saldo").Value) Then LeeSaldoSCuentaDebe = Comando.Parameters.Item("@Saldo").Value
-        db.Close()
+            ' A NULL debit total is reported as 0, the same as in LeeSaldoSCuenta.
+            LeeSaldoSCuentaDebe = 0
+            If Not IsDBNull(Comando.Parameters.Item("@Saldo").Value) Then LeeSaldoSCuentaDebe = Comando.Parameters.Item("@Saldo").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Same parameters and handling as LeeSaldoSCuenta, but calls conta_LeeSaldoSCuentaHaber.
@@ -212,6 +228,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -252,12 +269,15 @@ Partial Public Class Existe
         Valor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Valor)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' A NULL credit total is reported as 0, the same as in LeeSaldoSCuenta.
-        LeeSaldoSCuentaHaber = 0
-        If Not IsDBNull(Comando.Parameters.Item("@Saldo").Value) Then LeeSaldoSCuentaHaber = Comando.Parameters.Item("@Saldo").Value
-        db.Close()
+            ' A NULL credit total is reported as 0, the same as in LeeSaldoSCuenta.
+            LeeSaldoSCuentaHaber = 0
+            If Not IsDBNull(Comando.Parameters.Item("@Saldo").Value) Then LeeSaldoSCuentaHaber = Comando.Parameters.Item("@Saldo").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the RETURN status of conta_LeeExisteContabilizadaFactura for one invoice, identified
@@ -270,6 +290,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -298,11 +319,13 @@ Partial Public Class Existe
         Valor.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Valor)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        LeeExisteContabilizadaFactura = Comando.Parameters("@RETURN_VALUE").Value
-
-        db.Close()
+            LeeExisteContabilizadaFactura = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the ledger account that gestion_LeeCtaContableBanco stores for the bank with this
@@ -315,6 +338,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -335,17 +359,18 @@ Partial Public Class Existe
         oNom.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(oNom)
 
-        Comando.ExecuteNonQuery()
-        ' A NULL account comes back as an empty string, so callers test for "" rather than
-        ' Nothing.
-        If IsDBNull(Comando.Parameters.Item("@Nombre").Value) Then
-            LeeCtaContableBanco = ""
-        Else
-            LeeCtaContableBanco = Comando.Parameters.Item("@Nombre").Value
-        End If
-
-
-        db.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' A NULL account comes back as an empty string, so callers test for "" rather than
+            ' Nothing.
+            If IsDBNull(Comando.Parameters.Item("@Nombre").Value) Then
+                LeeCtaContableBanco = ""
+            Else
+                LeeCtaContableBanco = Comando.Parameters.Item("@Nombre").Value
+            End If
+        Finally
+            db.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -359,6 +384,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -384,14 +410,16 @@ Partial Public Class Existe
         oNum.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(oNum)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' If the procedure leaves @Ultimo NULL, 0 is returned. A series with no entries reads the
-        ' same as one whose last number is 0.
-        UltimoCobroTesoreriaVentas = 0
-        If Not IsDBNull(Comando.Parameters("@Ultimo").Value) Then UltimoCobroTesoreriaVentas = Comando.Parameters("@Ultimo").Value
-
-        db.Close()
+            ' If the procedure leaves @Ultimo NULL, 0 is returned. A series with no entries reads the
+            ' same as one whose last number is 0.
+            UltimoCobroTesoreriaVentas = 0
+            If Not IsDBNull(Comando.Parameters("@Ultimo").Value) Then UltimoCobroTesoreriaVentas = Comando.Parameters("@Ultimo").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Returns the last payment number in the purchases treasury for the exercise, centre and
@@ -403,6 +431,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -428,13 +457,15 @@ Partial Public Class Existe
         oNum.Direction = ParameterDirection.InputOutput
         Comando.Parameters.Add(oNum)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' A NULL @Ultimo becomes 0, matching UltimoCobroTesoreriaVentas.
-        UltimoPagoTesoreriaCompras = 0
-        If Not IsDBNull(Comando.Parameters("@Ultimo").Value) Then UltimoPagoTesoreriaCompras = Comando.Parameters("@Ultimo").Value
-
-        db.Close()
+            ' A NULL @Ultimo becomes 0, matching UltimoCobroTesoreriaVentas.
+            UltimoPagoTesoreriaCompras = 0
+            If Not IsDBNull(Comando.Parameters("@Ultimo").Value) Then UltimoPagoTesoreriaCompras = Comando.Parameters("@Ultimo").Value
+        Finally
+            db.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -448,6 +479,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -481,12 +513,14 @@ Partial Public Class Existe
         outEle.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(outEle)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        LeeCobroFacturaCliente = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then LeeCobroFacturaCliente = Comando.Parameters("@RETURN_VALUE").Value
-
-        db.Close()
+            LeeCobroFacturaCliente = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then LeeCobroFacturaCliente = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            db.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Mirrors LeeCobroFacturaCliente for supplier invoices through
@@ -499,6 +533,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -532,12 +567,14 @@ Partial Public Class Existe
         outEle.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(outEle)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        LeePagoFacturaProveedor = 0
-        If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then LeePagoFacturaProveedor = Comando.Parameters("@RETURN_VALUE").Value
-
-        db.Close()
+            LeePagoFacturaProveedor = 0
+            If Not IsDBNull(Comando.Parameters("@RETURN_VALUE").Value) Then LeePagoFacturaProveedor = Comando.Parameters("@RETURN_VALUE").Value
+        Finally
+            db.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -552,6 +589,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -582,13 +620,15 @@ Partial Public Class Existe
         outEle.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(outEle)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' CShort limits the return status to -32768 to 32767. A larger code raises
-        ' OverflowException rather than returning.
-        LeeCobroFacturaProveedor = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-
-        db.Close()
+            ' CShort limits the return status to -32768 to 32767. A larger code raises
+            ' OverflowException rather than returning.
+            LeeCobroFacturaProveedor = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            db.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -603,6 +643,7 @@ Partial Public Class Existe
             If db.State <> ConnectionState.Open Then db.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -633,12 +674,14 @@ Partial Public Class Existe
         outEle.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(outEle)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' As in LeeCobroFacturaProveedor, the status must fit in a Short, or CShort throws.
-        LeeCobro = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-
-        db.Close()
+            ' As in LeeCobroFacturaProveedor, the status must fit in a Short, or CShort throws.
+            LeeCobro = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            db.Close()
+        End Try
     End Function
 End Class
 End Namespace
