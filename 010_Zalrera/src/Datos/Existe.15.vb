@@ -3,9 +3,9 @@ Imports System.Data.SqlDbType
 Namespace Datos
 Partial Public Class Existe
     ''' <summary>
-    ''' Each lookup opens its own connection from Cadena, runs one stored procedure and, on the
-    ''' normal path, closes the connection before returning, so no connection is shared between
-    ''' calls. A failed open is shown to the user in a message box rather than passed to the caller.
+    ''' Each lookup opens its own connection from Cadena, runs one stored procedure and closes the
+    ''' connection before returning, so no connection is shared between calls. A failed open is
+    ''' shown to the user in a message box and then passed to the caller.
     ''' </summary>
     Function LeePago(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Integer
         Dim CN As New SqlConnection(Cadena)
@@ -13,6 +13,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -29,11 +30,15 @@ Partial Public Class Existe
         ' The answer comes back as the procedure's RETURN value rather than a result set, which is
         ' why ExecuteNonQuery is enough.
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        ' The return value passes through CShort, so it must lie between -32768 and 32767;
-        ' anything larger raises OverflowException.
-        Dim Existe As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        CN.Close()
+        Dim Existe As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' The return value passes through CShort, so it must lie between -32768 and 32767;
+            ' anything larger raises OverflowException.
+            Existe = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Existe
     End Function
     Function LeeLineaFacturaVentas(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Nli As Integer) As Integer
@@ -42,6 +47,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -54,10 +60,14 @@ Partial Public Class Existe
         Dim param4 As New SqlParameter("@Numero", SqlDbType.Decimal) : param4.Value = Numero : cmd.Parameters.Add(param4)
         Dim param5 As New SqlParameter("@Nli", SqlDbType.Int) : param5.Value = Nli : cmd.Parameters.Add(param5)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        ' CShort limits the result to the range -32768 to 32767.
-        Dim Existe As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        CN.Close()
+        Dim Existe As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort limits the result to the range -32768 to 32767.
+            Existe = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Existe
     End Function
     ''' <summary>
@@ -69,6 +79,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -80,10 +91,14 @@ Partial Public Class Existe
         Dim param3 As New SqlParameter("@Serie", SqlDbType.Char) : param3.Value = Serie : cmd.Parameters.Add(param3)
         Dim param4 As New SqlParameter("@Numero", SqlDbType.Int) : param4.Value = Numero : cmd.Parameters.Add(param4)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        ' CInt keeps the full Int range here, unlike the CShort reads elsewhere in this class.
-        Dim Resultado As Integer = CInt(cmd.Parameters("@RETURN_VALUE").Value)
-        CN.Close()
+        Dim Resultado As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' CInt keeps the full Int range here, unlike the CShort reads elsewhere in this class.
+            Resultado = CInt(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Resultado
     End Function
     Function LeeMarcaArticulo(ByVal Cadena As String, ByVal Codigo As String) As Integer
@@ -92,6 +107,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -101,9 +117,13 @@ Partial Public Class Existe
         ' Only the output side of @Marca is read, and there is no DBNull check, so CInt needs the
         ' procedure to assign it.
         Dim param2 As New SqlParameter("@Marca", SqlDbType.Int) : param2.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param2)
-        cmd.ExecuteNonQuery()
-        Dim Resultado As Integer = CInt(cmd.Parameters("@Marca").Value)
-        CN.Close()
+        Dim Resultado As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CInt(cmd.Parameters("@Marca").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Resultado
     End Function
     Function LeeModeloArticulo(ByVal Cadena As String, ByVal Codigo As String) As Integer
@@ -112,6 +132,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -121,9 +142,13 @@ Partial Public Class Existe
         ' Only the output side of @Modelo is read, and there is no DBNull check, so CInt needs the
         ' procedure to assign it.
         Dim param2 As New SqlParameter("@Modelo", SqlDbType.Int) : param2.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param2)
-        cmd.ExecuteNonQuery()
-        Dim Resultado As Integer = CInt(cmd.Parameters("@Modelo").Value)
-        CN.Close()
+        Dim Resultado As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CInt(cmd.Parameters("@Modelo").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Resultado
     End Function
     Function LeeCuentaContableVentasArticulo(ByVal Cadena As String, ByVal Codigo As String) As String
@@ -132,6 +157,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -142,11 +168,15 @@ Partial Public Class Existe
         ' longer than 13 comes back cut to 13.
         Dim param2 As New SqlParameter("@Cuenta", SqlDbType.NVarChar) : param2.Value = Space(13) : param2.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param2)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        ' CStr needs @Cuenta to be set by the procedure; the RETURN value registered above is not
-        ' read.
-        Dim Resultado As String = CStr(cmd.Parameters("@Cuenta").Value)
-        CN.Close()
+        Dim Resultado As String
+        Try
+            cmd.ExecuteNonQuery()
+            ' CStr needs @Cuenta to be set by the procedure; the RETURN value registered above is not
+            ' read.
+            Resultado = CStr(cmd.Parameters("@Cuenta").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Resultado
     End Function
     Function LeeCuentaContableComprasArticulo(ByVal Cadena As String, ByVal Codigo As String) As String
@@ -155,6 +185,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -165,9 +196,13 @@ Partial Public Class Existe
         ' returned cut to 13 characters.
         Dim param2 As New SqlParameter("@Cuenta", SqlDbType.NVarChar) : param2.Value = Space(13) : param2.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param2)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        Dim Resultado As String = CStr(cmd.Parameters("@Cuenta").Value)
-        CN.Close()
+        Dim Resultado As String
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CStr(cmd.Parameters("@Cuenta").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Resultado
     End Function
     ''' <summary>
@@ -180,6 +215,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -194,11 +230,14 @@ Partial Public Class Existe
         ' writes back is used.
         Dim param4 As New SqlParameter("@Importe", SqlDbType.Money) : param4.Value = 0 : param4.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param4)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
         Dim Importe As Double = 0
-        ' A NULL amount is returned as 0, so callers cannot tell it apart from a real zero total.
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then Importe = CDbl(cmd.Parameters("@Importe").Value)
-        CN.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' A NULL amount is returned as 0, so callers cannot tell it apart from a real zero total.
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then Importe = CDbl(cmd.Parameters("@Importe").Value)
+        Finally
+            CN.Close()
+        End Try
         LeeBIIVAS = Importe
     End Function
     Function LeeExisteM130(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal periodo As Integer) As Integer
@@ -208,14 +247,19 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn : cmd.CommandText = "dbo.conta_LeeExisteM130" : cmd.CommandType = CommandType.StoredProcedure
         Dim param13 As New SqlParameter("@Ejercicio", SqlDbType.Int) : param13.Value = Ejercicio : cmd.Parameters.Add(param13)
         Dim param14 As New SqlParameter("@periodo", SqlDbType.Int) : param14.Value = periodo : cmd.Parameters.Add(param14)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery() : Dim Nli As Integer = CInt(cmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Dim Nli As Integer
+        Try
+            cmd.ExecuteNonQuery() : Nli = CInt(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
         Return Nli
     End Function
     ''' <summary>
@@ -229,6 +273,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -244,22 +289,25 @@ Partial Public Class Existe
         Dim param6 As New SqlParameter("@Debe", SqlDbType.Money) : param6.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param6)
         Dim param7 As New SqlParameter("@Haber", SqlDbType.Money) : param7.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param7)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
         Dim Saldo As Double = 0 : Dim Debe As Double = 0 : Dim Haber As Double = 0
-        ' Modo 0 returns the debit total, 1 the credit total and 2 the balance debit minus credit;
-        ' any other Modo returns 0. For Debe 1500 and Haber 400, Modo 2 gives 1100.
-        Select Case Modo
-            Case 0
-                If Not IsDBNull(cmd.Parameters("@Debe").Value) Then Saldo = CDbl(cmd.Parameters("@Debe").Value)
-            Case 1
-                If Not IsDBNull(cmd.Parameters("@Haber").Value) Then Saldo = CDbl(cmd.Parameters("@Haber").Value)
-            Case 2
-                ' A NULL side counts as 0, so Debe 1500 with a NULL Haber gives 1500 in Modo 2.
-                If Not IsDBNull(cmd.Parameters("@Debe").Value) Then Debe = CDbl(cmd.Parameters("@Debe").Value)
-                If Not IsDBNull(cmd.Parameters("@Haber").Value) Then Haber = CDbl(cmd.Parameters("@Haber").Value)
-                Saldo = Debe - Haber
-        End Select
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' Modo 0 returns the debit total, 1 the credit total and 2 the balance debit minus credit;
+            ' any other Modo returns 0. For Debe 1500 and Haber 400, Modo 2 gives 1100.
+            Select Case Modo
+                Case 0
+                    If Not IsDBNull(cmd.Parameters("@Debe").Value) Then Saldo = CDbl(cmd.Parameters("@Debe").Value)
+                Case 1
+                    If Not IsDBNull(cmd.Parameters("@Haber").Value) Then Saldo = CDbl(cmd.Parameters("@Haber").Value)
+                Case 2
+                    ' A NULL side counts as 0, so Debe 1500 with a NULL Haber gives 1500 in Modo 2.
+                    If Not IsDBNull(cmd.Parameters("@Debe").Value) Then Debe = CDbl(cmd.Parameters("@Debe").Value)
+                    If Not IsDBNull(cmd.Parameters("@Haber").Value) Then Haber = CDbl(cmd.Parameters("@Haber").Value)
+                    Saldo = Debe - Haber
+            End Select
+        Finally
+            cn.Close()
+        End Try
         Return Saldo
     End Function
     Function UltimaLineaRemesa2(ByVal Cadena As String, ByVal Numero As Integer) As Integer
@@ -268,6 +316,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -276,11 +325,15 @@ Partial Public Class Existe
         ' Numero is sent as Decimal here, while LeePago sends its number as Int.
         Dim param As New SqlParameter("@Numero", SqlDbType.Decimal) : param.Value = Numero : cmd.Parameters.Add(param)
         Dim param2 As New SqlParameter("@Nli", SqlDbType.Int) : param2.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param2)
-        cmd.ExecuteNonQuery()
-        ' CShort limits the line number to 32767, and a NULL @Nli raises InvalidCastException, so
-        ' the procedure has to assign it.
-        Dim UltimaLinea As Integer = CShort(cmd.Parameters("@Nli").Value)
-        cn.Close()
+        Dim UltimaLinea As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort limits the line number to 32767, and a NULL @Nli raises InvalidCastException, so
+            ' the procedure has to assign it.
+            UltimaLinea = CShort(cmd.Parameters("@Nli").Value)
+        Finally
+            cn.Close()
+        End Try
         Return UltimaLinea
     End Function
     Function LeeRemesa(ByVal Cadena As String, ByVal Numero As Integer) As Integer
@@ -289,6 +342,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = cn
@@ -296,10 +350,14 @@ Partial Public Class Existe
         cmd.CommandType = CommandType.StoredProcedure
         Dim param13 As New SqlParameter("@Numero", SqlDbType.Decimal) : param13.Value = Numero : cmd.Parameters.Add(param13)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        ' CShort limits the result to the range -32768 to 32767.
-        Dim Resultado As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Dim Resultado As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort limits the result to the range -32768 to 32767.
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
         Return Resultado
     End Function
     Function LeeNivelCuentaContable(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Cuenta As String, ByVal Nivel As Integer, ByVal Tipo As Integer) As Integer
@@ -308,6 +366,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -318,10 +377,14 @@ Partial Public Class Existe
         Dim param3 As New SqlParameter("@Nivel", SqlDbType.Int) : param3.Value = Nivel : cmd.Parameters.Add(param3)
         Dim param4 As New SqlParameter("@Tipo", SqlDbType.Int) : param4.Value = Tipo : cmd.Parameters.Add(param4)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
-        ' CShort limits the result to the range -32768 to 32767.
-        Dim Existe As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        CN.Close()
+        Dim Existe As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort limits the result to the range -32768 to 32767.
+            Existe = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CN.Close()
+        End Try
         Return Existe
     End Function
     ''' <summary>
@@ -333,6 +396,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -343,10 +407,13 @@ Partial Public Class Existe
         Dim param3 As New SqlParameter("@tipo", SqlDbType.Int) : param3.Value = Tipo : cmd.Parameters.Add(param3)
         Dim param4 As New SqlParameter("@Importe", SqlDbType.Money) : param4.Value = 0 : param4.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param4)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
         Dim Importe As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then Importe = CDbl(cmd.Parameters("@Importe").Value)
-        CN.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then Importe = CDbl(cmd.Parameters("@Importe").Value)
+        Finally
+            CN.Close()
+        End Try
         LeeImporteBIIVAR = Importe
     End Function
     ''' <summary>
@@ -359,6 +426,7 @@ Partial Public Class Existe
             If CN.State <> ConnectionState.Open Then CN.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = CN
@@ -369,10 +437,13 @@ Partial Public Class Existe
         Dim param3 As New SqlParameter("@tipo", SqlDbType.Int) : param3.Value = Tipo : cmd.Parameters.Add(param3)
         Dim param4 As New SqlParameter("@Importe", SqlDbType.Money) : param4.Value = 0 : param4.Direction = ParameterDirection.InputOutput : cmd.Parameters.Add(param4)
         Dim paramR As New SqlParameter("@RETURN_VALUE", SqlDbType.Int) : paramR.Direction = ParameterDirection.ReturnValue : cmd.Parameters.Add(paramR)
-        cmd.ExecuteNonQuery()
         Dim Importe As Double = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then Importe = CDbl(cmd.Parameters("@Importe").Value)
-        CN.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then Importe = CDbl(cmd.Parameters("@Importe").Value)
+        Finally
+            CN.Close()
+        End Try
         LeeImporteBIIVAS = Importe
     End Function
 End Class
