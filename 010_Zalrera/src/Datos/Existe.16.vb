@@ -12,6 +12,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -43,16 +44,19 @@ Partial Public Class Existe
         Dim returnValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         returnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(returnValue)
-        cm.ExecuteNonQuery()
-
         Dim res As Double = 0.0
-        ' A NULL @Importe comes back as 0.0 instead of making CDbl throw.
-        If Not IsDBNull(cm.Parameters("@Importe").Value) Then
-            res = CDbl(cm.Parameters("@Importe").Value)
-        End If
-        ' ExecuteNonQuery has already copied the output values into the parameters, so they are
-        ' read before the close and stay readable after it.
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+
+            ' A NULL @Importe comes back as 0.0 instead of making CDbl throw.
+            If Not IsDBNull(cm.Parameters("@Importe").Value) Then
+                res = CDbl(cm.Parameters("@Importe").Value)
+            End If
+        Finally
+            ' ExecuteNonQuery has already copied the output values into the parameters, so they are
+            ' read before the close and stay readable after it.
+            cn.Close()
+        End Try
 
         Return res
     End Function
@@ -68,6 +72,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -95,11 +100,15 @@ Partial Public Class Existe
         Dim returnValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         returnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(returnValue)
-        cm.ExecuteNonQuery()
-        ' The return value is read as Decimal and narrowed with CShort, so a value outside -32768
-        ' to 32767 throws OverflowException instead of being returned.
-        Dim res As Integer = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Dim res As Integer
+        Try
+            cm.ExecuteNonQuery()
+            ' The return value is read as Decimal and converted with CInt, so the whole Int range
+            ' of numbers is returned.
+            res = CInt(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return res
     End Function
@@ -115,6 +124,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -141,10 +151,14 @@ Partial Public Class Existe
         Dim returnValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         returnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(returnValue)
-        cm.ExecuteNonQuery()
-        ' CShort limits the result to -32768 to 32767, as in UltimoExpediente.
-        Dim res As Integer = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Dim res As Integer
+        Try
+            cm.ExecuteNonQuery()
+            ' CShort limits the result to -32768 to 32767.
+            res = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return res
     End Function
@@ -158,6 +172,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -177,10 +192,13 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        ' The output value is already held in the parameter, so it can still be read after the
-        ' connection is closed.
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            ' The output value is already held in the parameter, so it can still be read after the
+            ' connection is closed.
+            cn.Close()
+        End Try
 
         ' Callers get "" rather than DBNull when no name is found.
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
@@ -200,6 +218,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -217,8 +236,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -236,6 +258,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -253,8 +276,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -272,6 +298,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -289,8 +316,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -308,6 +338,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -325,8 +356,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -344,6 +378,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -361,8 +396,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -382,6 +420,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -409,11 +448,14 @@ Partial Public Class Existe
         Dim returnValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         returnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(returnValue)
-        cm.ExecuteNonQuery()
-        ' CShort limits the result to -32768 to 32767, and a value outside that range throws
-        ' OverflowException.
-        Dim res As Integer = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Dim res As Integer
+        Try
+            cm.ExecuteNonQuery()
+            ' CInt keeps the whole Int range of the result, as in UltimoExpediente.
+            res = CInt(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return res
     End Function
@@ -430,6 +472,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -457,11 +500,15 @@ Partial Public Class Existe
         Dim returnValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         returnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(returnValue)
-        cm.ExecuteNonQuery()
-        ' CShort limits the result to -32768 to 32767, and a value outside that range throws
-        ' OverflowException.
-        Dim res As Integer = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Dim res As Integer
+        Try
+            cm.ExecuteNonQuery()
+            ' CShort limits the result to -32768 to 32767, and a value outside that range throws
+            ' OverflowException.
+            res = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return res
     End Function
@@ -475,6 +522,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -492,8 +540,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -511,6 +562,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -528,8 +580,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -547,6 +602,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -564,8 +620,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -583,6 +642,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -600,8 +660,11 @@ Partial Public Class Existe
         Nombre.Direction = ParameterDirection.InputOutput
         cm.Parameters.Add(Nombre)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         If IsDBNull(cm.Parameters("@Nombre").Value) Then
             Return ""
@@ -623,6 +686,7 @@ Partial Public Class Existe
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -639,8 +703,11 @@ Partial Public Class Existe
         returnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(returnValue)
 
-        cm.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
         ' The Decimal return value is converted implicitly to Integer, and a value outside the
         ' Integer range throws OverflowException.
         LeeIdTitulacion = cm.Parameters("@RETURN_VALUE").Value
