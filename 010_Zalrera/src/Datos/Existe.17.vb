@@ -4,12 +4,11 @@ Partial Public Class Existe
     Public Function LeeIdCertificado(ByVal Cadena As String, ByVal Nombre As String) As Integer
         Dim CONN As SqlClient.SqlConnection = New SqlClient.SqlConnection(Cadena)
         Try
-            ' A failure to open is only shown in a message box and execution carries on.
-            ' ExecuteNonQuery further down then raises InvalidOperationException, because the
-            ' connection is still closed.
+            ' A failure to open is shown in a message box and then passed on to the caller.
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -25,10 +24,14 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        ' Typed Decimal like the other Decimal return values. It is converted to Integer on
-        ' assignment.
-        LeeIdCertificado = CMD.Parameters("@RETURN_VALUE").Value
+        Try
+            CMD.ExecuteNonQuery()
+            ' Typed Decimal like the other Decimal return values. It is converted to Integer on
+            ' assignment.
+            LeeIdCertificado = CMD.Parameters("@RETURN_VALUE").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeClienteEmbarcacion(ByVal Cadena As String, ByVal Tipo As Short, ByVal Cliente As Integer, ByVal buque As Integer) As Integer
@@ -37,6 +40,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -57,8 +61,12 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        LeeClienteEmbarcacion = CMD.Parameters("@RETURN_VALUE").Value
+        Try
+            CMD.ExecuteNonQuery()
+            LeeClienteEmbarcacion = CMD.Parameters("@RETURN_VALUE").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeClasificacion(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -67,6 +75,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -83,14 +92,18 @@ Partial Public Class Existe
         prmNombre.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmNombre)
 
-        CMD.ExecuteNonQuery()
+        Try
+            CMD.ExecuteNonQuery()
 
-        ' A null name and an empty name both come back as "", so callers cannot tell them apart.
-        If IsDBNull(CMD.Parameters("@Nombre").Value) Then
-            LeeClasificacion = ""
-        Else
-            LeeClasificacion = CMD.Parameters("@Nombre").Value
-        End If
+            ' A null name and an empty name both come back as "", so callers cannot tell them apart.
+            If IsDBNull(CMD.Parameters("@Nombre").Value) Then
+                LeeClasificacion = ""
+            Else
+                LeeClasificacion = CMD.Parameters("@Nombre").Value
+            End If
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeMarcaEquipoRadio(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -99,6 +112,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -114,14 +128,18 @@ Partial Public Class Existe
         prmNombre.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmNombre)
 
-        CMD.ExecuteNonQuery()
+        Try
+            CMD.ExecuteNonQuery()
 
-        ' A null brand maps to "".
-        If IsDBNull(CMD.Parameters("@Nombre").Value) Then
-            LeeMarcaEquipoRadio = ""
-        Else
-            LeeMarcaEquipoRadio = CMD.Parameters("@Nombre").Value
-        End If
+            ' A null brand maps to "".
+            If IsDBNull(CMD.Parameters("@Nombre").Value) Then
+                LeeMarcaEquipoRadio = ""
+            Else
+                LeeMarcaEquipoRadio = CMD.Parameters("@Nombre").Value
+            End If
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeModeloEquipoRadio(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -130,6 +148,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -144,14 +163,18 @@ Partial Public Class Existe
         prmNombre.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmNombre)
 
-        CMD.ExecuteNonQuery()
+        Try
+            CMD.ExecuteNonQuery()
 
-        ' A null model maps to "".
-        If IsDBNull(CMD.Parameters("@Nombre").Value) Then
-            LeeModeloEquipoRadio = ""
-        Else
-            LeeModeloEquipoRadio = CMD.Parameters("@Nombre").Value
-        End If
+            ' A null model maps to "".
+            If IsDBNull(CMD.Parameters("@Nombre").Value) Then
+                LeeModeloEquipoRadio = ""
+            Else
+                LeeModeloEquipoRadio = CMD.Parameters("@Nombre").Value
+            End If
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeTipoEquipoRadio(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -160,6 +183,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -174,14 +198,18 @@ Partial Public Class Existe
         prmNombre.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmNombre)
 
-        CMD.ExecuteNonQuery()
+        Try
+            CMD.ExecuteNonQuery()
 
-        ' A null type maps to "".
-        If IsDBNull(CMD.Parameters("@Nombre").Value) Then
-            LeeTipoEquipoRadio = ""
-        Else
-            LeeTipoEquipoRadio = CMD.Parameters("@Nombre").Value
-        End If
+            ' A null type maps to "".
+            If IsDBNull(CMD.Parameters("@Nombre").Value) Then
+                LeeTipoEquipoRadio = ""
+            Else
+                LeeTipoEquipoRadio = CMD.Parameters("@Nombre").Value
+            End If
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeEmbarcacionSolicitud(ByVal Cadena As String, ByVal Tipo As Integer, ByVal Embarcacion As Integer) As Integer
@@ -190,6 +218,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -205,10 +234,14 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        ' CShort narrows the result to -32768..32767 before it widens back to Integer. A larger
-        ' return value raises OverflowException here.
-        LeeEmbarcacionSolicitud = CShort(CMD.Parameters("@RETURN_VALUE").Value)
+        Try
+            CMD.ExecuteNonQuery()
+            ' CShort narrows the result to -32768..32767 before it widens back to Integer. A larger
+            ' return value raises OverflowException here.
+            LeeEmbarcacionSolicitud = CShort(CMD.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeEmbarcacionTipoSolicitud(ByVal Cadena As String, ByVal Embarcacion As Integer) As Integer
@@ -218,6 +251,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -231,11 +265,15 @@ Partial Public Class Existe
         prmTipo.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmTipo)
 
-        CMD.ExecuteNonQuery()
-        ' 0 is the result whenever the procedure leaves @Tipo null, so 0 also stands for "nothing
-        ' found".
-        LeeEmbarcacionTipoSolicitud = 0
-        If Not IsDBNull(CMD.Parameters("@Tipo").Value) Then LeeEmbarcacionTipoSolicitud = CMD.Parameters("@Tipo").Value
+        Try
+            CMD.ExecuteNonQuery()
+            ' 0 is the result whenever the procedure leaves @Tipo null, so 0 also stands for "nothing
+            ' found".
+            LeeEmbarcacionTipoSolicitud = 0
+            If Not IsDBNull(CMD.Parameters("@Tipo").Value) Then LeeEmbarcacionTipoSolicitud = CMD.Parameters("@Tipo").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeExpedienteEmbarcacionTipoSolicitud(ByVal Cadena As String, ByVal Embarcacion As Integer, ByVal TipoSolicitud As Integer) As Integer
@@ -245,6 +283,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -261,10 +300,14 @@ Partial Public Class Existe
         prmExpediente.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmExpediente)
 
-        CMD.ExecuteNonQuery()
-        ' A null file number is reported as 0.
-        LeeExpedienteEmbarcacionTipoSolicitud = 0
-        If Not IsDBNull(CMD.Parameters("@Expediente").Value) Then LeeExpedienteEmbarcacionTipoSolicitud = CMD.Parameters("@Expediente").Value
+        Try
+            CMD.ExecuteNonQuery()
+            ' A null file number is reported as 0.
+            LeeExpedienteEmbarcacionTipoSolicitud = 0
+            If Not IsDBNull(CMD.Parameters("@Expediente").Value) Then LeeExpedienteEmbarcacionTipoSolicitud = CMD.Parameters("@Expediente").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeTerminalDefecto(ByVal Cadena As String) As Integer
@@ -273,6 +316,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -283,10 +327,14 @@ Partial Public Class Existe
         prmTerminal.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmTerminal)
 
-        CMD.ExecuteNonQuery()
-        ' 0 when no default terminal is written back.
-        LeeTerminalDefecto = 0
-        If Not IsDBNull(CMD.Parameters("@terminal").Value) Then LeeTerminalDefecto = CMD.Parameters("@terminal").Value
+        Try
+            CMD.ExecuteNonQuery()
+            ' 0 when no default terminal is written back.
+            LeeTerminalDefecto = 0
+            If Not IsDBNull(CMD.Parameters("@terminal").Value) Then LeeTerminalDefecto = CMD.Parameters("@terminal").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeGrupoTrabajador(ByVal Cadena As String, ByVal Usuario As Integer) As Integer
@@ -296,6 +344,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -308,10 +357,14 @@ Partial Public Class Existe
         prmGrupo.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmGrupo)
 
-        CMD.ExecuteNonQuery()
-        ' A worker without a group, or an unknown Usuario, both come back as 0.
-        LeeGrupoTrabajador = 0
-        If Not IsDBNull(CMD.Parameters("@idgrupo").Value) Then LeeGrupoTrabajador = CMD.Parameters("@idgrupo").Value
+        Try
+            CMD.ExecuteNonQuery()
+            ' A worker without a group, or an unknown Usuario, both come back as 0.
+            LeeGrupoTrabajador = 0
+            If Not IsDBNull(CMD.Parameters("@idgrupo").Value) Then LeeGrupoTrabajador = CMD.Parameters("@idgrupo").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function ExisteTrabajador(ByVal Cadena As String, ByVal Password As String) As Integer
@@ -321,6 +374,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -335,12 +389,15 @@ Partial Public Class Existe
         prmTrabajador.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmTrabajador)
 
-        CMD.ExecuteNonQuery()
-        ' The lookup is by password alone, and the returned value is the worker code the procedure
-        ' writes to @Codigo. 0 means no worker was matched.
-        ExisteTrabajador = 0
-        If Not IsDBNull(CMD.Parameters("@Codigo").Value) Then ExisteTrabajador = CMD.Parameters("@Codigo").Value
-        CONN.Close()
+        Try
+            CMD.ExecuteNonQuery()
+            ' The lookup is by password alone, and the returned value is the worker code the procedure
+            ' writes to @Codigo. 0 means no worker was matched.
+            ExisteTrabajador = 0
+            If Not IsDBNull(CMD.Parameters("@Codigo").Value) Then ExisteTrabajador = CMD.Parameters("@Codigo").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeAccesoTrabajador(ByVal Cadena As String, ByVal Usuario As Integer, ByVal Aplicacion As Integer, ByVal Opcion As String) As Integer
@@ -349,6 +406,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -372,12 +430,14 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        ' The Decimal return value passes through Short. Anything outside -32768..32767 raises
-        ' OverflowException instead of being returned.
-        LeeAccesoTrabajador = CShort(CMD.Parameters("@RETURN_VALUE").Value)
-
-        CONN.Close()
+        Try
+            CMD.ExecuteNonQuery()
+            ' The Decimal return value passes through Short. Anything outside -32768..32767 raises
+            ' OverflowException instead of being returned.
+            LeeAccesoTrabajador = CShort(CMD.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeImporteESMovimientoCaja(ByVal Cadena As String, ByVal DFecha As Date, ByVal HFecha As Date, ByVal Tipo As Integer) As Double
@@ -392,6 +452,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -419,14 +480,16 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        ' Both a null amount and a real zero come back as 0.0.
-        LeeImporteESMovimientoCaja = 0.0 'el importe
-        ' Money arrives as Decimal and is converted to Double. A total such as 1234.1 may then not
-        ' be held exactly.
-        If Not IsDBNull(CMD.Parameters("@Importe").Value) Then LeeImporteESMovimientoCaja = CMD.Parameters("@Importe").Value
-
-        CONN.Close()
+        Try
+            CMD.ExecuteNonQuery()
+            ' Both a null amount and a real zero come back as 0.0.
+            LeeImporteESMovimientoCaja = 0.0 'el importe
+            ' Money arrives as Decimal and is converted to Double. A total such as 1234.1 may then not
+            ' be held exactly.
+            If Not IsDBNull(CMD.Parameters("@Importe").Value) Then LeeImporteESMovimientoCaja = CMD.Parameters("@Importe").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeLonjitudCtaCEjercicio(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Digitos As Integer) As Integer
@@ -436,6 +499,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -457,11 +521,13 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        LeeLonjitudCtaCEjercicio = 0
-        If Not IsDBNull(CMD.Parameters("@Digitos").Value) Then LeeLonjitudCtaCEjercicio = CMD.Parameters("@Digitos").Value
-
-        CONN.Close()
+        Try
+            CMD.ExecuteNonQuery()
+            LeeLonjitudCtaCEjercicio = 0
+            If Not IsDBNull(CMD.Parameters("@Digitos").Value) Then LeeLonjitudCtaCEjercicio = CMD.Parameters("@Digitos").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeImagenTrabajador(ByVal Cadena As String, ByVal Trabajador As Integer) As String
@@ -471,6 +537,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -486,13 +553,15 @@ Partial Public Class Existe
         prmImagen.Direction = ParameterDirection.InputOutput
         CMD.Parameters.Add(prmImagen)
 
-        CMD.ExecuteNonQuery()
-        LeeImagenTrabajador = ""
-        ' When no image is stored the function returns "" at this point.
-        If IsDBNull(CMD.Parameters("@Imagen").Value) Then Exit Function
-        LeeImagenTrabajador = CMD.Parameters("@Imagen").Value
-
-        CONN.Close()
+        Try
+            CMD.ExecuteNonQuery()
+            LeeImagenTrabajador = ""
+            ' When no image is stored the function returns "" at this point.
+            If IsDBNull(CMD.Parameters("@Imagen").Value) Then Exit Function
+            LeeImagenTrabajador = CMD.Parameters("@Imagen").Value
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
     Public Function LeeApertura(ByVal Cadena As String, ByVal Fecha As Date) As Integer
@@ -502,6 +571,7 @@ Partial Public Class Existe
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim CMD As New SqlClient.SqlCommand
         CMD.Connection = CONN
@@ -517,17 +587,19 @@ Partial Public Class Existe
         prmReturn.Direction = ParameterDirection.ReturnValue
         CMD.Parameters.Add(prmReturn)
 
-        CMD.ExecuteNonQuery()
-        ' 0 is the result when the return value is null. Otherwise it is whatever integer the
-        ' procedure returns for that date.
-        LeeApertura = 0
-        If IsDBNull(CMD.Parameters("@RETURN_VALUE").Value) Then
-            Exit Function
-        Else
-            LeeApertura = CMD.Parameters("@RETURN_VALUE").Value
-        End If
-
-        CONN.Close()
+        Try
+            CMD.ExecuteNonQuery()
+            ' 0 is the result when the return value is null. Otherwise it is whatever integer the
+            ' procedure returns for that date.
+            LeeApertura = 0
+            If IsDBNull(CMD.Parameters("@RETURN_VALUE").Value) Then
+                Exit Function
+            Else
+                LeeApertura = CMD.Parameters("@RETURN_VALUE").Value
+            End If
+        Finally
+            CONN.Close()
+        End Try
     End Function
 
 End Class
