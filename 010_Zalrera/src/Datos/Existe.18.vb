@@ -15,6 +15,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -40,24 +41,25 @@ Partial Public Class Existe
         Dim paramReturn As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramReturn.Direction = ParameterDirection.ReturnValue
         sqlCommand1.Parameters.Add(paramReturn)
-        ' Output and return values are filled in only once the call has completed, so they are
-        ' read after ExecuteNonQuery.
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            ' Output and return values are filled in only once the call has completed, so they are
+            ' read after ExecuteNonQuery.
+            sqlCommand1.ExecuteNonQuery()
 
-        ' The function-name variable is set to 0 before the test, so Exit Function on a NULL
-        ' result returns 0.
-        LeeEstanteria = 0
+            ' The function-name variable is set to 0 before the test, so Exit Function on a NULL
+            ' result returns 0.
+            LeeEstanteria = 0
 
-        If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
-            Exit Function
-        Else
-            ' Value is an Object, so assigning it to an Integer depends on late-bound conversion.
-            ' That works only while Option Strict is Off.
-            LeeEstanteria = sqlCommand1.Parameters("@RETURN_VALUE").Value
-        End If
-
-        
-        SqlConnection1.Close()
+            If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
+                Exit Function
+            Else
+                ' Value is an Object, so assigning it to an Integer depends on late-bound conversion.
+                ' That works only while Option Strict is Off.
+                LeeEstanteria = sqlCommand1.Parameters("@RETURN_VALUE").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -72,6 +74,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -93,18 +96,19 @@ Partial Public Class Existe
         Dim paramReturn As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramReturn.Direction = ParameterDirection.ReturnValue
         sqlCommand1.Parameters.Add(paramReturn)
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        LeeTipoEstanteria = 0
+            LeeTipoEstanteria = 0
 
-        If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
-            Exit Function
-        Else
-            LeeTipoEstanteria = sqlCommand1.Parameters("@RETURN_VALUE").Value
-        End If
-
-
-        SqlConnection1.Close()
+            If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
+                Exit Function
+            Else
+                LeeTipoEstanteria = sqlCommand1.Parameters("@RETURN_VALUE").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -119,6 +123,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -140,18 +145,19 @@ Partial Public Class Existe
         Dim paramReturn As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramReturn.Direction = ParameterDirection.ReturnValue
         sqlCommand1.Parameters.Add(paramReturn)
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        LeeCodigoEstanteria = 0
+            LeeCodigoEstanteria = 0
 
-        If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
-            Exit Function
-        Else
-            LeeCodigoEstanteria = sqlCommand1.Parameters("@RETURN_VALUE").Value
-        End If
-
-
-        SqlConnection1.Close()
+            If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
+                Exit Function
+            Else
+                LeeCodigoEstanteria = sqlCommand1.Parameters("@RETURN_VALUE").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     Public Function NombreMarinaSeca(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -162,6 +168,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -181,15 +188,19 @@ Partial Public Class Existe
         paramTipoContenedor.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTipoContenedor)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        ' The output value is DBNull when the procedure leaves @Nombre NULL. The function then
-        ' returns an empty string instead of failing on the conversion.
-        If IsDBNull(sqlCommand1.Parameters("@Nombre").Value) Then
-            NombreMarinaSeca = "" : Exit Function
-        Else
-            NombreMarinaSeca = sqlCommand1.Parameters("@Nombre").Value
-        End If
+            ' The output value is DBNull when the procedure leaves @Nombre NULL. The function then
+            ' returns an empty string instead of failing on the conversion.
+            If IsDBNull(sqlCommand1.Parameters("@Nombre").Value) Then
+                NombreMarinaSeca = "" : Exit Function
+            Else
+                NombreMarinaSeca = sqlCommand1.Parameters("@Nombre").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
 
     End Function
 
@@ -202,6 +213,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -219,13 +231,17 @@ Partial Public Class Existe
         paramTipoContenedor.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTipoContenedor)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        If IsDBNull(sqlCommand1.Parameters("@Nombre").Value) Then
-            LeeNombreTipoEstanteria = "" : Exit Function
-        Else
-            LeeNombreTipoEstanteria = sqlCommand1.Parameters("@Nombre").Value
-        End If
+            If IsDBNull(sqlCommand1.Parameters("@Nombre").Value) Then
+                LeeNombreTipoEstanteria = "" : Exit Function
+            Else
+                LeeNombreTipoEstanteria = sqlCommand1.Parameters("@Nombre").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -240,6 +256,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -268,15 +285,19 @@ Partial Public Class Existe
         Dim paramReturn As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         paramReturn.Direction = ParameterDirection.ReturnValue
         sqlCommand1.Parameters.Add(paramReturn)
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        LeeHuecoBloqueado = 0
+            LeeHuecoBloqueado = 0
 
-        If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
-            Exit Function
-        Else
-            LeeHuecoBloqueado = sqlCommand1.Parameters("@RETURN_VALUE").Value
-        End If
+            If IsDBNull(sqlCommand1.Parameters("@RETURN_VALUE").Value) Then
+                Exit Function
+            Else
+                LeeHuecoBloqueado = sqlCommand1.Parameters("@RETURN_VALUE").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
 
     End Function
 
@@ -288,6 +309,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -311,12 +333,14 @@ Partial Public Class Existe
         paramNLI.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramNLI)
 
-        sqlCommand1.ExecuteNonQuery()
-        ' Read only after ExecuteNonQuery, because the output value is available only once the
-        ' call has completed.
-        LeeExisteDeclaradoM347 = sqlCommand1.Parameters("@nli").Value
-
-        SqlConnection1.Close()
+        Try
+            sqlCommand1.ExecuteNonQuery()
+            ' Read only after ExecuteNonQuery, because the output value is available only once the
+            ' call has completed.
+            LeeExisteDeclaradoM347 = sqlCommand1.Parameters("@nli").Value
+        Finally
+            SqlConnection1.Close()
+        End Try
 
     End Function
 
@@ -328,6 +352,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -362,15 +387,17 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        ' 0.0 is the result when the procedure leaves @Total NULL.
-        CalculaImporteTotalFactura = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then
-            CalculaImporteTotalFactura = sqlCommand1.Parameters("@Total").Value
-        End If
-
-        SqlConnection1.Close()
+            ' 0.0 is the result when the procedure leaves @Total NULL.
+            CalculaImporteTotalFactura = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then
+                CalculaImporteTotalFactura = sqlCommand1.Parameters("@Total").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -385,6 +412,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -413,14 +441,16 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        CalculaImporteTotalAlbaran = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then
-            CalculaImporteTotalAlbaran = sqlCommand1.Parameters("@Total").Value
-        End If
-
-        SqlConnection1.Close()
+            CalculaImporteTotalAlbaran = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then
+                CalculaImporteTotalAlbaran = sqlCommand1.Parameters("@Total").Value
+            End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -435,6 +465,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -463,12 +494,14 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        CalculaImporteTotalPedido = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaImporteTotalPedido = sqlCommand1.Parameters("@Total").Value : End If
-
-        SqlConnection1.Close()
+            CalculaImporteTotalPedido = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaImporteTotalPedido = sqlCommand1.Parameters("@Total").Value : End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -483,6 +516,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -511,12 +545,14 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        CalculaImporteTotalPresupuesto = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaImporteTotalPresupuesto = sqlCommand1.Parameters("@Total").Value : End If
-
-        SqlConnection1.Close()
+            CalculaImporteTotalPresupuesto = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaImporteTotalPresupuesto = sqlCommand1.Parameters("@Total").Value : End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -531,6 +567,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -559,12 +596,14 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        CalculaImporteTotalTicket = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaImporteTotalTicket = sqlCommand1.Parameters("@Total").Value : End If
-
-        SqlConnection1.Close()
+            CalculaImporteTotalTicket = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaImporteTotalTicket = sqlCommand1.Parameters("@Total").Value : End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
 
@@ -576,6 +615,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -604,12 +644,14 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        CalculaEntregadoTotalFactura = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaEntregadoTotalFactura = sqlCommand1.Parameters("@Total").Value : End If
-
-        SqlConnection1.Close()
+            CalculaEntregadoTotalFactura = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaEntregadoTotalFactura = sqlCommand1.Parameters("@Total").Value : End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
     Public Function CalculaEntregadoTotalAlbaran(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Double
@@ -620,6 +662,7 @@ Partial Public Class Existe
             End If
         Catch SQLexc As System.Data.SqlClient.SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim sqlCommand1 As New SqlCommand()
         sqlCommand1.Connection = SqlConnection1
@@ -648,12 +691,14 @@ Partial Public Class Existe
         paramTotal.Direction = ParameterDirection.InputOutput
         sqlCommand1.Parameters.Add(paramTotal)
 
-        sqlCommand1.ExecuteNonQuery()
+        Try
+            sqlCommand1.ExecuteNonQuery()
 
-        CalculaEntregadoTotalAlbaran = 0.0#
-        If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaEntregadoTotalAlbaran = sqlCommand1.Parameters("@Total").Value : End If
-
-        SqlConnection1.Close()
+            CalculaEntregadoTotalAlbaran = 0.0#
+            If IsDBNull(sqlCommand1.Parameters("@Total").Value) = False Then : CalculaEntregadoTotalAlbaran = sqlCommand1.Parameters("@Total").Value : End If
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Function
 
 End Class
