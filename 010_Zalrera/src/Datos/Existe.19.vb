@@ -11,13 +11,13 @@ Namespace Datos
             Dim conexion As New SqlConnection(Cadena)
             Try
                 ' A new SqlConnection always starts Closed, so this test always passes. A
-                ' SqlException from Open is shown in a message box and not rethrown, so callers
-                ' never receive it from this step.
+                ' SqlException from Open is shown in a message box and then rethrown to the caller.
                 If conexion.State <> ConnectionState.Open Then
                     conexion.Open()
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -54,16 +54,18 @@ Namespace Datos
             prm5.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm5)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' A NULL total is returned as 0, so callers cannot tell "no total" from a total of
-            ' zero.
-            CalculaEntregadoTotalPedido = 0
-            If Not IsDBNull(cms.Parameters("@Total").Value) Then
-                CalculaEntregadoTotalPedido = cms.Parameters("@Total").Value
-            End If
-
-            conexion.Close()
+                ' A NULL total is returned as 0, so callers cannot tell "no total" from a total of
+                ' zero.
+                CalculaEntregadoTotalPedido = 0
+                If Not IsDBNull(cms.Parameters("@Total").Value) Then
+                    CalculaEntregadoTotalPedido = cms.Parameters("@Total").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -79,6 +81,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -111,15 +114,17 @@ Namespace Datos
             prm5.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm5)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' NULL from the procedure becomes 0, as for orders.
-            CalculaEntregadoTotalPresupuesto = 0
-            If Not IsDBNull(cms.Parameters("@Total").Value) Then
-                CalculaEntregadoTotalPresupuesto = cms.Parameters("@Total").Value
-            End If
-
-            conexion.Close()
+                ' NULL from the procedure becomes 0, as for orders.
+                CalculaEntregadoTotalPresupuesto = 0
+                If Not IsDBNull(cms.Parameters("@Total").Value) Then
+                    CalculaEntregadoTotalPresupuesto = cms.Parameters("@Total").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -135,6 +140,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -167,15 +173,17 @@ Namespace Datos
             prm5.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm5)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' NULL from the procedure becomes 0, as for orders and quotes.
-            CalculaEntregadoTotalTicket = 0
-            If Not IsDBNull(cms.Parameters("@Total").Value) Then
-                CalculaEntregadoTotalTicket = cms.Parameters("@Total").Value
-            End If
-
-            conexion.Close()
+                ' NULL from the procedure becomes 0, as for orders and quotes.
+                CalculaEntregadoTotalTicket = 0
+                If Not IsDBNull(cms.Parameters("@Total").Value) Then
+                    CalculaEntregadoTotalTicket = cms.Parameters("@Total").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -192,6 +200,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -222,14 +231,16 @@ Namespace Datos
             prm2.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            LeeUltimoId = 0
-            If Not IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
-                LeeUltimoId = cms.Parameters("@RETURN_VALUE").Value
-            End If
-
-            conexion.Close()
+                LeeUltimoId = 0
+                If Not IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
+                    LeeUltimoId = cms.Parameters("@RETURN_VALUE").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -245,6 +256,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -264,16 +276,18 @@ Namespace Datos
             prm2.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            LeeNumeroSerie = 0
-            If IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
-                Exit Function
-            End If
+                LeeNumeroSerie = 0
+                If IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
+                    Exit Function
+                End If
 
-            LeeNumeroSerie = cms.Parameters("@RETURN_VALUE").Value
-
-            conexion.Close()
+                LeeNumeroSerie = cms.Parameters("@RETURN_VALUE").Value
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -285,6 +299,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -304,14 +319,16 @@ Namespace Datos
             prm2.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' The procedure must set @Garantia to a non-NULL value between -32768 and 32767.
-            ' CShort throws InvalidCastException on NULL and OverflowException outside that range.
-            ' For example, 24 returns 24, but 40000 throws.
-            LeeGarantiaArticulo = CShort(cms.Parameters("@Garantia").Value)
-
-            conexion.Close()
+                ' The procedure must set @Garantia to a non-NULL value between -32768 and 32767.
+                ' CShort throws InvalidCastException on NULL and OverflowException outside that range.
+                ' For example, 24 returns 24, but 40000 throws.
+                LeeGarantiaArticulo = CShort(cms.Parameters("@Garantia").Value)
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -323,6 +340,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -345,15 +363,17 @@ Namespace Datos
             prm2.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' A NULL @TotalServicio is returned as 0.
-            CalculaTotalCharter = 0
-            If Not IsDBNull(cms.Parameters("@TotalServicio").Value) Then
-                CalculaTotalCharter = cms.Parameters("@TotalServicio").Value
-            End If
-
-            conexion.Close()
+                ' A NULL @TotalServicio is returned as 0.
+                CalculaTotalCharter = 0
+                If Not IsDBNull(cms.Parameters("@TotalServicio").Value) Then
+                    CalculaTotalCharter = cms.Parameters("@TotalServicio").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -369,6 +389,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -394,14 +415,16 @@ Namespace Datos
             prm3.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm3)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            LeeDiaCharter = 0
-            If Not IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
-                LeeDiaCharter = cms.Parameters("@RETURN_VALUE").Value
-            End If
-
-            conexion.Close()
+                LeeDiaCharter = 0
+                If Not IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
+                    LeeDiaCharter = cms.Parameters("@RETURN_VALUE").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -413,6 +436,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -436,13 +460,17 @@ Namespace Datos
             prm2.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            If IsDBNull(cms.Parameters("@Nombre").Value) Then
-                Return ""
-            Else
-                Return cms.Parameters("@Nombre").Value
-            End If
+                If IsDBNull(cms.Parameters("@Nombre").Value) Then
+                    Return ""
+                Else
+                    Return cms.Parameters("@Nombre").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -458,6 +486,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -483,13 +512,14 @@ Namespace Datos
             prm3.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm3)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' The RETURN value is an int and is never NULL. CShort throws OverflowException if it
-            ' falls outside -32768..32767.
-            LeeDiaBooking = CShort(cms.Parameters("@RETURN_VALUE").Value)
-
-            conexion.Close()
+                ' The RETURN value is an int and is never NULL. CInt keeps its whole range.
+                LeeDiaBooking = CInt(cms.Parameters("@RETURN_VALUE").Value)
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -505,6 +535,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -524,11 +555,13 @@ Namespace Datos
             prm2.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            LeeEjercicioVentasMes = CShort(cms.Parameters("@RETURN_VALUE").Value)
-
-            conexion.Close()
+                LeeEjercicioVentasMes = CShort(cms.Parameters("@RETURN_VALUE").Value)
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -540,6 +573,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -562,13 +596,17 @@ Namespace Datos
             prm2.Direction = ParameterDirection.InputOutput
             cms.Parameters.Add(prm2)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            If IsDBNull(cms.Parameters("@Nombre").Value) Then
-                Return ""
-            Else
-                Return cms.Parameters("@Nombre").Value
-            End If
+                If IsDBNull(cms.Parameters("@Nombre").Value) Then
+                    Return ""
+                Else
+                    Return cms.Parameters("@Nombre").Value
+                End If
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -584,6 +622,7 @@ Namespace Datos
                 End If
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -607,11 +646,13 @@ Namespace Datos
             prm3.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm3)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            LeeDiaAmarre = CShort(cms.Parameters("@RETURN_VALUE").Value)
-
-            conexion.Close()
+                LeeDiaAmarre = CShort(cms.Parameters("@RETURN_VALUE").Value)
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -631,6 +672,7 @@ Namespace Datos
 
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -674,12 +716,14 @@ Namespace Datos
             prm8.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm8)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' The result is limited to -32768..32767 by CShort.
-            LeeDiaBookingAmarre = CShort(cms.Parameters("@RETURN_VALUE").Value)
-
-            conexion.Close()
+                ' CInt keeps the whole Int range of the reservation.
+                LeeDiaBookingAmarre = CInt(cms.Parameters("@RETURN_VALUE").Value)
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
@@ -694,6 +738,7 @@ Namespace Datos
 
             Catch SqlException As System.Data.SqlClient.SqlException
                 MessageBox.Show(SqlException.Message)
+                Throw
             End Try
 
             Dim cms As SqlCommand = New SqlCommand
@@ -726,13 +771,15 @@ Namespace Datos
             prm5.Direction = ParameterDirection.ReturnValue
             cms.Parameters.Add(prm5)
 
-            cms.ExecuteNonQuery()
+            Try
+                cms.ExecuteNonQuery()
 
-            ' The result comes from @idcodigo. A NULL there cannot convert to Integer and throws
-            ' InvalidCastException.
-            LeeExisteAmarre = cms.Parameters("@idcodigo").Value
-
-            conexion.Close()
+                ' The result comes from @idcodigo. A NULL there cannot convert to Integer and throws
+                ' InvalidCastException.
+                LeeExisteAmarre = cms.Parameters("@idcodigo").Value
+            Finally
+                conexion.Close()
+            End Try
 
         End Function
 
