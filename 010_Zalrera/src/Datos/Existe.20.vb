@@ -9,9 +9,9 @@ Partial Public Class Existe
                 cn.Open()
             End If
         Catch sEx As SqlClient.SqlException
-            ' A failed Open is only shown in a message box and is not rethrown. Execution carries
-            ' on to build and run the command below.
+            ' A failed Open is shown in a message box and then rethrown to the caller.
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -29,12 +29,15 @@ Partial Public Class Existe
         Dim PReturn As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         PReturn.Direction = ParameterDirection.ReturnValue
         SqlCom.Parameters.Add(PReturn)
-        SqlCom.ExecuteNonQuery()
-        LeeEPuertoBaseBarco = 0
-        ' A NULL @Puerto maps to 0, so 0 also stands for "no value set". Any other value is
-        ' converted implicitly to Integer.
-        If Not IsDBNull(SqlCom.Parameters("@Puerto").Value) Then LeeEPuertoBaseBarco = SqlCom.Parameters("@Puerto").Value
-        cn.Close()
+        Try
+            SqlCom.ExecuteNonQuery()
+            LeeEPuertoBaseBarco = 0
+            ' A NULL @Puerto maps to 0, so 0 also stands for "no value set". Any other value is
+            ' converted implicitly to Integer.
+            If Not IsDBNull(SqlCom.Parameters("@Puerto").Value) Then LeeEPuertoBaseBarco = SqlCom.Parameters("@Puerto").Value
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function LeeEstadoCharter(ByVal CadenaConexion As String, ByVal Reserva As Integer) As Integer
@@ -45,6 +48,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -62,10 +66,13 @@ Partial Public Class Existe
         Dim PReturn As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         PReturn.Direction = ParameterDirection.ReturnValue
         SqlCom.Parameters.Add(PReturn)
-        SqlCom.ExecuteNonQuery()
-        LeeEstadoCharter = 0
-        If Not IsDBNull(SqlCom.Parameters("@Estado").Value) Then LeeEstadoCharter = SqlCom.Parameters("@Estado").Value
-        cn.Close()
+        Try
+            SqlCom.ExecuteNonQuery()
+            LeeEstadoCharter = 0
+            If Not IsDBNull(SqlCom.Parameters("@Estado").Value) Then LeeEstadoCharter = SqlCom.Parameters("@Estado").Value
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function LeeEstadoDiaCharter(ByVal CadenaConexion As String, ByVal Dia As Date, ByVal Barco As Integer) As Integer
@@ -76,6 +83,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
         Dim SqlCom As New SqlClient.SqlCommand
@@ -99,17 +107,20 @@ Partial Public Class Existe
         Dim PReturn As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         PReturn.Direction = ParameterDirection.ReturnValue
         SqlCom.Parameters.Add(PReturn)
-        SqlCom.ExecuteNonQuery()
-        LeeEstadoDiaCharter = 0
+        Try
+            SqlCom.ExecuteNonQuery()
+            LeeEstadoDiaCharter = 0
 
-        If Not IsDBNull(SqlCom.Parameters("@Estado").Value) Then
-            LeeEstadoDiaCharter = SqlCom.Parameters("@Estado").Value
-        Else
-            ' Unlike the other integer reads here, a NULL state maps to -1. Callers can then tell
-            ' "nothing returned" apart from a state of 0.
-            LeeEstadoDiaCharter = -1
-        End If
-        cn.Close()
+            If Not IsDBNull(SqlCom.Parameters("@Estado").Value) Then
+                LeeEstadoDiaCharter = SqlCom.Parameters("@Estado").Value
+            Else
+                ' Unlike the other integer reads here, a NULL state maps to -1. Callers can then tell
+                ' "nothing returned" apart from a state of 0.
+                LeeEstadoDiaCharter = -1
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -126,6 +137,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
         Dim SqlCom As New SqlClient.SqlCommand
         SqlCom.Connection = cn
@@ -141,12 +153,16 @@ Partial Public Class Existe
         pNombre.Value = Space(255)
         pNombre.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pNombre)
-        SqlCom.ExecuteNonQuery()
-        If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
-            NombreEquipoSeguridad = ""
-        Else
-            NombreEquipoSeguridad = SqlCom.Parameters("@Nombre").Value
-        End If
+        Try
+            SqlCom.ExecuteNonQuery()
+            If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
+                NombreEquipoSeguridad = ""
+            Else
+                NombreEquipoSeguridad = SqlCom.Parameters("@Nombre").Value
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function UltimaLineaContrato2(ByVal Cadena As String, ByVal Numero As Integer) As Integer
@@ -155,6 +171,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
         Dim SqlCom As New SqlClient.SqlCommand
         SqlCom.Connection = cn
@@ -170,10 +187,13 @@ Partial Public Class Existe
         Dim pnli As New SqlClient.SqlParameter("@Nli", SqlDbType.Int)
         pnli.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pnli)
-        SqlCom.ExecuteNonQuery()
-        UltimaLineaContrato2 = 0
-        If Not IsDBNull(SqlCom.Parameters("@Nli").Value) Then UltimaLineaContrato2 = SqlCom.Parameters("@Nli").Value
-        cn.Close()
+        Try
+            SqlCom.ExecuteNonQuery()
+            UltimaLineaContrato2 = 0
+            If Not IsDBNull(SqlCom.Parameters("@Nli").Value) Then UltimaLineaContrato2 = SqlCom.Parameters("@Nli").Value
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function UltimoEfectoPagarCompras(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String) As Integer
@@ -184,6 +204,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -209,12 +230,15 @@ Partial Public Class Existe
         Dim pUltimo As New SqlClient.SqlParameter("@Ultimo", SqlDbType.Int)
         pUltimo.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pUltimo)
-        SqlCom.ExecuteNonQuery()
+        Try
+            SqlCom.ExecuteNonQuery()
 
-        ' This read has no DBNull check. A NULL @Ultimo cannot be converted to Integer, so it
-        ' throws InvalidCastException instead of returning 0.
-        UltimoEfectoPagarCompras = SqlCom.Parameters("@Ultimo").Value
-        cn.Close()
+            ' This read has no DBNull check. A NULL @Ultimo cannot be converted to Integer, so it
+            ' throws InvalidCastException instead of returning 0.
+            UltimoEfectoPagarCompras = SqlCom.Parameters("@Ultimo").Value
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function UltimoEfectoFacturaPagarCompras(ByVal Cadena As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer) As Integer
@@ -225,6 +249,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -252,11 +277,14 @@ Partial Public Class Existe
         Dim pUltimo As New SqlClient.SqlParameter("@Ultimo", SqlDbType.Int)
         pUltimo.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pUltimo)
-        SqlCom.ExecuteNonQuery()
-        UltimoEfectoFacturaPagarCompras = 0
-        ' A NULL @Ultimo maps to 0 here, unlike in UltimoEfectoPagarCompras.
-        If Not IsDBNull(SqlCom.Parameters("@Ultimo").Value) Then UltimoEfectoFacturaPagarCompras = SqlCom.Parameters("@Ultimo").Value
-        cn.Close()
+        Try
+            SqlCom.ExecuteNonQuery()
+            UltimoEfectoFacturaPagarCompras = 0
+            ' A NULL @Ultimo maps to 0 here, unlike in UltimoEfectoPagarCompras.
+            If Not IsDBNull(SqlCom.Parameters("@Ultimo").Value) Then UltimoEfectoFacturaPagarCompras = SqlCom.Parameters("@Ultimo").Value
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function LeeNombreTiposAmarres(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -267,6 +295,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -285,12 +314,16 @@ Partial Public Class Existe
         pNombre.Value = Space(250)
         pNombre.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pNombre)
-        SqlCom.ExecuteNonQuery()
-        If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
-            LeeNombreTiposAmarres = ""
-        Else
-            LeeNombreTiposAmarres = SqlCom.Parameters("@Nombre").Value
-        End If
+        Try
+            SqlCom.ExecuteNonQuery()
+            If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
+                LeeNombreTiposAmarres = ""
+            Else
+                LeeNombreTiposAmarres = SqlCom.Parameters("@Nombre").Value
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function NombreTipoProveedor(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -301,6 +334,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -318,12 +352,16 @@ Partial Public Class Existe
         pNombre.Value = Space(250)
         pNombre.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pNombre)
-        SqlCom.ExecuteNonQuery()
-        If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
-            NombreTipoProveedor = ""
-        Else
-            NombreTipoProveedor = SqlCom.Parameters("@Nombre").Value
-        End If
+        Try
+            SqlCom.ExecuteNonQuery()
+            If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
+                NombreTipoProveedor = ""
+            Else
+                NombreTipoProveedor = SqlCom.Parameters("@Nombre").Value
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function NombreTipoCliente(ByVal Cadena As String, ByVal Codigo As Integer) As String
@@ -334,6 +372,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -351,12 +390,16 @@ Partial Public Class Existe
         pNombre.Value = Space(250)
         pNombre.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pNombre)
-        SqlCom.ExecuteNonQuery()
-        If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
-            NombreTipoCliente = ""
-        Else
-            NombreTipoCliente = SqlCom.Parameters("@Nombre").Value
-        End If
+        Try
+            SqlCom.ExecuteNonQuery()
+            If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
+                NombreTipoCliente = ""
+            Else
+                NombreTipoCliente = SqlCom.Parameters("@Nombre").Value
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function LeeCodigoMarca(ByVal Cadena As String, ByVal Nombre As String) As Integer
@@ -365,6 +408,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
         Dim SqlCom As New SqlClient.SqlCommand
@@ -379,10 +423,14 @@ Partial Public Class Existe
         pCodigo.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pCodigo)
 
-        SqlCom.ExecuteNonQuery()
-        LeeCodigoMarca = 0
-        ' A NULL @Codigo maps to 0, so 0 also means no code was returned for Nombre.
-        If Not IsDBNull(SqlCom.Parameters("@Codigo").Value) Then LeeCodigoMarca = SqlCom.Parameters("@Codigo").Value
+        Try
+            SqlCom.ExecuteNonQuery()
+            LeeCodigoMarca = 0
+            ' A NULL @Codigo maps to 0, so 0 also means no code was returned for Nombre.
+            If Not IsDBNull(SqlCom.Parameters("@Codigo").Value) Then LeeCodigoMarca = SqlCom.Parameters("@Codigo").Value
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -392,6 +440,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
         Dim SqlCom As New SqlClient.SqlCommand
@@ -406,10 +455,14 @@ Partial Public Class Existe
         pCodigo.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pCodigo)
 
-        SqlCom.ExecuteNonQuery()
-        LeeCodigoSeccion = 0
-        ' A NULL @Codigo maps to 0, so 0 also means no code was returned for Nombre.
-        If Not IsDBNull(SqlCom.Parameters("@Codigo").Value) Then LeeCodigoSeccion = SqlCom.Parameters("@Codigo").Value
+        Try
+            SqlCom.ExecuteNonQuery()
+            LeeCodigoSeccion = 0
+            ' A NULL @Codigo maps to 0, so 0 also means no code was returned for Nombre.
+            If Not IsDBNull(SqlCom.Parameters("@Codigo").Value) Then LeeCodigoSeccion = SqlCom.Parameters("@Codigo").Value
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -424,6 +477,7 @@ Partial Public Class Existe
             End If
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
 
@@ -442,12 +496,16 @@ Partial Public Class Existe
         pNombre.Value = Space(250)
         pNombre.Direction = ParameterDirection.InputOutput
         SqlCom.Parameters.Add(pNombre)
-        SqlCom.ExecuteNonQuery()
-        If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
-            NombrePractica = ""
-        Else
-            NombrePractica = SqlCom.Parameters("@Nombre").Value
-        End If
+        Try
+            SqlCom.ExecuteNonQuery()
+            If IsDBNull(SqlCom.Parameters("@Nombre").Value) Then
+                NombrePractica = ""
+            Else
+                NombrePractica = SqlCom.Parameters("@Nombre").Value
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Public Function LeeImporteCuotaIVAR(ByVal Cadena As String, ByVal DFecha As DateTime, ByVal HFecha As DateTime, ByVal Tipo As Integer) As Double
@@ -456,6 +514,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
         Dim SqlCom As New SqlClient.SqlCommand
@@ -482,15 +541,18 @@ Partial Public Class Existe
         Dim PReturn As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         PReturn.Direction = ParameterDirection.ReturnValue
         SqlCom.Parameters.Add(PReturn)
-        SqlCom.ExecuteNonQuery()
+        Try
+            SqlCom.ExecuteNonQuery()
 
-        LeeImporteCuotaIVAR = 0
+            LeeImporteCuotaIVAR = 0
 
-        ' The money value arrives as Decimal and is widened to Double, so it may not be exact. For
-        ' example, 0.10 becomes the nearest binary double, and sums of several amounts can drift
-        ' by fractions of a cent.
-        If Not IsDBNull(SqlCom.Parameters("@Importe").Value) Then LeeImporteCuotaIVAR = SqlCom.Parameters("@Importe").Value
-        cn.Close()
+            ' The money value arrives as Decimal and is widened to Double, so it may not be exact. For
+            ' example, 0.10 becomes the nearest binary double, and sums of several amounts can drift
+            ' by fractions of a cent.
+            If Not IsDBNull(SqlCom.Parameters("@Importe").Value) Then LeeImporteCuotaIVAR = SqlCom.Parameters("@Importe").Value
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -500,6 +562,7 @@ Partial Public Class Existe
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch sEx As SqlClient.SqlException
             MessageBox.Show(sEx.Message)
+            Throw
         End Try
 
         Dim SqlCom As New SqlClient.SqlCommand
@@ -522,12 +585,15 @@ Partial Public Class Existe
         Dim PReturn As New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         PReturn.Direction = ParameterDirection.ReturnValue
         SqlCom.Parameters.Add(PReturn)
-        SqlCom.ExecuteNonQuery()
+        Try
+            SqlCom.ExecuteNonQuery()
 
-        LeeImporteCuotaREQ = 0
+            LeeImporteCuotaREQ = 0
 
-        If Not IsDBNull(SqlCom.Parameters("@Importe").Value) Then LeeImporteCuotaREQ = SqlCom.Parameters("@Importe").Value
-        cn.Close()
+            If Not IsDBNull(SqlCom.Parameters("@Importe").Value) Then LeeImporteCuotaREQ = SqlCom.Parameters("@Importe").Value
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
