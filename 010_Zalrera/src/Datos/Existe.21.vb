@@ -18,6 +18,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -50,21 +51,23 @@ Partial Public Class Existe
         Dim prmValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmValue.Direction = Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmValue)
-        ' Only the output parameters are wanted, so no result set is read; their values are filled
-        ' in once this call returns.
-        cmd.ExecuteNonQuery()
+        Try
+            ' Only the output parameters are wanted, so no result set is read; their values are filled
+            ' in once this call returns.
+            cmd.ExecuteNonQuery()
 
-        ' A NULL @Importe is reported as 0, so callers cannot tell it apart from a real zero
-        ' amount.
-        LeeImporteCuotaIRPF = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            ' Money comes back as Decimal and is converted to Double on assignment, so
-            ' four-decimal amounts may not be held exactly; 0.1, for one, has no exact Double
-            ' form.
-            LeeImporteCuotaIRPF = cmd.Parameters("@Importe").Value
-        End If
-
-        Cn.Close()
+            ' A NULL @Importe is reported as 0, so callers cannot tell it apart from a real zero
+            ' amount.
+            LeeImporteCuotaIRPF = 0
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                ' Money comes back as Decimal and is converted to Double on assignment, so
+                ' four-decimal amounts may not be held exactly; 0.1, for one, has no exact Double
+                ' form.
+                LeeImporteCuotaIRPF = cmd.Parameters("@Importe").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -74,6 +77,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -92,10 +96,13 @@ Partial Public Class Existe
         Dim prmValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         prmValue.Direction = Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmValue)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ExisteAlumno = cmd.Parameters("@Existe").Value
-        Cn.Close()
+            ExisteAlumno = cmd.Parameters("@Existe").Value
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -109,6 +116,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -139,17 +147,19 @@ Partial Public Class Existe
         prmApellido2.Direction = Data.ParameterDirection.InputOutput
         cmd.Parameters.Add(prmApellido2)
 
-        cmd.ExecuteNonQuery()
-
         Dim aNombre As String = ""
         Dim aApellido1 As String = ""
         Dim aApellido2 As String = ""
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' A NULL output keeps the empty string set above, so Trim below never runs on Nothing.
-        If Not IsDBNull(cmd.Parameters("@Nombre").Value) Then aNombre = cmd.Parameters("@Nombre").Value
-        If Not IsDBNull(cmd.Parameters("@Apellido1").Value) Then aApellido1 = cmd.Parameters("@Apellido1").Value
-        If Not IsDBNull(cmd.Parameters("@Apellido2").Value) Then aApellido2 = cmd.Parameters("@Apellido2").Value
-        Cn.Close()
+            ' A NULL output keeps the empty string set above, so Trim below never runs on Nothing.
+            If Not IsDBNull(cmd.Parameters("@Nombre").Value) Then aNombre = cmd.Parameters("@Nombre").Value
+            If Not IsDBNull(cmd.Parameters("@Apellido1").Value) Then aApellido1 = cmd.Parameters("@Apellido1").Value
+            If Not IsDBNull(cmd.Parameters("@Apellido2").Value) Then aApellido2 = cmd.Parameters("@Apellido2").Value
+        Finally
+            Cn.Close()
+        End Try
         ' Parts are always joined with single spaces, so a NULL or blank surname leaves a gap:
         ' "X", "Y" and NULL give "X Y " with a trailing space. The result is never Nothing.
         NombreAlumno = aNombre.Trim & " " & aApellido1.Trim & " " & aApellido2.Trim
@@ -167,6 +177,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -205,15 +216,17 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' A NULL total is reported as 0, the same as a document whose total really is zero.
-        TotalTipoPedidoCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            TotalTipoPedidoCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            ' A NULL total is reported as 0, the same as a document whose total really is zero.
+            TotalTipoPedidoCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                TotalTipoPedidoCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
 
     End Function
@@ -229,6 +242,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -257,14 +271,16 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        CalculaImporteTotalAlbaranCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            CalculaImporteTotalAlbaranCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            CalculaImporteTotalAlbaranCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                CalculaImporteTotalAlbaranCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -275,6 +291,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -303,14 +320,16 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        CalculaImporteTotalPedidoCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            CalculaImporteTotalPedidoCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            CalculaImporteTotalPedidoCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                CalculaImporteTotalPedidoCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -325,6 +344,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -353,14 +373,16 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        CalculaEntregadoTotalAlbaranCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            CalculaEntregadoTotalAlbaranCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            CalculaEntregadoTotalAlbaranCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                CalculaEntregadoTotalAlbaranCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -371,6 +393,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -399,14 +422,16 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        CalculaEntregadoTotalPedidoCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            CalculaEntregadoTotalPedidoCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            CalculaEntregadoTotalPedidoCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                CalculaEntregadoTotalPedidoCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -417,6 +442,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -445,14 +471,16 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        CalculaImporteTotalFacturaCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            CalculaImporteTotalFacturaCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            CalculaImporteTotalFacturaCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                CalculaImporteTotalFacturaCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -463,6 +491,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -491,14 +520,16 @@ Partial Public Class Existe
         prmTotal.Value = 0
         prmTotal.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmTotal)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        CalculaEntregadoTotalFacturaCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Total").Value) Then
-            CalculaEntregadoTotalFacturaCompra = cmd.Parameters("@Total").Value
-        End If
-
-        Cn.Close()
+            CalculaEntregadoTotalFacturaCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Total").Value) Then
+                CalculaEntregadoTotalFacturaCompra = cmd.Parameters("@Total").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -511,6 +542,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -538,14 +570,16 @@ Partial Public Class Existe
         Dim prmValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmValue.Direction = Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmValue)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        LeeImporteCuotaIVAS = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            LeeImporteCuotaIVAS = cmd.Parameters("@Importe").Value
-        End If
-
-        Cn.Close()
+            LeeImporteCuotaIVAS = 0
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                LeeImporteCuotaIVAS = cmd.Parameters("@Importe").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -559,6 +593,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -586,14 +621,16 @@ Partial Public Class Existe
         Dim prmValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmValue.Direction = Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmValue)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        LeeImporteCuotaREQCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            LeeImporteCuotaREQCompra = cmd.Parameters("@Importe").Value
-        End If
-
-        Cn.Close()
+            LeeImporteCuotaREQCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                LeeImporteCuotaREQCompra = cmd.Parameters("@Importe").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 
@@ -607,6 +644,7 @@ Partial Public Class Existe
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -634,14 +672,16 @@ Partial Public Class Existe
         Dim prmValue As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmValue.Direction = Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmValue)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        LeeImporteCuotaIRPFCompra = 0
-        If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
-            LeeImporteCuotaIRPFCompra = cmd.Parameters("@Importe").Value
-        End If
-
-        Cn.Close()
+            LeeImporteCuotaIRPFCompra = 0
+            If Not IsDBNull(cmd.Parameters("@Importe").Value) Then
+                LeeImporteCuotaIRPFCompra = cmd.Parameters("@Importe").Value
+            End If
+        Finally
+            Cn.Close()
+        End Try
 
     End Function
 End Class
