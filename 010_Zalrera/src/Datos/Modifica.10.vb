@@ -26,17 +26,19 @@ Partial Public Class Modifica
                                              ByVal iva1 As Double, ByVal iva2 As Double, ByVal iva3 As Double, ByVal iva4 As Double, ByVal iva5 As Double, ByVal iva6 As Double, ByVal iva7 As Double, _
                                              ByVal irq1 As Double, ByVal irq2 As Double, ByVal irq3 As Double, ByVal irq4 As Double, ByVal irq5 As Double, ByVal irq6 As Double, ByVal irq7 As Double, _
                                              ByVal irpf1 As Double, ByVal irpf2 As Double, ByVal irpf3 As Double, ByVal irpf4 As Double, ByVal irpf5 As Double, ByVal irpf6 As Double, ByVal irpf7 As Double, ByVal rectificativa As Integer, ByVal serierectificativa As String, ByVal numerorectificativa As Integer, ByVal asunto As String, ByVal personacontacto As String, ByVal feccomienzo As Date, ByVal fecfinalizacion As Date, ByVal estado As Integer, ByVal fectope As Date, ByVal idusuario As Integer, Optional ByVal idproveedor As Integer = 0, Optional ByVal idserviciocontratado As Integer = 0, Optional ByVal idportes As Integer = 0, Optional ByVal idcde As Integer = 0, Optional ByVal idreembolso As Integer = 0, Optional ByVal copia As Boolean = False, Optional ByVal fechacopia As DateTime = #1/1/2000#) As Integer
-        ' Each call opens its own connection from the given string and closes it after a
-        ' successful run.
+        ' Each call opens its own connection from the given string and closes it after the
+        ' run, whether or not the command succeeds.
         Dim cnccomandos As New SqlClient.SqlConnection(CadenaConexion)
         Dim resultado As Integer
-        ' Only a SqlException from opening is caught here, and the user sees its message text.
+        ' Only a SqlException from opening is caught here; the user sees its message text, and it
+        ' is then passed on to the caller.
         Try
             If cnccomandos.State <> ConnectionState.Open Then
                 cnccomandos.Open()
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -390,11 +392,14 @@ Partial Public Class Modifica
         cmd.Parameters.Add(p53)
         ' The affected-row count from ExecuteNonQuery is ignored, and only the return value is
         ' used.
-        cmd.ExecuteNonQuery()
-        ' The status passes through Short before widening back to Integer, so it must lie between
-        ' -32,768 and 32,767. A value outside that range raises an OverflowException here.
-        resultado = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Short)
-        cnccomandos.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The status passes through Short before widening back to Integer, so it must lie between
+            ' -32,768 and 32,767. A value outside that range raises an OverflowException here.
+            resultado = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Short)
+        Finally
+            cnccomandos.Close()
+        End Try
         Return resultado
     End Function
 
