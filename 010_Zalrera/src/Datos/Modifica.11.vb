@@ -19,6 +19,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sc As New SqlClient.SqlCommand
@@ -517,16 +518,19 @@ Partial Public Class Modifica
             .Parameters.Add(retval)
             ' ExecuteNonQuery also returns a row count, which is discarded. The return code is the
             ' only result this method passes on.
-            .ExecuteNonQuery()
-            ' CShort narrows the Int to Short before it widens back to the Integer result, so
-            ' return codes must lie in -32768..32767. For example, -1 comes back as -1, but 40000
-            ' throws OverflowException. Assigning to the function name sets the result without
-            ' leaving, so the Close below still runs.
-            ActualizaOrdenFabricacion1 = CShort(.Parameters.Item("@RETURN_VALUE").Value)
+            Try
+                .ExecuteNonQuery()
+                ' CShort narrows the Int to Short before it widens back to the Integer result, so
+                ' return codes must lie in -32768..32767. For example, -1 comes back as -1, but 40000
+                ' throws OverflowException. Assigning to the function name sets the result without
+                ' leaving, so the Close below still runs.
+                ActualizaOrdenFabricacion1 = CShort(.Parameters.Item("@RETURN_VALUE").Value)
+            Finally
+                ' Closing hands the connection back to the pool. The result was already set above, so
+                ' closing does not change what the caller receives.
+                cnn.Close()
+            End Try
         End With
-        ' Closing hands the connection back to the pool. The result was already set on the
-        ' previous line, so closing does not change what the caller receives.
-        cnn.Close()
     End Function
 End Class
 End Namespace
