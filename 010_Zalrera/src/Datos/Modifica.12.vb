@@ -50,9 +50,7 @@ Partial Public Class Modifica
         paramcopia, paramfechacopia, rparam As SqlParameter
 
 
-        ' Only SqlException is caught, and it is only shown to the user. Execution then goes on,
-        ' so if the open failed, ExecuteNonQuery later throws on the closed connection and that
-        ' exception reaches the caller.
+        ' Only SqlException is caught; it is shown to the user and then passed on to the caller.
         Try
             'Abre la conexion
             If cnn.State <> ConnectionState.Open Then
@@ -60,6 +58,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Prepara el objeto comando para enviarlo a la base de datos
@@ -489,13 +488,16 @@ Partial Public Class Modifica
 
         ' The count of affected rows is not used. The result of the call is judged only by the
         ' return value read next, which is filled in once execution has finished.
-        cmd.ExecuteNonQuery()
-        ' CShort first narrows the return code to a 16-bit value and then widens it back to
-        ' Integer. A return code outside -32768 to 32767, such as 40000, raises OverflowException
-        ' here.
-        Salida = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        ' Close gives the connection back to the pool when pooling is on, as it is by default.
-        cnn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort first narrows the return code to a 16-bit value and then widens it back to
+            ' Integer. A return code outside -32768 to 32767, such as 40000, raises OverflowException
+            ' here.
+            Salida = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close gives the connection back to the pool when pooling is on, as it is by default.
+            cnn.Close()
+        End Try
         Return Salida
     End Function
 End Class
