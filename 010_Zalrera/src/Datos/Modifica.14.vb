@@ -19,15 +19,14 @@ Partial Public Class Modifica
         Dim MiConexion As New SqlConnection(CadenaConexion)
         Dim Retorno As Integer
 
-        ' Only SqlException is caught, and it only shows the message. Execution then continues to
-        ' ExecuteNonQuery, which throws InvalidOperationException on the unopened connection, so
-        ' the caller still receives an exception.
+        ' Only SqlException is caught; it shows the message and is then passed on to the caller.
         Try
             If MiConexion.State <> ConnectionState.Open Then
                 MiConexion.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim MiComando As New SqlCommand()
@@ -231,14 +230,16 @@ Partial Public Class Modifica
         MiComando.Parameters.Add(retval)
 
         ' Any rows or affected-row count are ignored; only the return value is used.
-        MiComando.ExecuteNonQuery()
+        Try
+            MiComando.ExecuteNonQuery()
 
-        ' The return code passes through CShort before widening to Integer, so it must fit -32768
-        ' to 32767. A code of 1 comes back as 1, while 40000 raises OverflowException after the
-        ' procedure has already run.
-        Retorno = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
-
-        MiConexion.Close()
+            ' The return code passes through CShort before widening to Integer, so it must fit -32768
+            ' to 32767. A code of 1 comes back as 1, while 40000 raises OverflowException after the
+            ' procedure has already run.
+            Retorno = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            MiConexion.Close()
+        End Try
         Return Retorno
 
     End Function
@@ -255,13 +256,14 @@ Partial Public Class Modifica
         Dim Retorno As Integer
 
         ' Same failure path as in ActualizaEntradaAlmacen1: a failed Open shows the message, and
-        ' ExecuteNonQuery then throws.
+        ' the error is then passed on to the caller.
         Try
             If MiConexion.State <> ConnectionState.Open Then
                 MiConexion.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim MiComando As New SqlCommand()
@@ -299,12 +301,14 @@ Partial Public Class Modifica
         Dim retval As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         retval.Direction = ParameterDirection.ReturnValue
         MiComando.Parameters.Add(retval)
-        MiComando.ExecuteNonQuery()
+        Try
+            MiComando.ExecuteNonQuery()
 
-        ' Same CShort limit: the return code must lie within -32768 to 32767.
-        Retorno = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
-
-        MiConexion.Close()
+            ' Same CShort limit: the return code must lie within -32768 to 32767.
+            Retorno = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            MiConexion.Close()
+        End Try
         Return Retorno
 
     End Function
@@ -319,14 +323,15 @@ Partial Public Class Modifica
         Dim MiConexion As New SqlConnection(CadenaConexion)
         Dim Retorno As Integer
 
-        ' Same failure path as the other methods: the message is shown, then ExecuteNonQuery
-        ' throws on the closed connection.
+        ' Same failure path as the other methods: the message is shown, then the error is passed
+        ' on to the caller.
         Try
             If MiConexion.State <> ConnectionState.Open Then
                 MiConexion.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim MiComando As New SqlCommand()
@@ -465,13 +470,15 @@ Partial Public Class Modifica
         Dim RetVal As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         RetVal.Direction = ParameterDirection.ReturnValue
         MiComando.Parameters.Add(RetVal)
-        MiComando.ExecuteNonQuery()
+        Try
+            MiComando.ExecuteNonQuery()
 
-        ' Same CShort limit: a return code outside -32768 to 32767 throws after the update has
-        ' run.
-        Retorno = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
-
-        MiConexion.Close()
+            ' Same CShort limit: a return code outside -32768 to 32767 throws after the update has
+            ' run.
+            Retorno = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            MiConexion.Close()
+        End Try
         Return Retorno
 
     End Function
