@@ -31,9 +31,10 @@ Partial Public Class Modifica
                 cnBD.Open()
             End If
         Catch ex As SqlException
-            ' Only SqlException is caught here. Other exception types raised while opening
-            ' propagate to the caller.
+            ' Only SqlException is caught here, and it is rethrown after the message. Other exception
+            ' types raised while opening propagate to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim miComando As New SqlCommand
@@ -371,15 +372,18 @@ Partial Public Class Modifica
 
             ' ExecuteNonQuery runs the procedure. The return parameter is filled only after the
             ' call completes.
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
 
-            ' The value is converted to Int16 and then widened to the Integer result. Return codes
-            ' must therefore fit in -32768..32767.
-            ActualizaPresupuestoVentas2 = CType(.Parameters("@RETURN_VALUE").Value, Int16)
+                ' The value is converted to Int16 and then widened to the Integer result. Return codes
+                ' must therefore fit in -32768..32767.
+                ActualizaPresupuestoVentas2 = CType(.Parameters("@RETURN_VALUE").Value, Int16)
+            Finally
+                ' Closing returns the connection to the pool when pooling is enabled in the connection
+                ' string.
+                cnBD.Close()
+            End Try
         End With
-        ' Closing returns the connection to the pool when pooling is enabled in the connection
-        ' string.
-        cnBD.Close()
     End Function
 End Class
 End Namespace
