@@ -33,14 +33,15 @@ Partial Public Class Modifica
     ByVal numeropedido As Integer, ByVal seriealbaran As String, ByVal numeroalbaran As Integer, ByVal seriefactura As String, _
     ByVal numerofactura As Integer) As Integer
 
-        ' If Open throws a SqlException, the user sees the message and the method carries on with
-        ' the connection in whatever state it was left.
+        ' If Open throws a SqlException, the user sees the message and the error is passed on to
+        ' the caller.
         Dim SQLConexion As New SqlClient.SqlConnection(CadenaConexion)
         Dim RetVal As Integer
         Try
             If SQLConexion.State <> ConnectionState.Open Then SQLConexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Crear el SQLCommand.
@@ -387,16 +388,18 @@ Partial Public Class Modifica
         SQLComando.Parameters.Add(SQLParametro)
 
         ' Ejecutar el procedimiento almacenado.
-        SQLComando.ExecuteNonQuery()
+        Try
+            SQLComando.ExecuteNonQuery()
 
-        ' CShort narrows the return code to the Short range before widening it to Integer, so a
-        ' procedure return value outside -32768 to 32767 raises an OverflowException here. The
-        ' value is only filled in after ExecuteNonQuery has finished.
-        RetVal = CShort(SQLComando.Parameters("@RETURN_VALUE").Value)
-
-        ' The result is already held in RetVal, so closing the connection here does not affect the
-        ' value returned.
-        SQLConexion.Close()
+            ' CShort narrows the return code to the Short range before widening it to Integer, so a
+            ' procedure return value outside -32768 to 32767 raises an OverflowException here. The
+            ' value is only filled in after ExecuteNonQuery has finished.
+            RetVal = CShort(SQLComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' The result is already held in RetVal, so closing the connection here does not affect the
+            ' value returned.
+            SQLConexion.Close()
+        End Try
         Return RetVal
     End Function
 
