@@ -24,10 +24,9 @@ Partial Public Class Modifica
                 sqlconexion.Open()
             End If
         Catch ex As SqlException
-            ' A failed Open is only shown to the user and the method carries on. ExecuteNonQuery
-            ' below then raises InvalidOperationException on the closed connection, so the caller
-            ' still receives an exception.
+            ' A failed Open is shown to the user and then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         'Crear elementos de la orden de Sql llamada sqlcomando
         Dim SqlComando As New SqlCommand
@@ -362,10 +361,13 @@ Partial Public Class Modifica
         ParDevuelto.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(ParDevuelto)
         'Ejecucion del comando
-        SqlComando.ExecuteNonQuery()
-        'Recogemos los parámetros devueltos
-        Retorno = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        sqlconexion.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            'Recogemos los parámetros devueltos
+            Retorno = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            sqlconexion.Close()
+        End Try
         Return Retorno
     End Function
 
@@ -385,6 +387,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         'Crear elementos de la orden de Sql llamada sqlcomando
         Dim SqlComando As New SqlCommand
@@ -438,10 +441,13 @@ Partial Public Class Modifica
         ParDevuelto.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(ParDevuelto)
         'Ejecucion del comando
-        SqlComando.ExecuteNonQuery()
-        'Recogemos los parámetros devueltos
-        Retorno = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
-        sqlconexion.Close()
+        Try
+            SqlComando.ExecuteNonQuery()
+            'Recogemos los parámetros devueltos
+            Retorno = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            sqlconexion.Close()
+        End Try
         Return Retorno
     End Function
 
