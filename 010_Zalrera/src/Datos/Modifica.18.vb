@@ -17,6 +17,7 @@ Partial Public Class Modifica
             End If
         Catch errSQL As SqlClient.SqlException
             MessageBox.Show(errSQL.Message)
+            Throw
         End Try
 
         ' Crea el Command.
@@ -285,13 +286,15 @@ Partial Public Class Modifica
         sqlProduct.Parameters.Add(paramReturnValue)
 
         ' Ejecuta la consulta
-        sqlProduct.ExecuteNonQuery()
+        Try
+            sqlProduct.ExecuteNonQuery()
 
-        ' Get the ReturnValue
-        ActualizaDepositoCliente2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
-
-        ' Cierra la conexion.
-        Conn.Close()
+            ' Get the ReturnValue
+            ActualizaDepositoCliente2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            ' Cierra la conexion.
+            Conn.Close()
+        End Try
     End Function
 
     'ACTUALIZA GESTION AGENTE COMERCIAL
@@ -307,6 +310,7 @@ Partial Public Class Modifica
             End If
         Catch errSQL As SqlClient.SqlException
             MessageBox.Show(errSQL.Message)
+            Throw
         End Try
 
         ' Crea el Command.
@@ -404,13 +408,15 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         sqlProduct.Parameters.Add(paramReturnValue)
 
-        sqlProduct.ExecuteNonQuery()
+        Try
+            sqlProduct.ExecuteNonQuery()
 
-        ' Get the ReturnValue
-        ActualizaGestionComercial = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
-
-        ' Close the connection.
-        Conn.Close()
+            ' Get the ReturnValue
+            ActualizaGestionComercial = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            ' Close the connection.
+            Conn.Close()
+        End Try
     End Function
 
     '*********************************** ACTUALIZA KIT *************************************** 
@@ -427,6 +433,7 @@ Partial Public Class Modifica
             End If
         Catch errSQL As SqlClient.SqlException
             MessageBox.Show(errSQL.Message)
+            Throw
         End Try
 
         ' Crea el Command.
@@ -478,13 +485,15 @@ Partial Public Class Modifica
         sqlProduct.Parameters.Add(paramReturnValue)
 
         ' Ejecuta la consulta
-        sqlProduct.ExecuteNonQuery()
+        Try
+            sqlProduct.ExecuteNonQuery()
 
-        ' Get the ReturnValue
-        ActualizaKit2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
-
-        ' Cierra la conexion.
-        Conn.Close()
+            ' Get the ReturnValue
+            ActualizaKit2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            ' Cierra la conexion.
+            Conn.Close()
+        End Try
     End Function
 
     '************************************* ACTUALIZA KIT MODELO *********************************
@@ -501,6 +510,7 @@ Partial Public Class Modifica
             End If
         Catch errSQL As SqlClient.SqlException
             MessageBox.Show(errSQL.Message)
+            Throw
         End Try
 
         ' Crea el Command.
@@ -554,13 +564,15 @@ Partial Public Class Modifica
         sqlProduct.Parameters.Add(paramReturnValue)
 
         ' Ejecuta la consulta
-        sqlProduct.ExecuteNonQuery()
+        Try
+            sqlProduct.ExecuteNonQuery()
 
-        ' Get the ReturnValue
-        ActualizaKitModelo2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
-
-        ' Cierra la conexion.
-        Conn.Close()
+            ' Get the ReturnValue
+            ActualizaKitModelo2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            ' Cierra la conexion.
+            Conn.Close()
+        End Try
     End Function
 
 
