@@ -28,6 +28,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' With CommandType.StoredProcedure, SqlClient sends each parameter by name. The order of
@@ -184,13 +185,15 @@ Partial Public Class Modifica
         ' The affected-row count is discarded, so the result is reported only through the return
         ' code. Errors raised in the procedure above severity 10 surface here as SqlException, not
         ' as a return code.
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ' CShort limits the code to -32768..32767 before it widens back to Integer. A procedure
-        ' returning anything outside that range throws OverflowException here.
-        ActualizaEntradaAlmacen2 = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ' CShort limits the code to -32768..32767 before it widens back to Integer. A procedure
+            ' returning anything outside that range throws OverflowException here.
+            ActualizaEntradaAlmacen2 = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -232,6 +235,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cm As New SqlCommand
@@ -650,12 +654,14 @@ Partial Public Class Modifica
 
         ' As with the goods receipt, the row count is ignored and the outcome rests only on the
         ' return code.
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ' The same -32768..32767 limit applies. Any code beyond it throws OverflowException.
-        ActualizaTickets1 = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ' The same -32768..32767 limit applies. Any code beyond it throws OverflowException.
+            ActualizaTickets1 = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
