@@ -117,9 +117,10 @@ Partial Public Class Modifica
                 BD.Open()
             End If
         Catch ex As Data.SqlClient.SqlException
-            ' Only SqlException is caught here, and the method carries on after showing the
-            ' message. Any other exception from Open goes straight to the caller.
+            ' Only SqlException is caught here; after the message it is passed on to the caller.
+            ' Any other exception from Open goes straight to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -468,15 +469,19 @@ Partial Public Class Modifica
         retval.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(retval)
 
-        ' The row count from ExecuteNonQuery is discarded; only the return code is used.
-        cmd.ExecuteNonQuery()
         Dim i As Int16
-        ' The return code is stored in a 16-bit variable and then widened to Integer on return.
-        ' Codes from -32768 to 32767 pass through unchanged, and a code outside that range raises
-        ' an overflow at this line.
-        i = cmd.Parameters("@RETURN_VALUE").Value
-        ' The connection is closed only on this path, after the return code has been read.
-        BD.Close()
+        ' The row count from ExecuteNonQuery is discarded; only the return code is used.
+        Try
+            cmd.ExecuteNonQuery()
+            ' The return code is stored in a 16-bit variable and then widened to Integer on return.
+            ' Codes from -32768 to 32767 pass through unchanged, and a code outside that range raises
+            ' an overflow at this line.
+            i = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            ' The connection is closed on every path, after the return code has been read or an
+            ' error has been raised.
+            BD.Close()
+        End Try
         Return i
     End Function
 
