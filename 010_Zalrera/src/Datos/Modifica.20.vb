@@ -16,7 +16,7 @@ Partial Public Class Modifica
     Public Function ActualizaAlbaranVentas2(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Cliente As Integer, ByVal Nli As Integer, ByVal Articulo As String, ByVal Descripcion As String, ByVal Cantidad As Double, ByVal Precio As Double, ByVal Dto As Double, ByVal Dtolinea As Double, ByVal Comision1 As Double, ByVal Comision2 As Double, ByVal Pverde As Integer, ByVal Iva As Integer, ByVal Almacen As Integer, ByVal Dtokilo As Double, ByVal Dtoeuros As Double, ByVal Comisioneuros1 As Double, ByVal Comisioneuros2 As Double, ByVal Canservida As Double, ByVal Lineacompleta As Boolean, ByVal Cajas As Integer, ByVal Largo As Double, ByVal Ancho As Double, ByVal Alto As Double, ByVal Nserie As String, ByVal Talla As Integer, ByVal Color As Integer, ByVal Modelo As Integer, ByVal Acabado As Integer, ByVal Placa As Integer, ByVal Suplemento As Double, ByVal Tipo As Integer, ByVal Cantidadb As Double, ByVal Partida As Integer, ByVal Incidencia As Integer, ByVal Peso As Double, ByVal Embalaje As Integer, ByVal Descripcion2 As String, ByVal Observaciones As String, ByVal Articulo2 As String, ByVal Seriedoc As String, ByVal Numerodoc As Integer, ByVal Usuario As Integer, ByVal Fijo As Boolean, ByVal Marco As Boolean, ByVal lateralizquierdoalto As Double, ByVal lateralizquierdoancho As Double, ByVal lateralderechoalto As Double, ByVal lateralderechoancho As Double, ByVal frontalalto As Double, ByVal frontalancho As Double, ByVal tipomarco As Integer, ByVal tipoplegable As Integer, ByVal plegablederechoalto As Double, ByVal plegablederechoancho As Double, ByVal plegableizquierdoalto As Double, ByVal plegableizquierdoancho As Double, ByVal ruta As String, ByVal lateralfijoanguloalto As Double, ByVal lateralfijoanguloancho As Double, ByVal lateralfijofrontalalto As Double, ByVal lateralfijofrontalancho As Double, ByVal serieticke As String, ByVal numeroticke As Integer, ByVal serieoferta As String, ByVal numerooferta As Integer, ByVal seriepedido As String, ByVal numeropedido As Integer, ByVal seriefactura As String, ByVal numerofactura As Integer) As Integer
 
         Dim Conexion As New SqlConnection(CadenaConexion)
-        ' Errors while opening the connection are shown to the user in a message box rather than
+        ' Errors while opening the connection are shown to the user in a message box and then
         ' passed to the caller.
         Try
             If Conexion.State <> ConnectionState.Open Then
@@ -25,6 +25,7 @@ Partial Public Class Modifica
             End If
         Catch err As SqlException
             MessageBox.Show(err.Message)
+            Throw
         End Try
 
 
@@ -359,13 +360,15 @@ Partial Public Class Modifica
 
         ' No result set is read, so the outcome reaches the caller only through the return value.
         ' Errors raised by the procedure surface here as a SqlException.
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
-        ' The return code is converted to Short before widening to Integer, so a value outside
-        ' -32768..32767 raises an OverflowException.
-        ActualizaAlbaranVentas2 = CType(comando.Parameters("@RETURN_VALUE").Value, Short)
-
-        Conexion.Close()
+            ' The return code is converted to Short before widening to Integer, so a value outside
+            ' -32768..32767 raises an OverflowException.
+            ActualizaAlbaranVentas2 = CType(comando.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 #End Region
