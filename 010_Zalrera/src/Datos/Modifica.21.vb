@@ -56,9 +56,10 @@ Partial Public Class Modifica
 
             End If
         Catch exp As SqlException
-            ' Only a SqlException is caught and shown to the user. Any other exception from Open
-            ' goes up to the caller.
+            ' Only a SqlException is caught and shown to the user, then rethrown. Any other exception
+            ' from Open goes up to the caller.
             MessageBox.Show(exp.Message)
+            Throw
         End Try
         'definiendo nuestro sqlcommand
         Dim cm As New SqlCommand
@@ -321,12 +322,15 @@ Partial Public Class Modifica
         cm.Parameters.Add(numero_valor)
         ' ExecuteNonQuery's row count is ignored. The result of the update is judged only by the
         ' RETURN value read next.
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ' The RETURN value is filled in only after ExecuteNonQuery has finished. The name used
-        ' here must match the one given when the parameter was created.
-        retorno = cm.Parameters("@RETURN_VALUE").Value
-        cn.Close()
+            ' The RETURN value is filled in only after ExecuteNonQuery has finished. The name used
+            ' here must match the one given when the parameter was created.
+            retorno = cm.Parameters("@RETURN_VALUE").Value
+        Finally
+            cn.Close()
+        End Try
         Return (retorno)
     End Function
 
