@@ -18,6 +18,7 @@ Partial Public Class Modifica
             If Cnn.State <> ConnectionState.Open Then Cnn.Open()
         Catch exp As SqlException
             MessageBox.Show(exp.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand()
         Dim oParameter As SqlParameter
@@ -349,15 +350,17 @@ Partial Public Class Modifica
 
         ' The procedure's row count is discarded. The outcome reaches the caller only through the
         ' return code read below.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' CShort narrows the Integer return code to Short, and it is then widened back to the
-        ' Integer result. A code outside -32768 to 32767 raises OverflowException here instead of
-        ' being returned.
-        ActualizaFacturaVentas2 = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        ' The connection is closed only when execution reaches this point.
-        Cnn.Close()
+            ' CShort narrows the Integer return code to Short, and it is then widened back to the
+            ' Integer result. A code outside -32768 to 32767 raises OverflowException here instead of
+            ' being returned.
+            ActualizaFacturaVentas2 = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' The connection is closed whether or not the call succeeds.
+            Cnn.Close()
+        End Try
 
     End Function
 
