@@ -30,15 +30,15 @@ Partial Public Class Modifica
     ByVal serieticke As String, ByVal numeroticke As Integer, ByVal serieoferta As String, ByVal numerooferta As Integer, ByVal seriepedido As String, ByVal numeropedido As Integer, ByVal seriealbaran As String, ByVal numeroalbaran As Integer _
     ) As Integer
 
-        ' This method creates the connection for this call alone and closes it only after the
-        ' command has run. An exception from ExecuteNonQuery propagates to the caller before the
-        ' Close line is reached.
+        ' This method creates the connection for this call alone and closes it after the command
+        ' has run. An exception from ExecuteNonQuery propagates to the caller after the Close.
         Dim cn As New SqlConnection(CadenaConexion)
 
         Try
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim parEjercicio As SqlParameter
@@ -459,14 +459,16 @@ Partial Public Class Modifica
 
         ' The return value is filled in only after the command has completed, so it cannot be read
         ' before this call.
-        cms.ExecuteNonQuery()
+        Try
+            cms.ExecuteNonQuery()
 
-        ' This lookup uses the same name given to the ReturnValue parameter above, and the two
-        ' must stay identical. CShort narrows the Int return value to the Short range of -32768 to
-        ' 32767. A value outside that range raises an OverflowException here.
-        Retorno = CShort(cms.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ' This lookup uses the same name given to the ReturnValue parameter above, and the two
+            ' must stay identical. CShort narrows the Int return value to the Short range of -32768 to
+            ' 32767. A value outside that range raises an OverflowException here.
+            Retorno = CShort(cms.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
         Return Retorno
 
     End Function
