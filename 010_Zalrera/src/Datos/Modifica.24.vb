@@ -49,13 +49,14 @@ Partial Public Class Modifica
 
         Try
 
-            ' If Open raises a SqlException, the message is shown and the method carries on to
-            ' build the command.
+            ' If Open raises a SqlException, the message is shown and the exception is passed on to
+            ' the caller.
             If _Connection.State <> ConnectionState.Open Then
                 _Connection.Open()
             End If
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         'Defino el command (el comando) antes de los parámetros
@@ -396,14 +397,16 @@ Partial Public Class Modifica
 
         ' The affected-row count from ExecuteNonQuery is not used; the caller gets only the RETURN
         ' code.
-        _Command.ExecuteNonQuery()
+        Try
+            _Command.ExecuteNonQuery()
 
-        'Recogemos los parametros de salida
-        _Return = CShort(_Command.Parameters("@RETURN_VALUE").Value)
-
-        ' Close is reached only when execution succeeds. With pooling enabled by default, Close
-        ' returns the connection to the pool.
-        _Connection.Close()
+            'Recogemos los parametros de salida
+            _Return = CShort(_Command.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close runs whether or not execution succeeds. With pooling enabled by default, Close
+            ' returns the connection to the pool.
+            _Connection.Close()
+        End Try
 
         ' This is the procedure's result code, unchanged apart from the Short conversion above.
         Return _Return
