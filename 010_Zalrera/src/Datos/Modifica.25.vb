@@ -23,9 +23,9 @@ Partial Public Class Modifica
         Try
             If Cn.State <> ConnectionState.Open Then Cn.Open()
         Catch err As SqlException
-            ' The SqlException is only shown to the user, not rethrown. The method goes on with a
-            ' closed connection, and ExecuteNonQuery below then throws to the caller.
+            ' The SqlException is shown to the user and then rethrown to the caller.
             MessageBox.Show(err.Message)
+            Throw
         End Try
 
 
@@ -352,17 +352,18 @@ Partial Public Class Modifica
         cmm.Parameters.Add(prm)
 
         ' An error raised inside the procedure surfaces here as an SqlException. It propagates to
-        ' the caller, and the Close and Return below are not reached.
-        cmm.ExecuteNonQuery()
+        ' the caller after the Finally closes the connection; the Return below is not reached.
+        Try
+            cmm.ExecuteNonQuery()
 
-        ' CShort narrows the Int32 return value to 16 bits before it is widened back into ErrPrc.
-        ' A value outside -32768..32767, for example 40000, throws OverflowException instead of
-        ' being returned.
-        ErrPrc = CShort(cmm.Parameters.Item("@RETURN_VALUE").Value)
-
-
-        ' Closing is reached only when the procedure ran without an exception.
-        Cn.Close()
+            ' CShort narrows the Int32 return value to 16 bits before it is widened back into ErrPrc.
+            ' A value outside -32768..32767, for example 40000, throws OverflowException instead of
+            ' being returned.
+            ErrPrc = CShort(cmm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Closing is reached whether or not the procedure ran without an exception.
+            Cn.Close()
+        End Try
 
         ' The meaning of each code is defined by the procedure, not by this method.
         Return ErrPrc
