@@ -16,11 +16,11 @@ Partial Public Class Modifica
         Dim para01, para02, para03, para04, para05, para06, para07, para08, para09, para10, para11, para12, para13, para14, para15, para16, para17, para18, para19, para20, para21, para22, para23, para24, para25, para26, para27, para28, para29, para30, para31, para32, para33, para34, para35, para36, para37, para38, para39, para40, para41, para42, para43, para44, para45, para46, para47, para48, para49, para50, para51, para52, para53, para54, para55, para56, para57, para58, para59, para60, para61, para62, para63, para64, para65, para66, para67, para68, para69, para70, para71, para72, para73, para74 As SqlParameter
         Dim parareturn As SqlParameter
         Try
-            ' A failed Open only shows the message here and execution continues. The caller then
-            ' receives the exception that ExecuteNonQuery raises on the unopened connection.
+            ' A failed Open shows the message here and is then passed on to the caller.
             If Conectar.State <> ConnectionState.Open Then Conectar.Open()
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
         Sql = New SqlCommand()
         Sql.Connection = Conectar
@@ -274,14 +274,17 @@ Partial Public Class Modifica
         parareturn.Direction = ParameterDirection.ReturnValue
         Sql.Parameters.Add(parareturn)
         ' Errors raised by the procedure arrive here as SqlException and propagate to the caller.
-        Sql.ExecuteNonQuery()
-        ' CShort narrows the Int return code to Short before it is widened back to Integer. A code
-        ' outside -32768 to 32767, for example 40000, raises OverflowException instead of being
-        ' returned.
-        retorno = CShort(Sql.Parameters("@RETURN_VALUE").Value)
-        ' When this line runs, the connection goes back to the ADO.NET pool if pooling is enabled
-        ' in the connection string.
-        Conectar.Close()
+        Try
+            Sql.ExecuteNonQuery()
+            ' CShort narrows the Int return code to Short before it is widened back to Integer. A code
+            ' outside -32768 to 32767, for example 40000, raises OverflowException instead of being
+            ' returned.
+            retorno = CShort(Sql.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' When this line runs, the connection goes back to the ADO.NET pool if pooling is enabled
+            ' in the connection string.
+            Conectar.Close()
+        End Try
         Return retorno
     End Function
 
