@@ -123,11 +123,11 @@ Partial Public Class Modifica
             End If
 
         Catch EX As SqlException
-            ' Only SqlException is caught here, and it is shown to the user before execution
-            ' continues. The connection then stays closed, so ExecuteNonQuery below throws
-            ' InvalidOperationException to the caller. A malformed connection string already fails
-            ' at the constructor above, outside this Try.
+            ' Only SqlException is caught here, and it is shown to the user and then passed on to
+            ' the caller. A malformed connection string already fails at the constructor above,
+            ' outside this Try.
             MessageBox.Show(EX.Message)
+            Throw
 
         End Try
 
@@ -526,19 +526,21 @@ Partial Public Class Modifica
 
         ' The row count from ExecuteNonQuery is discarded, so the procedure's RETURN code is the
         ' only outcome this method reports.
-        CM.ExecuteNonQuery()
-        ' This keeps 0 as the result when the return value comes back as DBNull.
-        ActualizaEjercicio = 0
-        If Not IsDBNull(CM.Parameters("@RETURN_VALUE").Value) Then
-            ' The return code is narrowed to Int16 before it widens back to Integer. Codes from
-            ' -32768 to 32767 pass through unchanged, for example -1 or 3. A code such as 40000
-            ' raises OverflowException instead of being returned.
-            ActualizaEjercicio = CType(CM.Parameters("@RETURN_VALUE").Value, Int16)
-        End If
-
-        ' Closing returns the connection to the pool; the command object is not reused after this
-        ' point.
-        CN.Close()
+        Try
+            CM.ExecuteNonQuery()
+            ' This keeps 0 as the result when the return value comes back as DBNull.
+            ActualizaEjercicio = 0
+            If Not IsDBNull(CM.Parameters("@RETURN_VALUE").Value) Then
+                ' The return code is narrowed to Int16 before it widens back to Integer. Codes from
+                ' -32768 to 32767 pass through unchanged, for example -1 or 3. A code such as 40000
+                ' raises OverflowException instead of being returned.
+                ActualizaEjercicio = CType(CM.Parameters("@RETURN_VALUE").Value, Int16)
+            End If
+        Finally
+            ' Closing returns the connection to the pool; the command object is not reused after this
+            ' point.
+            CN.Close()
+        End Try
         Return ActualizaEjercicio
 
     End Function
@@ -567,9 +569,9 @@ Partial Public Class Modifica
             End If
 
         Catch EX As SqlException
-            ' As in ActualizaEjercicio, only SqlException is caught, and execution continues to
-            ' ExecuteNonQuery with the connection closed.
+            ' As in ActualizaEjercicio, only SqlException is caught, shown and passed on to the caller.
             MessageBox.Show(EX.Message)
+            Throw
 
         End Try
 
@@ -644,14 +646,17 @@ Partial Public Class Modifica
         CM.Parameters.Add(PReturnValue)
 
         ' As above, only the RETURN code reports the outcome, and the row count is ignored.
-        CM.ExecuteNonQuery()
-        actualizaContador = 0
-        If Not IsDBNull(CM.Parameters("@RETURN_VALUE").Value) Then
-            ' The same Int16 narrowing applies here. A code outside -32768 to 32767 raises
-            ' OverflowException.
-            actualizaContador = CType(CM.Parameters("@RETURN_VALUE").Value, Int16)
-        End If
-        CN.Close()
+        Try
+            CM.ExecuteNonQuery()
+            actualizaContador = 0
+            If Not IsDBNull(CM.Parameters("@RETURN_VALUE").Value) Then
+                ' The same Int16 narrowing applies here. A code outside -32768 to 32767 raises
+                ' OverflowException.
+                actualizaContador = CType(CM.Parameters("@RETURN_VALUE").Value, Int16)
+            End If
+        Finally
+            CN.Close()
+        End Try
         ' The function name serves as the result variable in this method, and its value is
         ' returned here.
         Return actualizaContador
@@ -671,9 +676,9 @@ Partial Public Class Modifica
             End If
 
         Catch EX As SqlException
-            ' Only SqlException is caught here. After it, ExecuteNonQuery below throws because the
-            ' connection was never opened.
+            ' Only SqlException is caught here. It is shown and then passed on to the caller.
             MessageBox.Show(EX.Message)
+            Throw
 
         End Try
 
@@ -717,15 +722,17 @@ Partial Public Class Modifica
         CM.Parameters.Add(PReturnValue)
 
 
-        CM.ExecuteNonQuery()
-        ' Unlike the two methods above, this assignment has no DBNull guard. A DBNull return value
-        ' would raise InvalidCastException, and a code outside the Int16 range raises
-        ' OverflowException.
-        ActualizaNota = CType(CM.Parameters("@RETURN_VALUE").Value, Int16)
-
-        ' This method has no Return statement. The value assigned to ActualizaNota above is what
-        ' the caller receives when End Function is reached.
-        CN.Close()
+        Try
+            CM.ExecuteNonQuery()
+            ' Unlike the two methods above, this assignment has no DBNull guard. A DBNull return value
+            ' would raise InvalidCastException, and a code outside the Int16 range raises
+            ' OverflowException.
+            ActualizaNota = CType(CM.Parameters("@RETURN_VALUE").Value, Int16)
+        Finally
+            ' This method has no Return statement. The value assigned to ActualizaNota above is what
+            ' the caller receives when End Function is reached.
+            CN.Close()
+        End Try
 
     End Function
 
