@@ -21,6 +21,7 @@ Partial Public Class Modifica
             If Conn.State <> ConnectionState.Open Then Conn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         ' CommandTimeout stays at the SqlCommand default of 30 seconds. If the procedure runs
         ' longer, ExecuteNonQuery throws a SqlException, which this method does not catch.
@@ -565,14 +566,17 @@ Partial Public Class Modifica
             .Parameters.Add(returnParam)
             ' ExecuteNonQuery runs the procedure once. The return value is read only if this call
             ' completes without throwing.
-            .ExecuteNonQuery()
-            ' The procedure's Int return value is narrowed with CShort before it widens back to
-            ' Integer. Any result outside -32,768 to 32,767 throws OverflowException here, after
-            ' the procedure has already run. A return of 200 comes back as 200, but 40,000 throws.
-            ReturnValue = CShort(.Parameters("@RETURN_VALUE").Value)
+            Try
+                .ExecuteNonQuery()
+                ' The procedure's Int return value is narrowed with CShort before it widens back to
+                ' Integer. Any result outside -32,768 to 32,767 throws OverflowException here, after
+                ' the procedure has already run. A return of 200 comes back as 200, but 40,000 throws.
+                ReturnValue = CShort(.Parameters("@RETURN_VALUE").Value)
+            Finally
+                ' The connection is closed whether or not the steps above completed without an exception.
+                Conn.Close()
+            End Try
         End With
-        ' The connection is closed only when every step above has completed without an exception.
-        Conn.Close()
         Return ReturnValue
     End Function
 
