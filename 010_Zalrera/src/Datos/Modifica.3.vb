@@ -32,6 +32,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -472,14 +473,16 @@ Partial Public Class Modifica
         Comando.Parameters.Add(PRetorno)
         ' The ReturnValue parameter is filled only once ExecuteNonQuery has finished, so it must
         ' be read after this call.
-        Comando.ExecuteNonQuery()
-        ' CShort narrows the return value to 16 bits before it is widened back to Integer. A
-        ' procedure result outside -32768..32767 raises OverflowException here. For example, 40000
-        ' fails, while -1 and 0 come back unchanged.
-        Retorno = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-
-        ' Close releases the connection only after ExecuteNonQuery has returned normally.
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' CShort narrows the return value to 16 bits before it is widened back to Integer. A
+            ' procedure result outside -32768..32767 raises OverflowException here. For example, 40000
+            ' fails, while -1 and 0 come back unchanged.
+            Retorno = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close releases the connection whether or not ExecuteNonQuery succeeds.
+            Conexion.Close()
+        End Try
 
         Return Retorno
 
