@@ -15,11 +15,12 @@ Partial Public Class Modifica
 
         Try
             ' A new SqlConnection always starts Closed, so this check always opens it. Only a
-            ' SqlException is caught and shown to the user, and it is not rethrown. Any other
+            ' SqlException is caught and shown to the user, and it is then rethrown. Any other
             ' exception from Open propagates to the caller.
             If Con.State <> ConnectionState.Open Then Con.Open()
         Catch err As SqlException
             MessageBox.Show(err.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
 
@@ -166,12 +167,15 @@ Partial Public Class Modifica
             retval.Direction = ParameterDirection.ReturnValue
             .Parameters.Add(retval)
 
-            .ExecuteNonQuery()
-            ' CShort narrows the procedure's int return code to 16 bits. A code outside -32768 to
-            ' 32767 throws OverflowException, so new result codes must stay in that range. A code
-            ' of 5 comes back as 5.
-            ActualizaEfectoCobrar = CShort(.Parameters("@RETURN_VALUE").Value)
-            Con.Close()
+            Try
+                .ExecuteNonQuery()
+                ' CShort narrows the procedure's int return code to 16 bits. A code outside -32768 to
+                ' 32767 throws OverflowException, so new result codes must stay in that range. A code
+                ' of 5 comes back as 5.
+                ActualizaEfectoCobrar = CShort(.Parameters("@RETURN_VALUE").Value)
+            Finally
+                Con.Close()
+            End Try
         End With
     End Function
 
@@ -179,11 +183,12 @@ Partial Public Class Modifica
         Dim Con As SqlConnection = New SqlConnection(CadenaConexion)
 
         Try
-            ' The same rule applies as for receivables: only a SqlException is caught and shown,
-            ' and other exceptions from Open propagate.
+            ' The same rule applies as for receivables: only a SqlException is caught, shown and
+            ' rethrown, and other exceptions from Open propagate.
             If Con.State <> ConnectionState.Open Then Con.Open()
         Catch err As SqlException
             MessageBox.Show(err.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
 
@@ -317,11 +322,14 @@ Partial Public Class Modifica
             retval.Direction = ParameterDirection.ReturnValue
             .Parameters.Add(retval)
 
-            .ExecuteNonQuery()
-            ' As in the receivable version, CShort limits the result code to -32768 to 32767 and
-            ' throws OverflowException outside it.
-            ActualizaEfectoPagar = CShort(.Parameters("@RETURN_VALUE").Value)
-            Con.Close()
+            Try
+                .ExecuteNonQuery()
+                ' As in the receivable version, CShort limits the result code to -32768 to 32767 and
+                ' throws OverflowException outside it.
+                ActualizaEfectoPagar = CShort(.Parameters("@RETURN_VALUE").Value)
+            Finally
+                Con.Close()
+            End Try
         End With
     End Function
 
