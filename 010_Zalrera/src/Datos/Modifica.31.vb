@@ -38,14 +38,14 @@ Partial Public Class Modifica
         Dim paramParameter135, paramParameter136, paramParameter137, paramParameter138, paramParameter139, paramParameter140, paramParameter141 As SqlParameter
         Dim paramParameter142 As SqlParameter
         ' Only a SqlException raised by Open is caught and shown to the user. Any other exception
-        ' propagates to the caller. After the message, execution carries on to build and run the
-        ' command.
+        ' propagates to the caller. After the message, the SqlException is passed on as well.
         Try
             If conConexion.State <> ConnectionState.Open Then
                 conConexion.Open()
             End If
         Catch objError As SqlException
             MessageBox.Show(objError.Message)
+            Throw
         End Try
 
         comComandoSQL = New SqlCommand
@@ -514,13 +514,16 @@ Partial Public Class Modifica
         comComandoSQL.Parameters.Add(paramParameter)
 
         ' Rows affected are discarded. The only result read back is the RETURN value below.
-        comComandoSQL.ExecuteNonQuery()
+        Try
+            comComandoSQL.ExecuteNonQuery()
 
-        ' The value is read only after execution completes. CShort narrows it to the Short range
-        ' -32768 to 32767, and anything outside that throws OverflowException before the widening
-        ' back to Integer.
-        VALOR_RETORNO = CShort(comComandoSQL.Parameters.Item("@RETURN_VALUE").Value)
-        conConexion.Close()
+            ' The value is read only after execution completes. CShort narrows it to the Short range
+            ' -32768 to 32767, and anything outside that throws OverflowException before the widening
+            ' back to Integer.
+            VALOR_RETORNO = CShort(comComandoSQL.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            conConexion.Close()
+        End Try
 
         Return VALOR_RETORNO
 
@@ -537,14 +540,15 @@ Partial Public Class Modifica
         Dim conConexion As New SqlConnection(CadenaConexion)
         Dim comComandoSQL As SqlCommand
         Dim paramParameter, paramParameter2, paramParameter3, paramParameter4, paramParameter5, paramParameter6 As SqlParameter
-        ' As in ActualizaCliente, only a SqlException from Open is caught and shown, and execution
-        ' continues afterwards.
+        ' As in ActualizaCliente, only a SqlException from Open is caught and shown, and it is
+        ' then passed on to the caller.
         Try
             If conConexion.State <> ConnectionState.Open Then
                 conConexion.Open()
             End If
         Catch objError As SqlException
             MessageBox.Show(objError.Message)
+            Throw
         End Try
 
         comComandoSQL = New SqlCommand
@@ -585,9 +589,11 @@ Partial Public Class Modifica
 
         ' The row count is ignored, so a key that matches no header still completes without an
         ' error here.
-        comComandoSQL.ExecuteNonQuery()
-
-        conConexion.Close()
+        Try
+            comComandoSQL.ExecuteNonQuery()
+        Finally
+            conConexion.Close()
+        End Try
 
         ' Always returns 0 regardless of outcome. Failures reach the caller only as exceptions
         ' raised by ExecuteNonQuery.
@@ -605,13 +611,15 @@ Partial Public Class Modifica
         Dim conConexion As New SqlConnection(CadenaConexion)
         Dim comComandoSQL As SqlCommand
         Dim paramParameter, paramParameter2, paramParameter3, paramParameter4, paramParameter5, paramParameter6 As SqlParameter
-        ' Only a SqlException from Open is caught and shown. Other exceptions reach the caller.
+        ' Only a SqlException from Open is caught, shown and rethrown. Other exceptions reach the
+        ' caller.
         Try
             If conConexion.State <> ConnectionState.Open Then
                 conConexion.Open()
             End If
         Catch objError As SqlException
             MessageBox.Show(objError.Message)
+            Throw
         End Try
 
         comComandoSQL = New SqlCommand
@@ -649,9 +657,11 @@ Partial Public Class Modifica
         comComandoSQL.Parameters.Add(paramParameter6)
 
         ' The row count is discarded, so a key that matches no lines is not reported.
-        comComandoSQL.ExecuteNonQuery()
-
-        conConexion.Close()
+        Try
+            comComandoSQL.ExecuteNonQuery()
+        Finally
+            conConexion.Close()
+        End Try
 
         ' Always 0. The caller learns of failure only through a thrown exception.
         Return 0
