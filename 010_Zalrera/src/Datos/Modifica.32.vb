@@ -13,13 +13,14 @@ Partial Public Class Modifica
         Dim ConexionBBDD As New SqlConnection(CadenaConexion)
 
         Try
-            ' Only a SqlException from Open is caught. Its message is shown in a dialog, and
-            ' execution then continues into building and running the command.
+            ' Only a SqlException from Open is caught. Its message is shown in a dialog, and the
+            ' exception is then passed on to the caller.
             If ConexionBBDD.State <> ConnectionState.Open Then
                 ConexionBBDD.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -122,19 +123,22 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer = 0
-        ' The return code can only be read after ExecuteNonQuery has finished. If it comes back as
-        ' DBNull, the result stays at zero, which is the same value a procedure that returned zero
-        ' produces.
-        If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
-            ' CShort accepts only -32768 to 32767, so a larger return code raises
-            ' OverflowException here instead of being cut down to fit. The result is widened back
-            ' to Integer when it is assigned.
-            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        End If
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            ' The return code can only be read after ExecuteNonQuery has finished. If it comes back as
+            ' DBNull, the result stays at zero, which is the same value a procedure that returned zero
+            ' produces.
+            If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
+                ' CShort accepts only -32768 to 32767, so a larger return code raises
+                ' OverflowException here instead of being cut down to fit. The result is widened back
+                ' to Integer when it is assigned.
+                resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -154,6 +158,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -184,13 +189,16 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer = 0
-        If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
-            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        End If
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
+                resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -210,6 +218,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -250,13 +259,16 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer = 0
-        If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
-            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        End If
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
+                resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -276,6 +288,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -302,13 +315,16 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer = 0
-        If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
-            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        End If
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
+                resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -327,6 +343,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -354,13 +371,16 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer = 0
-        If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
-            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        End If
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            If Not IsDBNull(InsertCommand.Parameters("@RETURN_VALUE").Value) Then
+                resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -380,6 +400,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -466,14 +487,17 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer
-        ' This routine has no DBNull check, unlike the incident routines. A DBNull return value
-        ' makes CShort raise InvalidCastException, and a code outside the Short range raises
-        ' OverflowException.
-        resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            ' This routine has no DBNull check, unlike the incident routines. A DBNull return value
+            ' makes CShort raise InvalidCastException, and a code outside the Short range raises
+            ' OverflowException.
+            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -493,6 +517,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -514,11 +539,14 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer
-        resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
@@ -538,6 +566,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim InsertCommand As New SqlCommand
         InsertCommand.Connection = ConexionBBDD
@@ -573,11 +602,14 @@ Partial Public Class Modifica
         pReturn.Direction = ParameterDirection.ReturnValue
         InsertCommand.Parameters.Add(pReturn)
 
-        'Ejecutamos la orden 
-        InsertCommand.ExecuteNonQuery()
         Dim resultado As Integer
-        resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
-        ConexionBBDD.Close()
+        'Ejecutamos la orden 
+        Try
+            InsertCommand.ExecuteNonQuery()
+            resultado = CShort(InsertCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionBBDD.Close()
+        End Try
 
         Return resultado
 
