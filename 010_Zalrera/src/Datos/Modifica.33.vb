@@ -38,6 +38,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim oCommand As New SqlCommand
@@ -349,12 +350,15 @@ Namespace Datos
 
             ' ExecuteNonQuery returns the affected-row count, which is discarded; only the return
             ' code reaches the caller.
-            oCommand.ExecuteNonQuery()
-            ' CShort narrows the Int return code to Short before it widens back to the Integer
-            ' result, so a code outside -32768..32767 raises OverflowException instead of being
-            ' returned.
-            ActualizaCuenta = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-            DBconn.Close()
+            Try
+                oCommand.ExecuteNonQuery()
+                ' CShort narrows the Int return code to Short before it widens back to the Integer
+                ' result, so a code outside -32768..32767 raises OverflowException instead of being
+                ' returned.
+                ActualizaCuenta = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                DBconn.Close()
+            End Try
 
         End Function
 
@@ -378,6 +382,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim oCommand As New SqlCommand
@@ -430,11 +435,14 @@ Namespace Datos
             ParamReturn.Direction = ParameterDirection.ReturnValue
             oCommand.Parameters.Add(ParamReturn)
 
-            oCommand.ExecuteNonQuery()
-            ' The same Short narrowing applies here as in ActualizaCuenta, so the return code must
-            ' fit in -32768..32767.
-            ActualizaEscandalloModelo2 = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-            DBconn.Close()
+            Try
+                oCommand.ExecuteNonQuery()
+                ' The same Short narrowing applies here as in ActualizaCuenta, so the return code must
+                ' fit in -32768..32767.
+                ActualizaEscandalloModelo2 = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                DBconn.Close()
+            End Try
 
         End Function
 
@@ -459,6 +467,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim oCommand As New SqlCommand
@@ -517,10 +526,13 @@ Namespace Datos
             ParamReturn.Direction = ParameterDirection.ReturnValue
             oCommand.Parameters.Add(ParamReturn)
 
-            oCommand.ExecuteNonQuery()
-            ' The return code is narrowed through CShort, as in the other methods.
-            ActualizaCargo2L = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-            DBconn.Close()
+            Try
+                oCommand.ExecuteNonQuery()
+                ' The return code is narrowed through CShort, as in the other methods.
+                ActualizaCargo2L = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                DBconn.Close()
+            End Try
 
         End Function
 
@@ -542,6 +554,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim oCommand As New SqlCommand
@@ -598,9 +611,12 @@ Namespace Datos
             ParamReturn.Direction = ParameterDirection.ReturnValue
             oCommand.Parameters.Add(ParamReturn)
 
-            oCommand.ExecuteNonQuery()
-            ActualizaEnvio = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-            DBconn.Close()
+            Try
+                oCommand.ExecuteNonQuery()
+                ActualizaEnvio = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                DBconn.Close()
+            End Try
         End Function
 
 
@@ -622,6 +638,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim oCommand As New SqlCommand
@@ -668,9 +685,12 @@ Namespace Datos
             ParamReturn.Direction = ParameterDirection.ReturnValue
             oCommand.Parameters.Add(ParamReturn)
 
-            oCommand.ExecuteNonQuery()
-            ActualizaOrdenFabricacionTerminado = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-            DBconn.Close()
+            Try
+                oCommand.ExecuteNonQuery()
+                ActualizaOrdenFabricacionTerminado = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                DBconn.Close()
+            End Try
         End Function
 
         ''' <summary>
@@ -691,6 +711,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim oCommand As New SqlCommand
@@ -729,9 +750,12 @@ Namespace Datos
             ParamReturn.Direction = ParameterDirection.ReturnValue
             oCommand.Parameters.Add(ParamReturn)
 
-            oCommand.ExecuteNonQuery()
-            ActualizaSaldoCuenta = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-            DBconn.Close()
+            Try
+                oCommand.ExecuteNonQuery()
+                ActualizaSaldoCuenta = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+            Finally
+                DBconn.Close()
+            End Try
 
         End Function
 
