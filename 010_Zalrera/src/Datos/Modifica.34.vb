@@ -19,6 +19,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -170,11 +171,14 @@ Partial Public Class Modifica
         RetVal.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(RetVal)
 
-        Comando.ExecuteNonQuery()
-        ' The procedure's RETURN value is filled in only once ExecuteNonQuery has finished, so it
-        ' has to be read after the call and not before.
-        ActualizaCobroTicket = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            ' The procedure's RETURN value is filled in only once ExecuteNonQuery has finished, so it
+            ' has to be read after the call and not before.
+            ActualizaCobroTicket = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Runs dbo.gestion_EliminaPedidoPresupuesto with Serie/Numero and Seriepedido/NumeroPedido
@@ -192,6 +196,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -230,9 +235,12 @@ Partial Public Class Modifica
         RetVal.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(RetVal)
 
-        Comando.ExecuteNonQuery()
-        EliminaPedidoPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            EliminaPedidoPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Same shape as EliminaPedidoPresupuesto, but it calls dbo.gestion_EliminaAlbaranPresupuesto.
@@ -249,6 +257,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -287,9 +296,12 @@ Partial Public Class Modifica
         RetVal.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(RetVal)
 
-        Comando.ExecuteNonQuery()
-        EliminaAlbaranPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            EliminaAlbaranPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -307,6 +319,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim Comando As New SqlClient.SqlCommand
@@ -345,9 +358,12 @@ Partial Public Class Modifica
         RetVal.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(RetVal)
 
-        Comando.ExecuteNonQuery()
-        EliminaFacturaPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            Comando.ExecuteNonQuery()
+            EliminaFacturaPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
 End Class
