@@ -122,6 +122,7 @@ Partial Public Class Modifica
             If CONN.State <> ConnectionState.Open Then CONN.Open()
         Catch sql As SqlException
             MessageBox.Show(sql.Message)
+            Throw
         End Try
 
         Dim command As New SqlCommand
@@ -493,13 +494,15 @@ Partial Public Class Modifica
         ' The return value is filled in only after this call completes. An error the procedure
         ' raises with severity above 10 comes back from here as a SqlException and leaves the
         ' method before the value is read.
-        command.ExecuteNonQuery()
+        Try
+            command.ExecuteNonQuery()
 
-        ' The value is read back through the same key that was given when the return parameter was
-        ' added. Renaming one without the other makes this lookup fail.
-        ActualizaSAT1 = CShort(command.Parameters("@RETURN_VALUE").Value)
-
-        CONN.Close()
+            ' The value is read back through the same key that was given when the return parameter was
+            ' added. Renaming one without the other makes this lookup fail.
+            ActualizaSAT1 = CShort(command.Parameters("@RETURN_VALUE").Value)
+        Finally
+            CONN.Close()
+        End Try
         Return ActualizaSAT1
     End Function
 End Class
