@@ -34,6 +34,7 @@ Partial Public Class Modifica
             End If
         Catch SqlException As SqlClient.SqlException
             MessageBox.Show(SqlException.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -479,14 +480,15 @@ Partial Public Class Modifica
         ' Output and return-value parameters are filled only once the call completes, so the code
         ' can be read only after this line. The rows-affected count that ExecuteNonQuery returns
         ' is discarded.
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' The ReturnValue parameter carries the integer the procedure passes to RETURN, so
-        ' Registros holds a status code chosen by the procedure, not a count of affected rows.
-        Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
-
-
-        Conexion.Close()
+            ' The ReturnValue parameter carries the integer the procedure passes to RETURN, so
+            ' Registros holds a status code chosen by the procedure, not a count of affected rows.
+            Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
+        Finally
+            Conexion.Close()
+        End Try
         'Cerramos la conexión con la base de datos
 
         Return Registros
@@ -512,6 +514,7 @@ Partial Public Class Modifica
             End If
         Catch SqlException As SqlClient.SqlException
             MessageBox.Show(SqlException.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -559,21 +562,22 @@ Partial Public Class Modifica
 
         Comando.Parameters.Add(ParRetVal)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' Start from 0 so the caller gets a defined code even when the procedure hands back no
-        ' return value.
-        Registros = 0
+            ' Start from 0 so the caller gets a defined code even when the procedure hands back no
+            ' return value.
+            Registros = 0
 
-        ' Convert only when a value came back. On DBNull the method reports the 0 set above.
-        If Not IsDBNull(Comando.Parameters.Item("@RETURN_VALUE").Value) Then
+            ' Convert only when a value came back. On DBNull the method reports the 0 set above.
+            If Not IsDBNull(Comando.Parameters.Item("@RETURN_VALUE").Value) Then
 
-            Registros = CType(Comando.Parameters.Item("@RETURN_VALUE").Value, Int16)
+                Registros = CType(Comando.Parameters.Item("@RETURN_VALUE").Value, Int16)
 
-        End If
-
-
-        Conexion.Close()
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         'Cerramos la conexión con la base de datos
 
         Return Registros
@@ -599,6 +603,7 @@ Partial Public Class Modifica
             End If
         Catch SqlException As SqlClient.SqlException
             MessageBox.Show(SqlException.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -667,12 +672,13 @@ Partial Public Class Modifica
 
         Comando.Parameters.Add(ParRetVal)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
-
-
-        Conexion.Close()
+            Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
+        Finally
+            Conexion.Close()
+        End Try
         'Cerramos la conexión con la base de datos
 
         Return Registros
@@ -700,6 +706,7 @@ Partial Public Class Modifica
             End If
         Catch SqlException As SqlClient.SqlException
             MessageBox.Show(SqlException.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -795,12 +802,13 @@ Partial Public Class Modifica
 
         Comando.Parameters.Add(ParRetVal)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
-
-
-        Conexion.Close()
+            Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
+        Finally
+            Conexion.Close()
+        End Try
         'Cerramos la conexión con la base de datos
 
         Return Registros
@@ -823,6 +831,7 @@ Partial Public Class Modifica
             End If
         Catch SqlException As SqlClient.SqlException
             MessageBox.Show(SqlException.Message)
+            Throw
         End Try
 
         Comando = New SqlCommand
@@ -854,11 +863,13 @@ Partial Public Class Modifica
         Parretval.Direction = ParameterDirection.ReturnValue
         Comando.Parameters.Add(Parretval)
 
-        Comando.ExecuteNonQuery()
+        Try
+            Comando.ExecuteNonQuery()
 
-        Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
-
-        Conexion.Close()
+            Registros = CType(Comando.Parameters("@RETURN_VALUE").Value, Int16)
+        Finally
+            Conexion.Close()
+        End Try
         'Cerramos la conexión con la base de datos
 
         Return Registros
