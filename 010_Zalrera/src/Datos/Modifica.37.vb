@@ -17,6 +17,7 @@ Partial Public Class Modifica
             End If
         Catch errExc As SqlException
             MessageBox.Show(errExc.Message)
+            Throw
         End Try
         Dim ComandoSQL As New SqlCommand()
         ComandoSQL.Connection = ConexionSQL
@@ -73,11 +74,14 @@ Partial Public Class Modifica
         ' The return value is filled in only after execution, so it is read after this call. It is
         ' then converted to Short: a code outside -32768 to 32767 raises OverflowException, and a
         ' DBNull raises InvalidCastException.
-        ComandoSQL.ExecuteNonQuery()
-        'Obtener el retorno
-        ActualizaInventarioAlmacen2 = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
-        'Cerrar la conexión
-        ConexionSQL.Close()
+        Try
+            ComandoSQL.ExecuteNonQuery()
+            'Obtener el retorno
+            ActualizaInventarioAlmacen2 = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            'Cerrar la conexión
+            ConexionSQL.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Runs dbo.gestion_ActualizaInventarioAlmacenC. It takes no article fields and shares the
@@ -91,6 +95,7 @@ Partial Public Class Modifica
             End If
         Catch errExc As SqlException
             MessageBox.Show(errExc.Message)
+            Throw
         End Try
         Dim ComandoSQL As New SqlCommand()
         ComandoSQL.Connection = ConexionSQL
@@ -126,11 +131,14 @@ Partial Public Class Modifica
         Dim parmRetorno As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parmRetorno.Direction = ParameterDirection.ReturnValue
         ComandoSQL.Parameters.Add(parmRetorno)
-        ComandoSQL.ExecuteNonQuery()
-        'Obtener el retorno
-        ActualizaInventarioAlmacen1 = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
-        'Cerrar la conexión
-        ConexionSQL.Close()
+        Try
+            ComandoSQL.ExecuteNonQuery()
+            'Obtener el retorno
+            ActualizaInventarioAlmacen1 = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            'Cerrar la conexión
+            ConexionSQL.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Runs dbo.gestion_ActualizaStockActual to set the minimum and maximum quantities, the
@@ -145,6 +153,7 @@ Partial Public Class Modifica
             End If
         Catch errExc As SqlException
             MessageBox.Show(errExc.Message)
+            Throw
         End Try
         Dim ComandoSQL As New SqlCommand()
         ComandoSQL.Connection = ConexionSQL
@@ -180,16 +189,19 @@ Partial Public Class Modifica
         Dim parmRetorno As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parmRetorno.Direction = ParameterDirection.ReturnValue
         ComandoSQL.Parameters.Add(parmRetorno)
-        ComandoSQL.ExecuteNonQuery()
-        'Obtener el retorno
-        ActualizaStockActual = 0
-        ' A DBNull return value yields 0 here instead of a cast exception. A result of 0 can
-        ' therefore mean either that the procedure returned 0 or that no value came back.
-        If Not IsDBNull(ComandoSQL.Parameters("@RETURN_VALUE").Value) Then
-            ActualizaStockActual = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
-        End If
-        'Cerrar la conexión
-        ConexionSQL.Close()
+        Try
+            ComandoSQL.ExecuteNonQuery()
+            'Obtener el retorno
+            ActualizaStockActual = 0
+            ' A DBNull return value yields 0 here instead of a cast exception. A result of 0 can
+            ' therefore mean either that the procedure returned 0 or that no value came back.
+            If Not IsDBNull(ComandoSQL.Parameters("@RETURN_VALUE").Value) Then
+                ActualizaStockActual = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
+            End If
+        Finally
+            'Cerrar la conexión
+            ConexionSQL.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Runs dbo.conta_ActualizaM300 to save the quarterly VAT return figures for Ejercicio and
@@ -204,6 +216,7 @@ Partial Public Class Modifica
             End If
         Catch errExc As SqlException
             MessageBox.Show(errExc.Message)
+            Throw
         End Try
         Dim ComandoSQL As New SqlCommand()
         ComandoSQL.Connection = ConexionSQL
@@ -482,11 +495,14 @@ Partial Public Class Modifica
         Dim parmRetorno As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parmRetorno.Direction = ParameterDirection.ReturnValue
         ComandoSQL.Parameters.Add(parmRetorno)
-        ComandoSQL.ExecuteNonQuery()
-        'Obtener el retorno
-        ActualizaM300 = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
-        'Cerrar la conexión
-        ConexionSQL.Close()
+        Try
+            ComandoSQL.ExecuteNonQuery()
+            'Obtener el retorno
+            ActualizaM300 = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            'Cerrar la conexión
+            ConexionSQL.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Runs dbo.conta_ActualizaPunteo to set the checked mark on one ledger entry, located by
@@ -501,6 +517,7 @@ Partial Public Class Modifica
             End If
         Catch errExc As SqlException
             MessageBox.Show(errExc.Message)
+            Throw
         End Try
         Dim ComandoSQL As New SqlCommand()
         ComandoSQL.Connection = ConexionSQL
@@ -523,11 +540,14 @@ Partial Public Class Modifica
         Dim parmRetorno As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parmRetorno.Direction = ParameterDirection.ReturnValue
         ComandoSQL.Parameters.Add(parmRetorno)
-        ComandoSQL.ExecuteNonQuery()
-        'Obtener el retorno
-        ActualizaPunteo = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
-        'Cerrar la conexión
-        ConexionSQL.Close()
+        Try
+            ComandoSQL.ExecuteNonQuery()
+            'Obtener el retorno
+            ActualizaPunteo = CType(ComandoSQL.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            'Cerrar la conexión
+            ConexionSQL.Close()
+        End Try
     End Function
 End Class
 End Namespace
