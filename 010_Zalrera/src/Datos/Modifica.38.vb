@@ -16,14 +16,14 @@ Partial Public Class Modifica
 
         Dim cnConexion As New SqlConnection(CadenaConexion)
 
-        ' If Open raises SqlException, the message is shown and execution carries on with a closed
-        ' connection, so ExecuteNonQuery below throws InvalidOperationException. Only SqlException
-        ' is caught here, and a malformed connection string already throws in the constructor
-        ' above.
+        ' If Open raises SqlException, the message is shown and the exception is passed on to the
+        ' caller. Only SqlException is caught here, and a malformed connection string already
+        ' throws in the constructor above.
         Try
             If cnConexion.State <> ConnectionState.Open Then cnConexion.Open()
         Catch exsql As SqlException
             MessageBox.Show(exsql.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -67,18 +67,20 @@ Partial Public Class Modifica
         preturn_value.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(preturn_value)
 
-        cmd.ExecuteNonQuery()
-
         Dim valor_retorno As Integer = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' CShort narrows the Int32 return value to Int16, so a procedure result outside
-        ' -32768..32767 (for example 40000) raises OverflowException. A null return leaves the
-        ' default of 0.
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
 
-        ' Unless the connection string disables pooling, Close returns the connection to the
-        ' ADO.NET pool rather than ending the physical connection.
-        cnConexion.Close()
+            ' CShort narrows the Int32 return value to Int16, so a procedure result outside
+            ' -32768..32767 (for example 40000) raises OverflowException. A null return leaves the
+            ' default of 0.
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Unless the connection string disables pooling, Close returns the connection to the
+            ' ADO.NET pool rather than ending the physical connection.
+            cnConexion.Close()
+        End Try
         Return valor_retorno
     End Function
 
@@ -96,6 +98,7 @@ Partial Public Class Modifica
             If cnConexion.State <> ConnectionState.Open Then cnConexion.Open()
         Catch exsql As SqlException
             MessageBox.Show(exsql.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -116,13 +119,15 @@ Partial Public Class Modifica
         preturn_value.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(preturn_value)
 
-        cmd.ExecuteNonQuery()
-
         Dim valor_retorno As Integer = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
 
-        cnConexion.Close()
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cnConexion.Close()
+        End Try
         Return valor_retorno
     End Function
 
@@ -140,6 +145,7 @@ Partial Public Class Modifica
             If cnConexion.State <> ConnectionState.Open Then cnConexion.Open()
         Catch exsql As SqlException
             MessageBox.Show(exsql.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -161,13 +167,15 @@ Partial Public Class Modifica
         preturn_value.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(preturn_value)
 
-        cmd.ExecuteNonQuery()
-
         Dim valor_retorno As Integer = 0
+        Try
+            cmd.ExecuteNonQuery()
 
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
 
-        cnConexion.Close()
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cnConexion.Close()
+        End Try
         Return valor_retorno
     End Function
 
@@ -195,6 +203,7 @@ Partial Public Class Modifica
             If cnConexion.State <> ConnectionState.Open Then cnConexion.Open()
         Catch exsql As SqlException
             MessageBox.Show(exsql.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -305,14 +314,17 @@ Partial Public Class Modifica
         preturn_value.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(preturn_value)
 
-        cmd.ExecuteNonQuery()
+        Dim valor_retorno As Integer
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' There is no DBNull check here, so a null return value makes CShort raise
-        ' InvalidCastException. A return value outside -32768..32767, for example 40000, raises
-        ' OverflowException.
-        Dim valor_retorno As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        cnConexion.Close()
+            ' There is no DBNull check here, so a null return value makes CShort raise
+            ' InvalidCastException. A return value outside -32768..32767, for example 40000, raises
+            ' OverflowException.
+            valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cnConexion.Close()
+        End Try
         Return valor_retorno
     End Function
 
@@ -337,6 +349,7 @@ Partial Public Class Modifica
             If cnConexion.State <> ConnectionState.Open Then cnConexion.Open()
         Catch exsql As SqlException
             MessageBox.Show(exsql.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -428,13 +441,16 @@ Partial Public Class Modifica
         preturn_value.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(preturn_value)
 
-        cmd.ExecuteNonQuery()
+        Dim valor_retorno As Integer
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' As in ActualizaM347, a null return value raises InvalidCastException and one outside the
-        ' Int16 range raises OverflowException.
-        Dim valor_retorno As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        cnConexion.Close()
+            ' As in ActualizaM347, a null return value raises InvalidCastException and one outside the
+            ' Int16 range raises OverflowException.
+            valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cnConexion.Close()
+        End Try
         Return valor_retorno
     End Function
 
@@ -461,6 +477,7 @@ Partial Public Class Modifica
             If cnConexion.State <> ConnectionState.Open Then cnConexion.Open()
         Catch exsql As SqlException
             MessageBox.Show(exsql.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlCommand
@@ -550,13 +567,16 @@ Partial Public Class Modifica
         preturn_value.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(preturn_value)
 
-        cmd.ExecuteNonQuery()
+        Dim valor_retorno As Integer
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' As in ActualizaM347, a null return value raises InvalidCastException and one outside the
-        ' Int16 range raises OverflowException.
-        Dim valor_retorno As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        cnConexion.Close()
+            ' As in ActualizaM347, a null return value raises InvalidCastException and one outside the
+            ' Int16 range raises OverflowException.
+            valor_retorno = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cnConexion.Close()
+        End Try
         Return valor_retorno
     End Function
 
