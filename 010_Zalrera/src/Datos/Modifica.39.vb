@@ -87,11 +87,10 @@ Partial Public Class Modifica
                 objConexion.Open()
             End If
         Catch ex As System.Data.SqlClient.SqlException
-            ' A SqlException from Open is shown and not rethrown, so the method carries on with a
-            ' closed connection. ExecuteNonQuery then raises InvalidOperationException to the
-            ' caller, and no status is returned. The dialog also blocks the calling thread until
-            ' the user dismisses it.
+            ' A SqlException from Open is shown and then rethrown to the caller, and no status is
+            ' returned. The dialog also blocks the calling thread until the user dismisses it.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' CommandTimeout keeps its default of 30 seconds. A procedure that runs longer makes
@@ -397,15 +396,18 @@ Partial Public Class Modifica
         objComando.Parameters.Add(Valor_Retorno)
 
         ' Ejecutamos el comando(recuerda que es sin valor de retorno)
-        objComando.ExecuteNonQuery()
+        Try
+            objComando.ExecuteNonQuery()
 
-        ' The value exists only after ExecuteNonQuery has returned, and its own result, a
-        ' rows-affected count, is discarded. SQL Server returns 0 when a procedure ends without a
-        ' RETURN value. CShort narrows to the range -32768 to 32767, so a status outside it throws
-        ' OverflowException, and the result is widened back to Integer.
-        blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
-        ' This returns the physical connection to the pool for the next call.
-        objConexion.Close()
+            ' The value exists only after ExecuteNonQuery has returned, and its own result, a
+            ' rows-affected count, is discarded. SQL Server returns 0 when a procedure ends without a
+            ' RETURN value. CShort narrows to the range -32768 to 32767, so a status outside it throws
+            ' OverflowException, and the result is widened back to Integer.
+            blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' This returns the physical connection to the pool for the next call.
+            objConexion.Close()
+        End Try
         ' Assigning to the function name sets the value the function returns at End Function.
         ActualizaExistencia = blnstatus
 
@@ -457,9 +459,9 @@ Partial Public Class Modifica
                 objConexion.Open()
             End If
         Catch ex As System.Data.SqlClient.SqlException
-            ' As in ActualizaExistencia, a failed Open is only displayed, and the
-            ' InvalidOperationException comes later from ExecuteNonQuery.
+            ' As in ActualizaExistencia, a failed Open is displayed and then rethrown.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim objComando As New SqlCommand
@@ -653,12 +655,15 @@ Partial Public Class Modifica
         objComando.Parameters.Add(Valor_Retorno)
 
         ' Ejecutamos el comando(recuerda que es sin valor de retorno)
-        objComando.ExecuteNonQuery()
+        Try
+            objComando.ExecuteNonQuery()
 
-        ' The status can be read only after ExecuteNonQuery returns, and CShort throws
-        ' OverflowException outside -32768 to 32767.
-        blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+            ' The status can be read only after ExecuteNonQuery returns, and CShort throws
+            ' OverflowException outside -32768 to 32767.
+            blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         ActualizaAgente = blnstatus
 
     End Function
@@ -704,9 +709,9 @@ Partial Public Class Modifica
                 objConexion.Open()
             End If
         Catch ex As System.Data.SqlClient.SqlException
-            ' A failed Open is shown here, and ExecuteNonQuery then throws
-            ' InvalidOperationException on the closed connection.
+            ' A failed Open is shown here and then rethrown to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim objComando As New SqlCommand
@@ -862,13 +867,16 @@ Partial Public Class Modifica
         objComando.Parameters.Add(Valor_Retorno)
 
         ' Ejecutamos el comando(recuerda que es sin valor de retorno)
-        objComando.ExecuteNonQuery()
+        Try
+            objComando.ExecuteNonQuery()
 
-        ' The value is present only after ExecuteNonQuery returns. A status outside -32768 to
-        ' 32767 makes CShort throw OverflowException.
-        blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
-        ' This returns the physical connection to the pool.
-        objConexion.Close()
+            ' The value is present only after ExecuteNonQuery returns. A status outside -32768 to
+            ' 32767 makes CShort throw OverflowException.
+            blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' This returns the physical connection to the pool.
+            objConexion.Close()
+        End Try
         ActualizaCobro = blnstatus
 
 
