@@ -115,13 +115,14 @@ Partial Public Class Modifica
         Dim miReturnValue As Integer
 
         ' Only the open step is inside this Try. If opening fails, the message is shown and the
-        ' method carries on. ExecuteNonQuery then throws because the connection is not open.
+        ' error is passed on to the caller.
         Try
             If con.State <> ConnectionState.Open Then
                 con.Open()
             End If
         Catch myerror As SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
 
@@ -552,15 +553,18 @@ Partial Public Class Modifica
 
 
         ' Errors raised by the procedure or by parameter conversion are not caught here and reach
-        ' the caller. When that happens, the Close call below is not reached.
-        cmd.ExecuteNonQuery()
+        ' the caller. The Finally below still closes the connection.
+        Try
+            cmd.ExecuteNonQuery()
 
 
-        ' The status goes through CShort before it is widened back to Integer. Only codes from
-        ' -32768 to 32767 come through. A larger code, such as 40000, raises OverflowException
-        ' even though the update has already run.
-        miReturnValue = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        con.Close()
+            ' The status goes through CShort before it is widened back to Integer. Only codes from
+            ' -32768 to 32767 come through. A larger code, such as 40000, raises OverflowException
+            ' even though the update has already run.
+            miReturnValue = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            con.Close()
+        End Try
         ' The caller receives the procedure's status code unchanged. Its meaning is defined by the
         ' procedure, not by this method.
         ActualizaPedidoVentas1 = miReturnValue
