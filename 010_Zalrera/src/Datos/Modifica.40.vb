@@ -14,8 +14,7 @@ Partial Public Class Modifica
 
         Dim conn As New SqlClient.SqlConnection(CadenaConexion)
 
-        ' If Open fails, the message is shown and execution goes on with a closed connection, so
-        ' ExecuteNonQuery below throws InvalidOperationException to the caller.
+        ' If Open fails, the message is shown and the exception is then passed on to the caller.
         Try
 
             ' A connection created on the line above is always Closed, so Open always runs here.
@@ -24,6 +23,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -151,16 +151,19 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' The result is narrowed to Int16 before being widened again on return. A code outside
-        ' -32768..32767 raises OverflowException here instead of being returned.
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        ' Close is only reached when ExecuteNonQuery returns normally; an exception from it goes
-        ' straight to the caller.
-        conn.Close()
+            ' The result is narrowed to Int16 before being widened again on return. A code outside
+            ' -32768..32767 raises OverflowException here instead of being returned.
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            ' Close runs whether or not ExecuteNonQuery returns normally; an exception from it goes
+            ' on to the caller after the Close.
+            conn.Close()
+        End Try
 
         Return returnValue
 
@@ -182,6 +185,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -223,12 +227,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
     End Function
@@ -248,6 +255,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -290,12 +298,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
     End Function
@@ -317,6 +328,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -355,12 +367,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
 
@@ -382,6 +397,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -545,12 +561,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
     End Function
@@ -570,6 +589,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -614,12 +634,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
     End Function
@@ -641,6 +664,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -677,12 +701,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
 
@@ -706,6 +733,7 @@ Partial Public Class Modifica
             End If
         Catch sqlException As SqlClient.SqlException
             System.Windows.Forms.MessageBox.Show(sqlException.Message)
+            Throw
         End Try
 
         'ejecutar sp
@@ -757,12 +785,15 @@ Partial Public Class Modifica
         parameterReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameterReturnValue)
 
+        Dim returnValue As Int16
         ' Execute the sproc.
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        Dim returnValue As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-
-        conn.Close()
+            returnValue = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            conn.Close()
+        End Try
 
         Return returnValue
 
