@@ -16,10 +16,10 @@ Partial Public Class Modifica
                 objConexion.Open()
             End If
         Catch ex As SqlException
-            ' If Open fails, the message is shown and the method carries on. ExecuteNonQuery then
-            ' throws InvalidOperationException because the connection is still closed, so the
-            ' caller gets an exception, not a return code.
+            ' If Open fails, the message is shown and the exception is passed on, so the caller gets
+            ' an exception, not a return code.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -57,12 +57,16 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        ' CShort narrows the procedure's Int return code to Short, and it is widened back to
-        ' Integer on return. A code outside -32768 to 32767 throws OverflowException here, after
-        ' the procedure has already run.
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            ' CShort narrows the procedure's Int return code to Short, and it is widened back to
+            ' Integer on return. A code outside -32768 to 32767 throws OverflowException here, after
+            ' the procedure has already run.
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 
@@ -74,6 +78,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -171,11 +176,15 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        ' Same narrowing to Short as in ActualizaPais. An out-of-range code throws only after
-        ' conta_ActualizaM130 has run.
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            ' Same narrowing to Short as in ActualizaPais. An out-of-range code throws only after
+            ' conta_ActualizaM130 has run.
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 
@@ -191,6 +200,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -212,9 +222,13 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 
@@ -231,6 +245,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -305,9 +320,13 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 
@@ -323,6 +342,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -384,9 +404,13 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 
@@ -403,6 +427,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -423,9 +448,13 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 
@@ -441,6 +470,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim objCommand As New SqlCommand
         objCommand.Connection = objConexion
@@ -461,9 +491,13 @@ Partial Public Class Modifica
         Dim sqlParameterRETURN_VALUE As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         sqlParameterRETURN_VALUE.Direction = ParameterDirection.ReturnValue
         objCommand.Parameters.Add(sqlParameterRETURN_VALUE)
-        objCommand.ExecuteNonQuery()
-        Dim lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
-        objConexion.Close()
+        Dim lId As Short
+        Try
+            objCommand.ExecuteNonQuery()
+            lId = CShort(objCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            objConexion.Close()
+        End Try
         Return lId
     End Function
 End Class
