@@ -22,6 +22,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sqlComando As New SqlCommand
@@ -143,12 +144,15 @@ Partial Public Class Modifica
         ParameRetorna.Direction = ParameterDirection.ReturnValue
         sqlComando.Parameters.Add(ParameRetorna)
 
-        sqlComando.ExecuteNonQuery()
+        Try
+            sqlComando.ExecuteNonQuery()
 
-        ' The value is only present after the command has run. CShort throws OverflowException for
-        ' codes outside -32768..32767, then the result widens back to Integer.
-        ActualizaAmortizacion = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
-        conConexion.Close()
+            ' The value is only present after the command has run. CShort throws OverflowException for
+            ' codes outside -32768..32767, then the result widens back to Integer.
+            ActualizaAmortizacion = CShort(sqlComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conConexion.Close()
+        End Try
     End Function
 
 End Class
