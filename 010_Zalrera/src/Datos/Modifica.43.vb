@@ -50,9 +50,10 @@ Partial Public Class Modifica
                 cn.Open()
             End If
         Catch oExcept As SqlClient.SqlException
-            ' Only SqlException is caught. Its message is shown to the user and the method carries
-            ' on to build and run the command.
+            ' Only SqlException is caught. Its message is shown to the user and it is then passed on
+            ' to the caller.
             MessageBox.Show(oExcept.Message)
+            Throw
         End Try
 
         ' Establece el comando para llamar al procedimiento almacenado.
@@ -695,16 +696,19 @@ Partial Public Class Modifica
         ' value is the only result this method reports. Errors raised by the procedure, a closed
         ' connection or an out-of-range parameter all surface here as exceptions, and this method
         ' does not catch them.
-        da.ExecuteNonQuery()
+        Try
+            da.ExecuteNonQuery()
 
-        ' The RETURN value is only filled in after ExecuteNonQuery completes, so this read has to
-        ' stay after the call. It passes through CShort, so it must lie between -32768 and 32767.
-        ' A code of 2 comes back as 2, while a code of 40000 raises an OverflowException before
-        ' Return.
-        retorno = CShort(da.Parameters.Item("@RETURN_VALUE").Value)
-        ' Close hands the connection back to the SqlClient pool when pooling is on, which is the
-        ' default.
-        cn.Close()
+            ' The RETURN value is only filled in after ExecuteNonQuery completes, so this read has to
+            ' stay after the call. It passes through CShort, so it must lie between -32768 and 32767.
+            ' A code of 2 comes back as 2, while a code of 40000 raises an OverflowException before
+            ' Return.
+            retorno = CShort(da.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Close hands the connection back to the SqlClient pool when pooling is on, which is the
+            ' default.
+            cn.Close()
+        End Try
         ' The caller gets the procedure's code unchanged. This method gives no meaning to any
         ' particular value.
         Return retorno
