@@ -16,9 +16,8 @@ Partial Public Class Modifica
         ' string.
         Dim con As New SqlConnection(CadenaConexion)
         Dim resultado As Integer
-        ' Only SqlException is caught here. After the message is shown, the method goes on
-        ' building the command on this same connection object, so an open that failed surfaces
-        ' again when the command runs.
+        ' Only SqlException is caught here. After the message is shown, the exception is passed
+        ' on to the caller.
         Try
             If con.State <> ConnectionState.Open Then
                 con.Open()
@@ -26,6 +25,7 @@ Partial Public Class Modifica
         Catch ex As SqlException
             ' The message box blocks the calling thread until the user dismisses it.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim strexecsql As New SqlCommand
         strexecsql.Connection = con
@@ -514,13 +514,16 @@ Partial Public Class Modifica
         ' The row count that ExecuteNonQuery returns is discarded, because the result code comes
         ' from RETURN, not from affected rows. The return parameter holds its value only after
         ' this call completes.
-        strexecsql.ExecuteNonQuery()
-        ' The value is converted to Short before being widened back to Integer, so the procedure's
-        ' code must stay within -32768 to 32767. For example, RETURN 1 gives 1, while RETURN 40000
-        ' throws OverflowException at this line.
-        resultado = CType(strexecsql.Parameters.Item("@RETURN_VALUE").Value, Short)
-        ' Closing hands the physical connection back to the pool.
-        con.Close()
+        Try
+            strexecsql.ExecuteNonQuery()
+            ' The value is converted to Short before being widened back to Integer, so the procedure's
+            ' code must stay within -32768 to 32767. For example, RETURN 1 gives 1, while RETURN 40000
+            ' throws OverflowException at this line.
+            resultado = CType(strexecsql.Parameters.Item("@RETURN_VALUE").Value, Short)
+        Finally
+            ' Closing hands the physical connection back to the pool.
+            con.Close()
+        End Try
         Return resultado
     End Function
 
