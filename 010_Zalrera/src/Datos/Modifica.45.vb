@@ -13,15 +13,15 @@ Partial Public Class Modifica
 
         Dim cn As New SqlConnection(CadenaConexion)
 
-        ' Only a SqlException from Open is caught. Its message is shown and the method carries on
-        ' with a closed connection, so ExecuteNonQuery below then throws InvalidOperationException
-        ' to the caller. Any other exception from Open propagates directly.
+        ' Only a SqlException from Open is caught. Its message is shown and the exception is then
+        ' passed on to the caller. Any other exception from Open propagates directly.
         Try
             If cn.State <> ConnectionState.Open Then
                 cn.Open()
             End If
         Catch exc As Data.SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cm As New SqlClient.SqlCommand
@@ -86,13 +86,16 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ' CShort narrows the return code to Short before it widens back to Integer, so only codes
-        ' from -32768 to 32767 pass through; a code such as 40000 raises OverflowException here,
-        ' after the procedure has already run. A procedure that ends without RETURN yields 0.
-        ActualizaMarcaMotor = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+            ' CShort narrows the return code to Short before it widens back to Integer, so only codes
+            ' from -32768 to 32767 pass through; a code such as 40000 raises OverflowException here,
+            ' after the procedure has already run. A procedure that ends without RETURN yields 0.
+            ActualizaMarcaMotor = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -106,6 +109,7 @@ Partial Public Class Modifica
             End If
         Catch exc As Data.SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cm As New SqlClient.SqlCommand
@@ -144,11 +148,13 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ActualizaCita = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ActualizaCita = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -167,6 +173,7 @@ Partial Public Class Modifica
             End If
         Catch exc As Data.SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cm As New SqlClient.SqlCommand
@@ -310,11 +317,13 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ActualizaITB = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ActualizaITB = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -345,6 +354,7 @@ Partial Public Class Modifica
             End If
         Catch exc As Data.SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cm As New SqlClient.SqlCommand
@@ -620,11 +630,13 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ActualizaCambioCla = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ActualizaCambioCla = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
