@@ -29,6 +29,7 @@ Partial Public Class Modifica
         Catch Excepcion As SqlException
 
             MessageBox.Show(Excepcion.Message)
+            Throw
         End Try
 
         Dim AdoComm As New SqlCommand
@@ -356,13 +357,15 @@ Partial Public Class Modifica
             .Parameters.Add(returnValue)
             ' The procedure's result set, if any, is discarded. Only its RETURN value reaches the
             ' caller.
-            .ExecuteNonQuery()
-            ' The return value is filled only after ExecuteNonQuery completes. The Int is narrowed
-            ' to Short before widening back to Integer, so a return code outside -32768..32767
-            ' throws OverflowException here instead of being returned.
-            retValue = CType(.Parameters("@RETURN_VALUE").Value, Short)
-
-            AdoConn.Close()
+            Try
+                .ExecuteNonQuery()
+                ' The return value is filled only after ExecuteNonQuery completes. The Int is narrowed
+                ' to Short before widening back to Integer, so a return code outside -32768..32767
+                ' throws OverflowException here instead of being returned.
+                retValue = CType(.Parameters("@RETURN_VALUE").Value, Short)
+            Finally
+                AdoConn.Close()
+            End Try
             Return retValue
         End With
     End Function
