@@ -22,15 +22,16 @@ Partial Public Class Modifica
             ' here.
             If cns.State <> ConnectionState.Open Then cns.Open()
         Catch ex As SqlException
-            ' Only SqlException from Open is handled, by showing its text. MessageBox.Show blocks
-            ' the calling thread until the user dismisses it, so this method must run on a thread
-            ' that can show a window. Other exception types from Open reach the caller.
+            ' Only SqlException from Open is handled: its text is shown and it is rethrown.
+            ' MessageBox.Show blocks the calling thread until the user dismisses it, so this method
+            ' must run on a thread that can show a window. Other exception types from Open reach the
+            ' caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         'comando
         Dim cms As New SqlCommand
-        ' The command runs on the connection opened above. If that Open did not succeed, the state
-        ' checked on the previous lines decides what ExecuteNonQuery finds.
+        ' The command runs on the connection opened above.
         cms.Connection = cns
         ' The procedure name is schema-qualified, so it resolves to the same object whatever the
         ' login's default schema is.
@@ -851,22 +852,24 @@ Partial Public Class Modifica
         ' required. It must be in the collection before ExecuteNonQuery for the value to be
         ' filled.
         cms.Parameters.Add(returnValue)
+        Dim returnvalue_devuelvo As Integer
         ' The row count returned by ExecuteNonQuery is discarded, and the caller sees only the
         ' RETURN code. The command uses the default 30-second timeout. A server error raised by
         ' the procedure surfaces here as SqlException and is not caught in this method.
-        cms.ExecuteNonQuery()
+        Try
+            cms.ExecuteNonQuery()
 
-        Dim returnvalue_devuelvo As Integer
-        ' CShort narrows the procedure's Int return code to Short before it is widened back to
-        ' Integer, so the code must stay within -32768 to 32767. A value such as 40000 raises
-        ' OverflowException here, after the update has already run on the server. A DBNull value
-        ' raises InvalidCastException. If the procedure ends without an explicit RETURN value, SQL
-        ' Server returns 0.
-        returnvalue_devuelvo = CShort(cms.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' The return code has already been copied into a local, so it stays valid after the close.
-        ' Closing returns the connection to the pool when pooling is on.
-        cns.Close()
+            ' CShort narrows the procedure's Int return code to Short before it is widened back to
+            ' Integer, so the code must stay within -32768 to 32767. A value such as 40000 raises
+            ' OverflowException here, after the update has already run on the server. A DBNull value
+            ' raises InvalidCastException. If the procedure ends without an explicit RETURN value, SQL
+            ' Server returns 0.
+            returnvalue_devuelvo = CShort(cms.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' The return code has already been copied into a local, so it stays valid after the close.
+            ' Closing returns the connection to the pool when pooling is on.
+            cns.Close()
+        End Try
 
         ' The meaning of each code is defined by the procedure, and 0 is also what a procedure
         ' returns when it ends without RETURN.
