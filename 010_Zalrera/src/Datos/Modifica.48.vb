@@ -16,9 +16,9 @@ Partial Public Class Modifica
                 conex.Open()
             End If
         Catch exc As SqlClient.SqlException
-            ' A SqlException from Open is shown in a message box and is not rethrown. The method
-            ' then goes on with the same connection.
+            ' A SqlException from Open is shown in a message box and then rethrown.
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -397,11 +397,14 @@ Partial Public Class Modifica
 
         ' The return value is filled in only after the execute completes. The affected-row count
         ' it returns is not used.
-        cmd.ExecuteNonQuery()
-        ' CShort narrows the Int to the Short range, -32768 to 32767, before it widens to the
-        ' Integer result. A return value of 40000 throws OverflowException here.
-        ActualizaValoracion = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        conex.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' CShort narrows the Int to the Short range, -32768 to 32767, before it widens to the
+            ' Integer result. A return value of 40000 throws OverflowException here.
+            ActualizaValoracion = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conex.Close()
+        End Try
 
     End Function
 
@@ -420,6 +423,7 @@ Partial Public Class Modifica
             End If
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -643,9 +647,12 @@ Partial Public Class Modifica
         prmanswer.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmanswer)
 
-        cmd.ExecuteNonQuery()
-        ActualizaTrabajador = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        conex.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ActualizaTrabajador = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conex.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -662,6 +669,7 @@ Partial Public Class Modifica
             End If
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -683,11 +691,14 @@ Partial Public Class Modifica
         prmanswer.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmanswer)
 
-        cmd.ExecuteNonQuery()
-        ' The same Short narrowing applies as in the other two methods: a return value outside
-        ' -32768 to 32767 throws OverflowException.
-        ActualizaListaEmbarcacion = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        conex.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The same Short narrowing applies as in the other two methods: a return value outside
+            ' -32768 to 32767 throws OverflowException.
+            ActualizaListaEmbarcacion = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conex.Close()
+        End Try
 
     End Function
 End Class
