@@ -12,10 +12,8 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
-        ' If Open failed above, the message has already been shown and execution carries on.
-        ' ExecuteNonQuery below then throws on the closed connection, so the caller sees both the
-        ' message and an exception.
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
         cmd.CommandText = "dbo.gestion_ActualizaMotorEmbarcacion"
@@ -33,15 +31,18 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        ' The return code is narrowed to Short, so the procedure must return a value between
-        ' -32768 and 32767. A value such as 40000 makes CShort throw an OverflowException after
-        ' the update has already run.
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        ' Closing hands the connection back to the ADO.NET pool for this connection string. It
-        ' does not tear down the physical connection.
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The return code is narrowed to Short, so the procedure must return a value between
+            ' -32768 and 32767. A value such as 40000 makes CShort throw an OverflowException after
+            ' the update has already run.
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Closing hands the connection back to the ADO.NET pool for this connection string. It
+            ' does not tear down the physical connection.
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaPaisEmbarcacion(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal Pais As Integer) As Integer
@@ -50,6 +51,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -64,10 +66,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaCambioAstilleroEmbarcacion(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal Astillero As Integer, ByVal Puerto As Integer) As Integer
@@ -76,6 +81,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -93,10 +99,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaCambioClasificacionEmbarcacion(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal Clasificacion As Integer) As Integer
@@ -105,6 +114,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -119,10 +129,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaCambioNombreEmbarcacion(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal Nombre As String) As Integer
@@ -131,6 +144,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -150,10 +164,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     ''' <summary>
@@ -166,6 +183,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -192,10 +210,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaTipoSolicitud(ByVal CadenaConexion As String, ByVal Expediente As Integer, ByVal Tipo As Integer) As Integer
@@ -204,6 +225,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -218,10 +240,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaTerminal(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal descripcion As String, ByVal defecto As Boolean, _
@@ -231,6 +256,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -268,10 +294,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaTurno(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal descripcion As String, ByVal horainicio As Date, ByVal horafinal As Date) As Integer
@@ -280,6 +309,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -302,10 +332,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaGrupo(ByVal CadenaConexion As String, ByVal Codigo As Integer, ByVal descripcion As String, ByVal observaciones As String, _
@@ -315,6 +348,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -350,10 +384,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
     Public Function ActualizaESMovimientoCaja(ByVal CadenaConexion As String, ByVal idcodigo As Integer, ByVal tipo As Integer, ByVal concepto As String, _
@@ -364,6 +401,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch exc As SqlClient.SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = Conexion
@@ -411,10 +449,13 @@ Partial Public Class Modifica
         Dim ParRetorno As New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ParRetorno)
-        cmd.ExecuteNonQuery()
         Dim Resultado As Short
-        Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Resultado = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return Resultado
     End Function
 End Class
