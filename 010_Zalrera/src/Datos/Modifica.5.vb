@@ -5,8 +5,8 @@ Partial Public Class Modifica
     ''' Sends every field of one customer consignment document to the stored procedure and returns
     ''' the procedure's integer result code. Every argument is always sent, including the optional
     ''' ones, so the procedure's own defaults for those parameters never take effect. Optional
-    ''' arguments that are left out go as 0, False or the fechacopia default. Only a failed open is
-    ''' caught here; any exception from the command itself reaches the caller.
+    ''' arguments that are left out go as 0, False or the fechacopia default. A failed open is
+    ''' shown to the user and rethrown; any exception from the command itself reaches the caller.
     ''' </summary>
     Function ActualizaDepositoCliente1(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Seriealbaran As String, ByVal Numeroalbaran As Integer, ByVal Seriefactura As String, ByVal Numerofactura As Integer, ByVal idcliente As Integer, ByVal Dto As Double, ByVal Dtopp As Double, ByVal Idfpago As Integer, ByVal Fecha As Date, ByVal Entregado As Double, ByVal Observaciones As String, ByVal Facturado As Boolean, ByVal Contabilizado As Boolean, ByVal pagado As Boolean, ByVal Naturaleza As String, ByVal Idcuenta As String, ByVal Idcuentaabono As String, ByVal Iva As Integer, ByVal Bultos As Integer, ByVal Idagente1 As Integer, ByVal Comision1 As Double, ByVal Idagente2 As Integer, ByVal Comision2 As Double, ByVal Idmoneda As Integer, ByVal Kilos As Double, ByVal Completo As Boolean, ByVal idzona As Integer, ByVal Idrepartidor As Integer, ByVal Aceptado As Boolean, ByVal Portes As Double, ByVal Suplidos As Double, ByVal Pverde As Boolean, ByVal Reqfinanciero As Double, ByVal Fecsalida As Date, ByVal Idtipoportes As Integer, ByVal Idtransporte As Integer, ByVal Expedicion As String, ByVal tracking As String, ByVal fecprevistasalida As Date, ByVal idcodigoespecia As Integer, ByVal fecprevisto As Date, ByVal caja As Integer, ByVal feccontable As Date, ByVal idincidencias As Integer, ByVal fecservicio As Date, ByVal fecvisita As Date, ByVal liqcomision1 As Boolean, ByVal liqcomision2 As Boolean, ByVal idtecnico As Integer, ByVal fecreparacion As Date, ByVal bi1 As Double, ByVal bi2 As Double, ByVal bi3 As Double, ByVal bi4 As Double, ByVal bi5 As Double, ByVal bi6 As Double, ByVal bi7 As Double, ByVal iva1 As Double, ByVal iva2 As Double, ByVal iva3 As Double, ByVal iva4 As Double, ByVal iva5 As Double, ByVal iva6 As Double, ByVal iva7 As Double, ByVal irq1 As Double, ByVal irq2 As Double, ByVal irq3 As Double, ByVal irq4 As Double, ByVal irq5 As Double, ByVal irq6 As Double, ByVal irq7 As Double, ByVal irpf1 As Double, ByVal irpf2 As Double, ByVal irpf3 As Double, ByVal irpf4 As Double, ByVal irpf5 As Double, ByVal irpf6 As Double, ByVal irpf7 As Double, ByVal asunto As String, ByVal personacontacto As String, ByVal feccomienzo As Date, ByVal fecfinalizacion As Date, ByVal estado As Integer, ByVal fectope As Date, ByVal idusuario As Integer, Optional ByVal idproveedor As Integer = 0, Optional ByVal idserviciocontratado As Integer = 0, Optional ByVal idportes As Integer = 0, Optional ByVal idcde As Integer = 0, Optional ByVal idreembolso As Integer = 0, Optional ByVal copia As Boolean = False, Optional ByVal fechacopia As Date = #1/1/2000#) As Integer
 
@@ -18,12 +18,13 @@ Partial Public Class Modifica
         Dim RETURN_VALUE As Integer
         Dim oParam As SqlClient.SqlParameter
 
-        ' Only a SqlException raised while opening is caught and shown to the user; other
-        ' exception types from Open propagate to the caller.
+        ' Only a SqlException raised while opening is caught and shown to the user, then rethrown;
+        ' other exception types from Open propagate to the caller.
         Try
             If oConexion.State <> ConnectionState.Open Then oConexion.Open()
         Catch Excp As SqlClient.SqlException
             MessageBox.Show(Excp.Message)
+            Throw
         End Try
 
 
@@ -479,12 +480,15 @@ Partial Public Class Modifica
 
         ' The return value is filled only after execution completes, which is why it is read after
         ' this call.
-        oCommand.ExecuteNonQuery()
-        ' CShort narrows the code to the Int16 range before it is returned as Integer. A RETURN
-        ' outside -32768..32767 throws OverflowException here instead of being returned; for
-        ' example, 40000 fails and -5 comes back as -5.
-        RETURN_VALUE = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
-        oConexion.Close()
+        Try
+            oCommand.ExecuteNonQuery()
+            ' CShort narrows the code to the Int16 range before it is returned as Integer. A RETURN
+            ' outside -32768..32767 throws OverflowException here instead of being returned; for
+            ' example, 40000 fails and -5 comes back as -5.
+            RETURN_VALUE = CShort(oCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            oConexion.Close()
+        End Try
         Return RETURN_VALUE
 
     End Function
