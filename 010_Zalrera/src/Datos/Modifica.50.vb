@@ -13,17 +13,17 @@ Partial Public Class Modifica
 ''' </summary>
 Public Function ActualizaContrato(ByVal CadenaConexion As String, ByVal Registro As Integer, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal ejeralbaran As Integer, ByVal centroalbaran As Integer, ByVal Seriealbaran As String, ByVal Numeroalbaran As Integer, ByVal ejerfactura As Integer, ByVal centrofactura As Integer, ByVal Seriefactura As String, ByVal Numerofactura As Integer, ByVal idcliente As Integer, ByVal Dto As Double, ByVal Dtopp As Double, ByVal Idfpago As Integer, ByVal Fecha As Date, ByVal Entregado As Double, ByVal Observaciones As String, ByVal Facturado As Boolean, ByVal Contabilizado As Boolean, ByVal pagado As Boolean, ByVal Naturaleza As String, ByVal Idcuenta As String, ByVal Idcuentaabono As String, ByVal Iva As Integer, ByVal Bultos As Integer, ByVal Idagente1 As Integer, ByVal Comision1 As Double, ByVal Idagente2 As Integer, ByVal Comision2 As Double, ByVal Idmoneda As Integer, ByVal Kilos As Double, ByVal Completo As Boolean, ByVal idzona As Integer, ByVal Idrepartidor As Integer, ByVal Aceptado As Boolean, ByVal Portes As Double, ByVal Suplidos As Double, ByVal Pverde As Boolean, ByVal Reqfinanciero As Double, ByVal Fecsalida As Date, ByVal Idtipoportes As Integer, ByVal Idtransporte As Integer, ByVal Expedicion As String, ByVal tracking As String, ByVal fecprevistasalida As Date, ByVal idcodigoespecia As Integer, ByVal fecprevisto As Date, ByVal caja As Integer, ByVal feccontable As Date, ByVal idincidencias As Integer, ByVal fecservicio As Date, ByVal fecvisita As Date, ByVal liqcomision1 As Boolean, ByVal liqcomision2 As Boolean, ByVal idtecnico As Integer, ByVal fecreparacion As Date, ByVal bi1 As Double, ByVal bi2 As Double, ByVal bi3 As Double, ByVal bi4 As Double, ByVal bi5 As Double, ByVal bi6 As Double, ByVal bi7 As Double, ByVal iva1 As Double, ByVal iva2 As Double, ByVal iva3 As Double, ByVal iva4 As Double, ByVal iva5 As Double, ByVal iva6 As Double, ByVal iva7 As Double, ByVal irq1 As Double, ByVal irq2 As Double, ByVal irq3 As Double, ByVal irq4 As Double, ByVal irq5 As Double, ByVal irq6 As Double, ByVal irq7 As Double, ByVal irpf1 As Double, ByVal irpf2 As Double, ByVal irpf3 As Double, ByVal irpf4 As Double, ByVal irpf5 As Double, ByVal irpf6 As Double, ByVal irpf7 As Double, ByVal asunto As String, ByVal personacontacto As String, ByVal feccomienzo As Date, ByVal fecfinalizacion As Date, ByVal estado As Integer, ByVal fectope As Date, ByVal idusuario As Integer, ByVal idproveedor As Integer, ByVal idserviciocontratado As Integer, ByVal idportes As Integer, ByVal idcde As Integer, ByVal idreembolso As Integer, ByVal copia As Boolean, ByVal fechacopia As Date, ByVal mesesduracion As Integer, ByVal renovacionautomatica As Boolean, ByVal periocidad As Integer, ByVal modofacturacion As Integer, ByVal ipc As Double, ByVal fecultimoipc As Date) As Integer
 
-        ' This method creates the connection and closes it before returning normally. The
-        ' connection string is used exactly as the caller passes it.
+        ' This method creates the connection and closes it before returning, also when the command
+        ' fails. The connection string is used exactly as the caller passes it.
         Dim miconexion As New SqlConnection(CadenaConexion)
         Try
             ' The connection was just created, so it is always closed at this point and Open
             ' always runs.
             If miconexion.State <> ConnectionState.Open Then miconexion.Open()
         Catch ex As SqlException
-            ' A SqlException from Open is shown to the user in a message box and is not rethrown
-            ' from here.
+            ' A SqlException from Open is shown to the user in a message box and then rethrown.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim micomando As New SqlCommand
@@ -463,18 +463,21 @@ Public Function ActualizaContrato(ByVal CadenaConexion As String, ByVal Registro
         sqlparamretval.Direction = ParameterDirection.ReturnValue
         micomando.Parameters.Add(sqlparamretval)
 
+        Dim retval As Int16
         ' The return value is filled in only after execution ends, so it is read after this call.
         ' An error raised inside the procedure is thrown from here to the caller.
-        micomando.ExecuteNonQuery()
+        Try
+            micomando.ExecuteNonQuery()
 
-        ' Int16 holds -32768 to 32767. The Int return value is narrowed into it and widened back
-        ' to Integer on return, so a code outside that range throws OverflowException on the next
-        ' assignment.
-        Dim retval As Int16
+            ' Int16 holds -32768 to 32767. The Int return value is narrowed into it and widened back
+            ' to Integer on return, so a code outside that range throws OverflowException on the next
+            ' assignment.
 
-        ' Value is typed Object, and this assignment converts it implicitly to Int16.
-        retval = micomando.Parameters("@RETURN_VALUE").Value
-        miconexion.Close()
+            ' Value is typed Object, and this assignment converts it implicitly to Int16.
+            retval = micomando.Parameters("@RETURN_VALUE").Value
+        Finally
+            miconexion.Close()
+        End Try
 
         Return retval
 
