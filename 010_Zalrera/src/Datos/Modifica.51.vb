@@ -18,16 +18,16 @@ Partial Public Class Modifica
     ByVal C500e As Integer) As Integer
 
         Dim Conexion As New System.Data.SqlClient.SqlConnection(CadenaConexion)
-        ' If Open fails, the message is only shown and execution continues. The later
-        ' ExecuteNonQuery then throws InvalidOperationException because the connection is still
-        ' closed. A connection created on the line above always starts closed, so the state test
-        ' always passes.
+        ' If Open fails, the message is shown and the exception is passed on to the caller. A
+        ' connection created on the line above always starts closed, so the state test always
+        ' passes.
         Try
             If Conexion.State <> ConnectionState.Open Then
                 Conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmdUpdtApertura As SqlClient.SqlCommand
@@ -266,13 +266,17 @@ Partial Public Class Modifica
         prmRetorno.Direction = ParameterDirection.ReturnValue
         cmdUpdtApertura.Parameters.Add(prmRetorno)
 
-        cmdUpdtApertura.ExecuteNonQuery()
-        ' The Value is an Object narrowed to Int16 and then widened back to Integer on return,
-        ' which compiles only with Option Strict Off. The procedure's result must therefore lie
-        ' between -32768 and 32767, or the conversion throws OverflowException. A procedure that
-        ' ends without RETURN yields 0.
-        Dim RValue As Int16 = cmdUpdtApertura.Parameters.Item("@RETURN_VALUE").Value
-        Conexion.Close()
+        Dim RValue As Int16
+        Try
+            cmdUpdtApertura.ExecuteNonQuery()
+            ' The Value is an Object narrowed to Int16 and then widened back to Integer on return,
+            ' which compiles only with Option Strict Off. The procedure's result must therefore lie
+            ' between -32768 and 32767, or the conversion throws OverflowException. A procedure that
+            ' ends without RETURN yields 0.
+            RValue = cmdUpdtApertura.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            Conexion.Close()
+        End Try
         Return RValue
 
     End Function
@@ -293,6 +297,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As SqlClient.SqlCommand
@@ -379,11 +384,15 @@ Partial Public Class Modifica
         prmRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmRetorno)
 
-        cmd.ExecuteNonQuery()
-        ' The same Int16 narrowing applies here: result codes outside -32768 to 32767 throw
-        ' OverflowException.
-        Dim RValue As Int16 = cmd.Parameters.Item("@RETURN_VALUE").Value
-        Conexion.Close()
+        Dim RValue As Int16
+        Try
+            cmd.ExecuteNonQuery()
+            ' The same Int16 narrowing applies here: result codes outside -32768 to 32767 throw
+            ' OverflowException.
+            RValue = cmd.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            Conexion.Close()
+        End Try
         Return RValue
 
     End Function
@@ -405,6 +414,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As SqlClient.SqlCommand
@@ -463,11 +473,15 @@ Partial Public Class Modifica
         prmRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmRetorno)
 
-        cmd.ExecuteNonQuery()
-        ' The same Int16 narrowing applies here: result codes outside -32768 to 32767 throw
-        ' OverflowException.
-        Dim RValue As Int16 = cmd.Parameters.Item("@RETURN_VALUE").Value
-        Conexion.Close()
+        Dim RValue As Int16
+        Try
+            cmd.ExecuteNonQuery()
+            ' The same Int16 narrowing applies here: result codes outside -32768 to 32767 throw
+            ' OverflowException.
+            RValue = cmd.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            Conexion.Close()
+        End Try
         Return RValue
 
     End Function
