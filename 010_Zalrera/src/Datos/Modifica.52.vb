@@ -15,6 +15,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         ' The command takes its connection from cn, so the connection must be the open one from
         ' above before ExecuteNonQuery runs.
@@ -730,14 +731,17 @@ Partial Public Class Modifica
 
         ' The row count returned by ExecuteNonQuery is not used. The only result this method
         ' returns is the procedure's status.
-        cm.ExecuteNonQuery()
-        ' The status is read only after ExecuteNonQuery, because SqlClient fills a ReturnValue
-        ' parameter only once the call has run. CShort accepts only -32768 to 32767; any status
-        ' outside that range raises OverflowException here. A status of 5 comes back as 5.
-        ActualizaAmarre = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
-        ' Closing returns the connection to the SqlClient pool when pooling is enabled in the
-        ' connection string, which is the default.
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The status is read only after ExecuteNonQuery, because SqlClient fills a ReturnValue
+            ' parameter only once the call has run. CShort accepts only -32768 to 32767; any status
+            ' outside that range raises OverflowException here. A status of 5 comes back as 5.
+            ActualizaAmarre = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Closing returns the connection to the SqlClient pool when pooling is enabled in the
+            ' connection string, which is the default.
+            cn.Close()
+        End Try
     End Function
 
 End Class
