@@ -19,14 +19,14 @@ Partial Public Class Modifica
         Dim paramDeterioro As SqlParameter
         Dim paramContabilizado As SqlParameter
         Dim paramAcumulado As SqlParameter
-        ' A failure to open is only shown to the user and is not rethrown, so execution goes on to
-        ' build and run the command.
+        ' A failure to open is shown to the user and then rethrown to the caller.
         Try
             If cn.State <> ConnectionState.Open Then
                 cn.Open()
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -79,11 +79,14 @@ Partial Public Class Modifica
 
         ' ExecuteNonQuery runs the procedure once. The return value is filled in only after this
         ' call completes, so it must be read afterwards.
-        cm.ExecuteNonQuery()
-        ' CShort narrows the return code to 16 bits, so a code outside -32768 to 32767 raises an
-        ' OverflowException instead of being returned. The same holds in every routine here.
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' CShort narrows the return code to 16 bits, so a code outside -32768 to 32767 raises an
+            ' OverflowException instead of being returned. The same holds in every routine here.
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
@@ -109,6 +112,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -142,9 +146,12 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
@@ -170,6 +177,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -203,9 +211,12 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
@@ -232,6 +243,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -263,9 +275,12 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
@@ -292,6 +307,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -323,9 +339,12 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
@@ -351,6 +370,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -382,9 +402,12 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
@@ -411,6 +434,7 @@ Partial Public Class Modifica
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cm = New SqlCommand()
@@ -442,9 +466,12 @@ Partial Public Class Modifica
         paramReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(paramReturnValue)
 
-        cm.ExecuteNonQuery()
-        salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            salida = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return salida
     End Function
