@@ -208,7 +208,7 @@ Partial Public Class Modifica
         Dim paridperiodo As SqlClient.SqlParameter
         Dim parpreciopax As SqlClient.SqlParameter
         Dim parpreciobarco As SqlClient.SqlParameter
-        ' Only a SqlException from Open is caught. It is shown in a message box and not rethrown.
+        ' Only a SqlException from Open is caught. It is shown in a message box and then rethrown.
         ' Exceptions of other types from Open reach the caller.
         Try
             If MiConexion.State <> ConnectionState.Open Then
@@ -216,6 +216,7 @@ Partial Public Class Modifica
             End If
         Catch Ex As SqlClient.SqlException
             MessageBox.Show(Ex.Message)
+            Throw
         End Try
         '========================================================================
         '   COMANDO =>
@@ -719,16 +720,19 @@ Partial Public Class Modifica
         ' Errors raised inside the procedure surface here as exceptions, as do the DateTime and
         ' Money range errors described above, and this method does not catch them. The row count
         ' returned by ExecuteNonQuery is discarded, so only the return code reports the outcome.
-        MiComando.ExecuteNonQuery()
-        ' The return code passes through CShort, so it must lie between -32768 and 32767. A code
-        ' of 40000 raises OverflowException here, even though both the procedure's return value
-        ' and valor are 32-bit. Option Strict Off is what allows CShort on the Object held in
-        ' Value.
-        valor = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
-        '=======================================================================
-        'DESHACEMOS LA CONEXION =>
-        '=======================================================================
-        MiConexion.Close()
+        Try
+            MiComando.ExecuteNonQuery()
+            ' The return code passes through CShort, so it must lie between -32768 and 32767. A code
+            ' of 40000 raises OverflowException here, even though both the procedure's return value
+            ' and valor are 32-bit. Option Strict Off is what allows CShort on the Object held in
+            ' Value.
+            valor = CShort(MiComando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            '=======================================================================
+            'DESHACEMOS LA CONEXION =>
+            '=======================================================================
+            MiConexion.Close()
+        End Try
         '=======================================================================
         ' CERRAMOS LA CONEXION <=
         '=======================================================================
