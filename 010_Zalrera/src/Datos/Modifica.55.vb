@@ -15,6 +15,7 @@ Partial Public Class Modifica
             End If
         Catch errCon As SqlException
             MessageBox.Show(errCon.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlClient.SqlCommand
         sqlcmd.Connection = oConexion
@@ -54,11 +55,15 @@ Partial Public Class Modifica
         Dim prmRETURN As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmRETURN.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(prmRETURN)
+        Dim iRetorno As Integer
         ' The return code is filled in only when ExecuteNonQuery completes. Any rows the procedure
         ' selects are read past and discarded, so only the RETURN code reaches the caller.
-        sqlcmd.ExecuteNonQuery()
-        Dim iRetorno As Integer = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
-        oConexion.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            iRetorno = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            oConexion.Close()
+        End Try
         Return iRetorno
     End Function
 
@@ -75,6 +80,7 @@ Partial Public Class Modifica
             End If
         Catch errCon As SqlException
             MessageBox.Show(errCon.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlClient.SqlCommand
         sqlcmd.Connection = oConexion
@@ -114,9 +120,13 @@ Partial Public Class Modifica
         Dim prmRETURN As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmRETURN.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(prmRETURN)
-        sqlcmd.ExecuteNonQuery()
-        Dim iRetorno As Integer = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
-        oConexion.Close()
+        Dim iRetorno As Integer
+        Try
+            sqlcmd.ExecuteNonQuery()
+            iRetorno = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            oConexion.Close()
+        End Try
         Return iRetorno
     End Function
 
@@ -133,6 +143,7 @@ Partial Public Class Modifica
             End If
         Catch errCon As SqlException
             MessageBox.Show(errCon.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlClient.SqlCommand
         sqlcmd.Connection = oConexion
@@ -186,9 +197,13 @@ Partial Public Class Modifica
         Dim prmRETURN As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmRETURN.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(prmRETURN)
-        sqlcmd.ExecuteNonQuery()
-        Dim iRetorno As Integer = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
-        oConexion.Close()
+        Dim iRetorno As Integer
+        Try
+            sqlcmd.ExecuteNonQuery()
+            iRetorno = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            oConexion.Close()
+        End Try
         Return iRetorno
     End Function
 
@@ -205,6 +220,7 @@ Partial Public Class Modifica
             End If
         Catch errCon As SqlException
             MessageBox.Show(errCon.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlClient.SqlCommand
         sqlcmd.Connection = oConexion
@@ -233,13 +249,16 @@ Partial Public Class Modifica
         Dim prmRETURN As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmRETURN.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(prmRETURN)
-        sqlcmd.ExecuteNonQuery()
-        ' A DBNull return code and a procedure that returns 0 look the same to the caller.
         Dim iRetorno As Integer = 0
-        If Not IsDBNull(sqlcmd.Parameters.Item("@RETURN_VALUE").Value) Then
-            iRetorno = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
-        End If
-        oConexion.Close()
+        Try
+            sqlcmd.ExecuteNonQuery()
+            ' A DBNull return code and a procedure that returns 0 look the same to the caller.
+            If Not IsDBNull(sqlcmd.Parameters.Item("@RETURN_VALUE").Value) Then
+                iRetorno = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
+            End If
+        Finally
+            oConexion.Close()
+        End Try
         Return iRetorno
     End Function
 
@@ -263,6 +282,7 @@ Partial Public Class Modifica
             End If
         Catch errCon As SqlException
             MessageBox.Show(errCon.Message)
+            Throw
         End Try
         Dim sqlcmd As New SqlClient.SqlCommand
         sqlcmd.Connection = oConexion
@@ -505,9 +525,13 @@ Partial Public Class Modifica
         Dim prmRETURN As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prmRETURN.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(prmRETURN)
-        sqlcmd.ExecuteNonQuery()
-        Dim iRetorno As Integer = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
-        oConexion.Close()
+        Dim iRetorno As Integer
+        Try
+            sqlcmd.ExecuteNonQuery()
+            iRetorno = CShort(sqlcmd.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            oConexion.Close()
+        End Try
         Return iRetorno
     End Function
 End Class
