@@ -20,8 +20,10 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 ' Only SqlException is caught, and its message is shown in a message box on the
-                ' calling thread. Other exceptions raised by Open propagate to the caller.
+                ' calling thread before it is rethrown. Other exceptions raised by Open propagate to the
+                ' caller.
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim Comando As New SqlCommand
@@ -85,17 +87,19 @@ Namespace Datos
             Comando.Parameters.Add(ParametroValorDevuelto)
             ' ExecuteNonQuery also returns an affected-row count, which is discarded here. The
             ' result of this method comes only from the return-value parameter.
-            Comando.ExecuteNonQuery()
+            Try
+                Comando.ExecuteNonQuery()
 
-            ' CShort narrows the Int return code before it widens back to Integer. Callers can
-            ' therefore only see codes in the range -32768 to 32767. If the procedure returns,
-            ' say, 40000, CShort throws OverflowException after the procedure has already run, so
-            ' its changes are in place but no code reaches the caller.
-            ActualizaVentasMes = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-            ' With SqlClient pooling on, which is the default, Close hands the connection back to
-            ' the pool instead of ending the session.
-            Conexion.Close()
+                ' CShort narrows the Int return code before it widens back to Integer. Callers can
+                ' therefore only see codes in the range -32768 to 32767. If the procedure returns,
+                ' say, 40000, CShort throws OverflowException after the procedure has already run, so
+                ' its changes are in place but no code reaches the caller.
+                ActualizaVentasMes = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+            Finally
+                ' With SqlClient pooling on, which is the default, Close hands the connection back to
+                ' the pool instead of ending the session.
+                Conexion.Close()
+            End Try
 
         End Function
 
@@ -115,8 +119,9 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 ' Only SqlException is caught here, and its text is shown to the user in a message
-                ' box.
+                ' box before it is rethrown.
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim Comando As New SqlCommand
@@ -138,14 +143,16 @@ Namespace Datos
             Dim ParametroValorDevuelto As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
             ParametroValorDevuelto.Direction = ParameterDirection.ReturnValue
             Comando.Parameters.Add(ParametroValorDevuelto)
-            Comando.ExecuteNonQuery()
+            Try
+                Comando.ExecuteNonQuery()
 
-            ' The same Short range rule applies. A code outside -32768 to 32767 throws after the
-            ' rename procedure has already completed.
-            ActualizaTipoAmarre = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-            ' Close returns the connection to the pool when pooling is on, which is the default.
-            Conexion.Close()
+                ' The same Short range rule applies. A code outside -32768 to 32767 throws after the
+                ' rename procedure has already completed.
+                ActualizaTipoAmarre = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+            Finally
+                ' Close returns the connection to the pool when pooling is on, which is the default.
+                Conexion.Close()
+            End Try
 
         End Function
 
@@ -165,9 +172,10 @@ Namespace Datos
                     Conexion.Open()
                 End If
             Catch ex As SqlException
-                ' Only SqlException is caught, and its message is shown to the user. Any other
-                ' exception raised by Open propagates.
+                ' Only SqlException is caught, and its message is shown to the user before it is
+                ' rethrown. Any other exception raised by Open propagates.
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim Comando As New SqlCommand
@@ -525,14 +533,16 @@ Namespace Datos
             Dim ParametroValorDevuelto As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
             ParametroValorDevuelto.Direction = ParameterDirection.ReturnValue
             Comando.Parameters.Add(ParametroValorDevuelto)
-            Comando.ExecuteNonQuery()
+            Try
+                Comando.ExecuteNonQuery()
 
-            ' The same Short range rule applies here. Any return code outside -32768 to 32767
-            ' throws only after the whole rate card has been sent and the procedure has finished.
-            ActualizaTarifaAmarre = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-            ' Close returns the connection to the pool when pooling is on.
-            Conexion.Close()
+                ' The same Short range rule applies here. Any return code outside -32768 to 32767
+                ' throws only after the whole rate card has been sent and the procedure has finished.
+                ActualizaTarifaAmarre = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+            Finally
+                ' Close returns the connection to the pool when pooling is on.
+                Conexion.Close()
+            End Try
 
         End Function
     End Class
