@@ -19,8 +19,10 @@ Partial Public Class Modifica
             ' to Open.
             If cnn.State <> ConnectionState.Open Then cnn.Open()
         Catch ex As SqlClient.SqlException
-            ' Only SqlException is caught here, and the user sees its message text.
+            ' Only SqlException is caught here; the user sees its message text, and it is then
+            ' rethrown.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New SqlClient.SqlCommand
@@ -743,18 +745,22 @@ Partial Public Class Modifica
         prmRET.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmRET)
 
+        Dim valor As Int16
         ' An error raised inside the procedure surfaces from this call as SqlException, which this
         ' method does not catch. The affected-row count is discarded, so the RETURN value is the
         ' only result passed back.
-        cmd.ExecuteNonQuery()
-        ' The procedure's RETURN value is read here after ExecuteNonQuery has finished, and is
-        ' narrowed from Object into Int16 by implicit conversion. A result outside -32768 to
-        ' 32767, such as 40000, raises OverflowException at this point, after the procedure has
-        ' already run, and the Close below is then skipped. The Int16 is widened back to Integer
-        ' on return, so callers see the same number the procedure returned.
-        Dim valor As Int16 = cmd.Parameters("@RETURN_VALUE").Value
-        ' Close is reached only when execution and the conversion above both succeed.
-        cnn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The procedure's RETURN value is read here after ExecuteNonQuery has finished, and is
+            ' narrowed from Object into Int16 by implicit conversion. A result outside -32768 to
+            ' 32767, such as 40000, raises OverflowException at this point, after the procedure has
+            ' already run; the Finally below still closes the connection. The Int16 is widened back
+            ' to Integer on return, so callers see the same number the procedure returned.
+            valor = cmd.Parameters("@RETURN_VALUE").Value
+        Finally
+            ' Close is reached whether or not execution and the conversion above succeed.
+            cnn.Close()
+        End Try
         Return valor
 
     End Function
