@@ -20,6 +20,7 @@ Partial Public Class Modifica
 			If Not Cn.State = ConnectionState.Open Then Cn.Open()
 		Catch ex As SqlException
 			MessageBox.Show(ex.Message)
+			Throw
 
 		End Try
 		Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -87,13 +88,15 @@ Partial Public Class Modifica
 
 		' The return value parameter is filled only after this call completes. It is then looked
 		' up by the name it was created with, so that name and the lookup must stay identical.
-		cmd.ExecuteNonQuery()
-		' The procedure's RETURN code is read as Integer but narrowed with CShort, so it must lie
-		' within -32768 to 32767. Otherwise an OverflowException is raised after the update has
-		' already run.
-		ActualizaAgenciat = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-		Cn.Close()
+		Try
+			cmd.ExecuteNonQuery()
+			' The procedure's RETURN code is read as Integer but narrowed with CShort, so it must lie
+			' within -32768 to 32767. Otherwise an OverflowException is raised after the update has
+			' already run.
+			ActualizaAgenciat = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+		Finally
+			Cn.Close()
+		End Try
 	End Function
 	''' <summary>
 	''' Updates the bank transfer identified by Codigo through dbo.gestion_ActualizaTransferencia
@@ -106,6 +109,7 @@ Partial Public Class Modifica
 			If Not Cn.State = ConnectionState.Open Then Cn.Open()
 		Catch ex As SqlException
 			MessageBox.Show(ex.Message)
+			Throw
 
 		End Try
 		Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -190,10 +194,12 @@ Partial Public Class Modifica
 		paramRet.Direction = ParameterDirection.ReturnValue
 		cmd.Parameters.Add(paramRet)
 
-		cmd.ExecuteNonQuery()
-		ActualizaTransferencia = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-		Cn.Close()
+		Try
+			cmd.ExecuteNonQuery()
+			ActualizaTransferencia = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+		Finally
+			Cn.Close()
+		End Try
 	End Function
 	''' <summary>
 	''' Sets the state of a boat's charter day. Fecha and Barco together identify the day passed to
@@ -206,6 +212,7 @@ Partial Public Class Modifica
 			If Not Cn.State = ConnectionState.Open Then Cn.Open()
 		Catch ex As SqlException
 			MessageBox.Show(ex.Message)
+			Throw
 
 		End Try
 		Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -230,10 +237,12 @@ Partial Public Class Modifica
 		paramRet.Direction = ParameterDirection.ReturnValue
 		cmd.Parameters.Add(paramRet)
 
-		cmd.ExecuteNonQuery()
-		ActualizaEstadoDiaCharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-		Cn.Close()
+		Try
+			cmd.ExecuteNonQuery()
+			ActualizaEstadoDiaCharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+		Finally
+			Cn.Close()
+		End Try
 	End Function
 	''' <summary>
 	''' Stores the season and the four Money prices Dia, Medio, Semana and Fin for a boat on the
@@ -246,6 +255,7 @@ Partial Public Class Modifica
 			If Not Cn.State = ConnectionState.Open Then Cn.Open()
 		Catch ex As SqlException
 			MessageBox.Show(ex.Message)
+			Throw
 
 		End Try
 		Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -283,10 +293,12 @@ Partial Public Class Modifica
 		paramRet.Direction = ParameterDirection.ReturnValue
 		cmd.Parameters.Add(paramRet)
 
-		cmd.ExecuteNonQuery()
-		ActualizaPreciosDiaCharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-		Cn.Close()
+		Try
+			cmd.ExecuteNonQuery()
+			ActualizaPreciosDiaCharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+		Finally
+			Cn.Close()
+		End Try
 	End Function
 	''' <summary>
 	''' Updates the charter booking identified by idcodigo through dbo.gestion_ActualizaPaxCharter
@@ -306,6 +318,7 @@ Partial Public Class Modifica
 			If Not Cn.State = ConnectionState.Open Then Cn.Open()
 		Catch ex As SqlException
 			MessageBox.Show(ex.Message)
+			Throw
 
 		End Try
 		Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -418,10 +431,12 @@ Partial Public Class Modifica
 		paramRet.Direction = ParameterDirection.ReturnValue
 		cmd.Parameters.Add(paramRet)
 
-		cmd.ExecuteNonQuery()
-		ActualizaPaxharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-		Cn.Close()
+		Try
+			cmd.ExecuteNonQuery()
+			ActualizaPaxharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+		Finally
+			Cn.Close()
+		End Try
 	End Function
 	''' <summary>
 	''' Updates the safety-equipment record identified by idcodigo through
@@ -442,6 +457,7 @@ Partial Public Class Modifica
 			If Not Cn.State = ConnectionState.Open Then Cn.Open()
 		Catch ex As SqlException
 			MessageBox.Show(ex.Message)
+			Throw
 
 		End Try
 		Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -538,10 +554,12 @@ Partial Public Class Modifica
 		paramRet.Direction = ParameterDirection.ReturnValue
 		cmd.Parameters.Add(paramRet)
 
-		cmd.ExecuteNonQuery()
-		ActualizaDatosSeguridad = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-		Cn.Close()
+		Try
+			cmd.ExecuteNonQuery()
+			ActualizaDatosSeguridad = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+		Finally
+			Cn.Close()
+		End Try
 	End Function
 End Class
 End Namespace
