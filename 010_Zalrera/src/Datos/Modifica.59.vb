@@ -27,6 +27,7 @@ Partial Public Class Modifica
             End If
         Catch exSql As SqlException
             MessageBox.Show(exSql.Message)
+            Throw
         End Try
 
         comando = New SqlCommand
@@ -283,14 +284,16 @@ Partial Public Class Modifica
 
         ' An error raised inside the procedure surfaces here as a SqlException and leaves the
         ' method before the result code is read.
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
-        ' The result code passes through CShort before it is widened back to Integer, so only
-        ' codes from -32768 to 32767 come through. A larger code raises OverflowException here,
-        ' after the procedure has already run.
-        RETURN_VALUE = CShort(comando.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ' The result code passes through CShort before it is widened back to Integer, so only
+            ' codes from -32768 to 32767 come through. A larger code raises OverflowException here,
+            ' after the procedure has already run.
+            RETURN_VALUE = CShort(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return RETURN_VALUE
 
@@ -313,6 +316,7 @@ Partial Public Class Modifica
             End If
         Catch exSql As SqlException
             MessageBox.Show(exSql.Message)
+            Throw
         End Try
 
         comando = New SqlCommand
@@ -410,13 +414,15 @@ Partial Public Class Modifica
         parameter1.Direction = ParameterDirection.ReturnValue
         comando.Parameters.Add(parameter1)
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
-        ' The same CShort narrowing applies here: a result code outside -32768 to 32767 throws
-        ' OverflowException once the update has been executed.
-        RETURN_VALUE = CShort(comando.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ' The same CShort narrowing applies here: a result code outside -32768 to 32767 throws
+            ' OverflowException once the update has been executed.
+            RETURN_VALUE = CShort(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return RETURN_VALUE
 
@@ -439,6 +445,7 @@ Partial Public Class Modifica
             End If
         Catch exSql As SqlException
             MessageBox.Show(exSql.Message)
+            Throw
         End Try
 
         comando = New SqlCommand
@@ -547,15 +554,18 @@ Partial Public Class Modifica
         parameter18.Direction = ParameterDirection.ReturnValue
         comando.Parameters.Add(parameter18)
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
-        ' This update starts from 0 and keeps 0 when the return parameter comes back as DBNull.
-        ' CInt keeps the full Integer range of the code.
-        RETURN_VALUE = 0
-        If Not IsDBNull(comando.Parameters("@RETURN_VALUE").Value) Then
-            RETURN_VALUE = CInt(comando.Parameters("@RETURN_VALUE").Value)
-        End If
-        cn.Close()
+            ' This update starts from 0 and keeps 0 when the return parameter comes back as DBNull.
+            ' CInt keeps the full Integer range of the code.
+            RETURN_VALUE = 0
+            If Not IsDBNull(comando.Parameters("@RETURN_VALUE").Value) Then
+                RETURN_VALUE = CInt(comando.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            cn.Close()
+        End Try
 
         Return RETURN_VALUE
 
@@ -579,6 +589,7 @@ Partial Public Class Modifica
             End If
         Catch exSql As SqlException
             MessageBox.Show(exSql.Message)
+            Throw
         End Try
 
         comando = New SqlCommand
@@ -687,13 +698,15 @@ Partial Public Class Modifica
         parameter4.Direction = ParameterDirection.ReturnValue
         comando.Parameters.Add(parameter4)
 
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
-        ' The result code is narrowed with CShort, so it must fit in -32768 to 32767 or an
-        ' OverflowException is raised after the procedure has run.
-        RETURN_VALUE = CShort(comando.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+            ' The result code is narrowed with CShort, so it must fit in -32768 to 32767 or an
+            ' OverflowException is raised after the procedure has run.
+            RETURN_VALUE = CShort(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
         Return RETURN_VALUE
 
