@@ -19,8 +19,10 @@ Partial Public Class Modifica
                 conn.Open()
             End If
         Catch exc As SqlClient.SqlException
-            ' Only SqlException is caught here; any other exception from Open reaches the caller.
+            ' Only SqlException is caught here, shown and rethrown; any other exception from Open
+            ' reaches the caller.
             MessageBox.Show(exc.Message)
+            Throw
 
         End Try
 
@@ -424,17 +426,19 @@ Partial Public Class Modifica
 
             ' This call needs the connection opened at the start of the method. The return
             ' parameter is only filled once this call completes.
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
 
-            ' The result code is looked up by the name "@RETURN_VALUE", not through paramReturn.
-            ' CShort narrows it to a Short before it widens back to Integer, so a code outside
-            ' -32768 to 32767 throws OverflowException.
-            retval = CShort(.Parameters("@RETURN_VALUE").Value)
-
+                ' The result code is looked up by the name "@RETURN_VALUE", not through paramReturn.
+                ' CShort narrows it to a Short before it widens back to Integer, so a code outside
+                ' -32768 to 32767 throws OverflowException.
+                retval = CShort(.Parameters("@RETURN_VALUE").Value)
+            Finally
+                ' Close releases the connection; with pooling enabled in the connection string it goes
+                ' back to the pool.
+                conn.Close()
+            End Try
         End With
-        ' Close releases the connection; with pooling enabled in the connection string it goes
-        ' back to the pool.
-        conn.Close()
 
         Return retval
     End Function
