@@ -24,9 +24,10 @@ Partial Public Class Modifica
             'abrir conexion
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
-            ' Only SqlException is caught. Other failures from Open, such as
-            ' InvalidOperationException, go straight to the caller.
+            ' Only SqlException is caught, and it is rethrown after the message. Other failures from
+            ' Open, such as InvalidOperationException, go straight to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Creando el comando
@@ -61,17 +62,19 @@ Partial Public Class Modifica
         cm.Parameters.Add(pResultado)
 
         ' ExecuteNonQuery needs an open connection. When Open failed above, the message box has
-        ' already been shown and this call then throws, so the caller still gets an exception.
-        cm.ExecuteNonQuery()
+        ' already been shown and the exception passed on, so this call is not reached.
+        Try
+            cm.ExecuteNonQuery()
 
-        ' The procedure's int return value goes through CShort before it is widened back to
-        ' Integer. Any code outside -32768 to 32767 raises an OverflowException: 40000 fails,
-        ' while 0 or -1 pass unchanged.
-        ActualizaEANArticulo = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        ' Close is the last step. The connection belongs to this method alone and is created anew
-        ' on every call.
-        cn.Close()
+            ' The procedure's int return value goes through CShort before it is widened back to
+            ' Integer. Any code outside -32768 to 32767 raises an OverflowException: 40000 fails,
+            ' while 0 or -1 pass unchanged.
+            ActualizaEANArticulo = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close is the last step. The connection belongs to this method alone and is created anew
+            ' on every call.
+            cn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -106,6 +109,7 @@ Partial Public Class Modifica
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Creando el comando
@@ -185,9 +189,12 @@ Partial Public Class Modifica
         cm.Parameters.Add(pResultado)
         ' The command returns no rows. Only the return value below is read, and any output from
         ' the procedure is ignored.
-        cm.ExecuteNonQuery()
-        ActualizaConvocatoria = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ActualizaConvocatoria = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Updates the course identified by idcodigo, including its dates, prices, credits, schedule,
@@ -223,6 +230,7 @@ Partial Public Class Modifica
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Creando el comando
@@ -306,11 +314,14 @@ Partial Public Class Modifica
         Dim pResultado As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         pResultado.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(pResultado)
-        cm.ExecuteNonQuery()
-        ' The result code passes through CShort, so it must fit in -32768 to 32767, the same limit
-        ' as in the other methods.
-        ActualizaCurso = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The result code passes through CShort, so it must fit in -32768 to 32767, the same limit
+            ' as in the other methods.
+            ActualizaCurso = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 
@@ -377,6 +388,7 @@ Partial Public Class Modifica
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Creando el comando
@@ -556,12 +568,14 @@ Partial Public Class Modifica
         pResultado.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(pResultado)
 
-        cm.ExecuteNonQuery()
-        ' A result code above 32767 from the procedure throws here, after the update itself has
-        ' already run on the server.
-        ActualizaAlumno = CShort(cm.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' A result code above 32767 from the procedure throws here, after the update itself has
+            ' already run on the server.
+            ActualizaAlumno = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
     End Function
 
 End Class
