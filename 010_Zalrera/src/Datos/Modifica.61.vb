@@ -21,12 +21,13 @@ Partial Public Class Modifica
     Public Function ActualizaAlumcur(ByVal CadenaConexion As String, ByVal idcodigo As Integer, ByVal idcurso As String, ByVal alumno As Integer, ByVal convocatoria As Integer, ByVal gestiontitulo As Boolean, ByVal idtitulo As Integer, ByVal tasa1 As Double, ByVal tasa2 As Double, ByVal tasa3 As Double, ByVal certificado1 As Double, ByVal certificado2 As Double, ByVal certificado3 As Double, ByVal fecha1 As Date, ByVal fecha2 As Date, ByVal fecha3 As Date, ByVal fecha4 As Date, ByVal fecha5 As Date, ByVal fecha6 As Date, ByVal obs As String, ByVal dato1 As Integer, ByVal dato2 As Integer, ByVal preciopagar As Double, ByVal lugarexamen As String, ByVal entrega As Double, ByVal idagente As Integer, ByVal comision As Double, ByVal idfpago As Integer, ByVal fechapago As Date, ByVal tipogestion As Integer, ByVal dato3 As Boolean, ByVal dato4 As Boolean) As Integer
         'Creamos la conexion a la base de datos
         Dim SqlConexion As New SqlConnection(CadenaConexion)
-        ' Only a SqlException from Open is caught and shown to the user; any other exception type
-        ' raised by Open propagates to the caller.
+        ' Only a SqlException from Open is caught and shown to the user, then rethrown; any other
+        ' exception type raised by Open propagates to the caller.
         Try
             If SqlConexion.State <> ConnectionState.Open Then SqlConexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim SqlCmd As New SqlCommand
@@ -186,19 +187,21 @@ Partial Public Class Modifica
         SQLParamReturnValue.Direction = ParameterDirection.ReturnValue
         SqlCmd.Parameters.Add(SQLParamReturnValue)
 
-        'Ejecutamos el precedimiento
-        SqlCmd.ExecuteNonQuery()
-
-        ' The Int return code is narrowed to Short here, so it must lie between -32768 and 32767.
-        ' A code such as 40000 throws an OverflowException at the assignment below, and the Return
-        ' then widens the value back to Integer.
         Dim SPReturnValue As Short
-        'Recoge el valor devuelto por el Stored Procedure
+        'Ejecutamos el precedimiento
+        Try
+            SqlCmd.ExecuteNonQuery()
 
-        SPReturnValue = SqlCmd.Parameters.Item("@RETURN_VALUE").Value
-        'Cerramos la conexion
+            ' The Int return code is narrowed to Short here, so it must lie between -32768 and 32767.
+            ' A code such as 40000 throws an OverflowException at the assignment below, and the Return
+            ' then widens the value back to Integer.
+            'Recoge el valor devuelto por el Stored Procedure
 
-        SqlConexion.Close()
+            SPReturnValue = SqlCmd.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            'Cerramos la conexion
+            SqlConexion.Close()
+        End Try
 
         Return SPReturnValue
     End Function
@@ -219,12 +222,13 @@ Partial Public Class Modifica
                         , ByVal visitas As Integer, ByVal imagen As String, ByVal ean As String, ByVal contadores As Integer, ByVal preciocompra As Double, ByVal preciofijo As Double, ByVal idfpago As Integer, ByVal costecopia As Double) As Integer
         'Creamos la conexion a la base de datos
         Dim SqlConexion As New SqlConnection(CadenaConexion)
-        ' Only a SqlException from Open is caught and shown to the user; any other exception type
-        ' raised by Open propagates to the caller.
+        ' Only a SqlException from Open is caught and shown to the user, then rethrown; any other
+        ' exception type raised by Open propagates to the caller.
         Try
             If SqlConexion.State <> ConnectionState.Open Then SqlConexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sqlcmd As New SqlCommand
@@ -494,18 +498,20 @@ Partial Public Class Modifica
         SQLParamReturnValue.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(SQLParamReturnValue)
 
-        'Ejecutamos el precedimiento
-        sqlcmd.ExecuteNonQuery()
-
-        ' Here the code is kept as an Integer, so the full Int range returned by the procedure
-        ' reaches the caller.
         Dim SPReturnValue As Integer
+        'Ejecutamos el precedimiento
+        Try
+            sqlcmd.ExecuteNonQuery()
 
-        'Recoge el valor devuelto por el Stored Procedure
-        SPReturnValue = sqlcmd.Parameters.Item("@RETURN_VALUE").Value
+            ' Here the code is kept as an Integer, so the full Int range returned by the procedure
+            ' reaches the caller.
 
-        'Cerramos la conexion
-        SqlConexion.Close()
+            'Recoge el valor devuelto por el Stored Procedure
+            SPReturnValue = sqlcmd.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            'Cerramos la conexion
+            SqlConexion.Close()
+        End Try
 
         Return SPReturnValue
     End Function
@@ -521,12 +527,13 @@ Partial Public Class Modifica
                         , ByVal copiaminima As Integer, ByVal bonificacion As Double, ByVal precio As Double, ByVal dto As Double, ByVal importeminimofac As Double, ByVal idmantenimiento As Integer, ByVal fecultfac As Date, ByVal idcliente As Integer, ByVal kitcopias As Double, ByVal copiascontratadas As Integer, ByVal visitas As Integer, ByVal idfpago As Integer, ByVal costecopia As Double) As Integer
         'Creamos la conexion a la base de datos
         Dim SqlConexion As New SqlConnection(CadenaConexion)
-        ' Only a SqlException from Open is caught and shown to the user; any other exception type
-        ' raised by Open propagates to the caller.
+        ' Only a SqlException from Open is caught and shown to the user, then rethrown; any other
+        ' exception type raised by Open propagates to the caller.
         Try
             If SqlConexion.State <> ConnectionState.Open Then SqlConexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sqlcmd As New SqlCommand
@@ -677,17 +684,19 @@ Partial Public Class Modifica
         SQLParamReturnValue.Direction = ParameterDirection.ReturnValue
         sqlcmd.Parameters.Add(SQLParamReturnValue)
 
-        'Ejecutamos el precedimiento
-        sqlcmd.ExecuteNonQuery()
-
-        ' Here the code is kept as an Integer, so the full Int range returned by the procedure
-        ' reaches the caller.
         Dim SPReturnValue As Integer
-        'Recoge el valor devuelto por el Stored Procedure
-        SPReturnValue = sqlcmd.Parameters.Item("@RETURN_VALUE").Value
+        'Ejecutamos el precedimiento
+        Try
+            sqlcmd.ExecuteNonQuery()
 
-        'Cerramos la conexion
-        SqlConexion.Close()
+            ' Here the code is kept as an Integer, so the full Int range returned by the procedure
+            ' reaches the caller.
+            'Recoge el valor devuelto por el Stored Procedure
+            SPReturnValue = sqlcmd.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            'Cerramos la conexion
+            SqlConexion.Close()
+        End Try
 
         Return SPReturnValue
     End Function
