@@ -28,6 +28,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -177,9 +178,13 @@ Partial Public Class Modifica
         Dim prm25 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm25.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prm25)
-        cmd.ExecuteNonQuery()
-        Dim dev As Integer = CInt(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim dev As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            dev = CInt(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
     ''' <summary>
@@ -198,6 +203,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -262,9 +268,13 @@ Partial Public Class Modifica
         Dim parameter1 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter1.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameter1)
-        cmd.ExecuteNonQuery()
-        Dim dev As Integer = CInt(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim dev As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            dev = CInt(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
     ''' <summary>
@@ -277,6 +287,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -293,9 +304,13 @@ Partial Public Class Modifica
         Dim parameter1 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter1.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameter1)
-        cmd.ExecuteNonQuery()
-        Dim dev As Integer = CInt(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim dev As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            dev = CInt(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
 #End Region
@@ -306,6 +321,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -336,11 +352,15 @@ Partial Public Class Modifica
         Dim prm7 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm7.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prm7)
-        cmd.ExecuteNonQuery()
-        ' The Int return value is narrowed with CShort before it widens back to Integer. A code
-        ' outside -32768..32767 raises OverflowException instead of being returned.
-        Dim dev As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim dev As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' The Int return value is narrowed with CShort before it widens back to Integer. A code
+            ' outside -32768..32767 raises OverflowException instead of being returned.
+            dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
     Public Function ActualizaProveedorLineasFacturaCompra(ByVal CadenaConexion As String, ByVal cliente As Integer, ByVal ejercicio As Integer, ByVal centro As Integer, ByVal serie As String, ByVal numero As Integer) As Integer
@@ -349,6 +369,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -377,11 +398,15 @@ Partial Public Class Modifica
         Dim prm7 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm7.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prm7)
-        cmd.ExecuteNonQuery()
-        ' Same CShort narrowing: only return codes in -32768..32767 come back without an
-        ' OverflowException.
-        Dim dev As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim dev As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' Same CShort narrowing: only return codes in -32768..32767 come back without an
+            ' OverflowException.
+            dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
     Public Function ActualizaProveedorLineasAlbaranCompra(ByVal CadenaConexion As String, ByVal cliente As Integer, ByVal ejercicio As Integer, ByVal centro As Integer, ByVal serie As String, ByVal numero As Integer) As Integer
@@ -390,6 +415,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -418,10 +444,14 @@ Partial Public Class Modifica
         Dim prm7 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm7.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prm7)
-        cmd.ExecuteNonQuery()
-        ' Same CShort narrowing as the other purchase-line methods.
-        Dim dev As Integer = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim dev As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' Same CShort narrowing as the other purchase-line methods.
+            dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
     Public Function ActualizaLineaPractica(ByVal CadenaConexion As String, ByVal curso As Integer, ByVal idpractica As Integer, ByVal creditos As Integer, ByVal idfp As Integer, _
@@ -431,6 +461,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -464,13 +495,16 @@ Partial Public Class Modifica
         Dim prm7 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm7.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prm7)
-        cmd.ExecuteNonQuery()
         Dim dev As Integer = 0
-        ' When the return value comes back as DBNull the method returns 0, so a caller cannot tell
-        ' that case from a procedure that returned 0. Any other value goes through CShort and must
-        ' lie in -32768..32767.
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' When the return value comes back as DBNull the method returns 0, so a caller cannot tell
+            ' that case from a procedure that returned 0. Any other value goes through CShort and must
+            ' lie in -32768..32767.
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
 
     End Function
@@ -489,6 +523,7 @@ Partial Public Class Modifica
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -590,11 +625,14 @@ Partial Public Class Modifica
         Dim parameter6b As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter6b.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(parameter6b)
-        cmd.ExecuteNonQuery()
         Dim dev As Integer = 0
-        ' As in ActualizaLineaPractica, DBNull yields 0 and other codes must fit in a Short.
-        If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' As in ActualizaLineaPractica, DBNull yields 0 and other codes must fit in a Short.
+            If IsDBNull(cmd.Parameters("@RETURN_VALUE").Value) = False Then dev = CShort(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return dev
     End Function
 
