@@ -15,11 +15,11 @@ Partial Public Class Modifica
         'especificamos el procedimeinto a utilizar
         If dbConnection.State <> ConnectionState.Open Then
             Try
-                ' A failed open only shows the message and carries on, so ExecuteNonQuery below
-                ' then throws because the connection is not open.
+                ' A failed open shows the message and is then passed on to the caller.
                 dbConnection.Open()
             Catch sqlex As SqlException
                 MessageBox.Show(sqlex.Message)
+                Throw
             End Try
         End If
         Dim dbCommand As New SqlCommand()
@@ -81,13 +81,16 @@ Partial Public Class Modifica
         pReturnValue.Direction = ParameterDirection.ReturnValue
         dbCommand.Parameters.Add(pReturnValue)
 
-        dbCommand.ExecuteNonQuery()
-
         Dim resultado As Integer = 0
-        ' CShort narrows the return code, so a code outside the Short range throws
-        ' OverflowException instead of being returned.
-        If Not IsDBNull(dbCommand.Parameters("@RETURN_VALUE").Value) Then resultado = CShort(dbCommand.Parameters("@RETURN_VALUE").Value)
-        dbConnection.Close()
+        Try
+            dbCommand.ExecuteNonQuery()
+
+            ' CShort narrows the return code, so a code outside the Short range throws
+            ' OverflowException instead of being returned.
+            If Not IsDBNull(dbCommand.Parameters("@RETURN_VALUE").Value) Then resultado = CShort(dbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            dbConnection.Close()
+        End Try
         Return resultado
 
     End Function
@@ -105,6 +108,7 @@ Partial Public Class Modifica
                 dbConnection.Open()
             Catch sqlex As SqlException
                 MessageBox.Show(sqlex.Message)
+                Throw
             End Try
         End If
         Dim dbCommand As New SqlCommand()
@@ -137,12 +141,15 @@ Partial Public Class Modifica
         dbCommand.Parameters.Add(pReturnValue)
 
 
-        dbCommand.ExecuteNonQuery()
-
         Dim resultado As Integer = 0
-        ' As in ActualizaCaja, a return code outside the Short range throws OverflowException.
-        If Not IsDBNull(dbCommand.Parameters("@RETURN_VALUE").Value) Then resultado = CShort(dbCommand.Parameters("@RETURN_VALUE").Value)
-        dbConnection.Close()
+        Try
+            dbCommand.ExecuteNonQuery()
+
+            ' As in ActualizaCaja, a return code outside the Short range throws OverflowException.
+            If Not IsDBNull(dbCommand.Parameters("@RETURN_VALUE").Value) Then resultado = CShort(dbCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            dbConnection.Close()
+        End Try
         Return resultado
 
     End Function
