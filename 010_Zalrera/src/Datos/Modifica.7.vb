@@ -113,9 +113,9 @@ Partial Public Class Modifica
 
         Catch en As System.Data.SqlClient.SqlException
             ' Only a SqlException raised while opening is caught, and it is shown to the user in a
-            ' message box. The method does not return at this point. It goes on to build and run
-            ' the command, and that call needs an open connection.
+            ' message box and then passed on to the caller.
             MessageBox.Show(en.Message)
+            Throw
         End Try
 
 
@@ -566,15 +566,18 @@ Partial Public Class Modifica
 
         ' The affected row count from ExecuteNonQuery is discarded. The caller only gets the
         ' procedure's return code.
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
 
-        ' The return code is converted to Short before it is widened back to Integer. The
-        ' procedure must therefore return a value from -32768 to 32767. Anything outside that
-        ' range throws an OverflowException here instead of being returned.
-        iValorDevuelto = CType(cm.Parameters("@RETURN_VALUE").Value, Short)
-        ' The connection is closed only after the call succeeds and the return code has been read.
-        ' If Open, ExecuteNonQuery or the conversion throws, execution never reaches this line.
-        cn.Close()
+            ' The return code is converted to Short before it is widened back to Integer. The
+            ' procedure must therefore return a value from -32768 to 32767. Anything outside that
+            ' range throws an OverflowException here instead of being returned.
+            iValorDevuelto = CType(cm.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            ' The connection is closed after the return code has been read, or when ExecuteNonQuery
+            ' or the conversion throws. If Open throws, execution never reaches this line.
+            cn.Close()
+        End Try
         Return (iValorDevuelto)
     End Function
 
