@@ -10,9 +10,10 @@ Partial Public Class Modifica
         Try
             If Sqlcn.State <> ConnectionState.Open Then Sqlcn.Open()
         Catch ex As SqlClient.SqlException
-            ' Only SqlException is caught and shown to the user, and execution then carries on to
-            ' build the command. Any other exception from Open goes straight to the caller.
+            ' Only SqlException is caught and shown to the user, and it is then passed on to the
+            ' caller. Any other exception from Open goes straight to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Sqlcm As New SqlClient.SqlCommand
 
@@ -259,15 +260,18 @@ Partial Public Class Modifica
         ' The return value is filled in only after the procedure finishes. The row count that
         ' ExecuteNonQuery returns is ignored, so only the procedure's return code reports the
         ' outcome.
-        Sqlcm.ExecuteNonQuery()
+        Try
+            Sqlcm.ExecuteNonQuery()
 
-        ' CShort narrows the Integer code to 16 bits, so the procedure's code must lie between
-        ' -32768 and 32767. A code such as 40000 raises OverflowException here instead of being
-        ' returned.
-        ActualizaFacturaVentas1 = CShort(Sqlcm.Parameters.Item("@RETURN_VALUE").Value)
-        ' Under the default SqlClient pooling, Close hands the connection back to the pool rather
-        ' than ending the session with the server.
-        Sqlcn.Close()
+            ' CShort narrows the Integer code to 16 bits, so the procedure's code must lie between
+            ' -32768 and 32767. A code such as 40000 raises OverflowException here instead of being
+            ' returned.
+            ActualizaFacturaVentas1 = CShort(Sqlcm.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Under the default SqlClient pooling, Close hands the connection back to the pool rather
+            ' than ending the session with the server.
+            Sqlcn.Close()
+        End Try
     End Function
 
 End Class
