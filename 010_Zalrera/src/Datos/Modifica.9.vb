@@ -19,12 +19,13 @@ Namespace Datos
             Dim RetVal As Int16
             Try
                 ' Only SqlException is caught while opening. It is shown to the user in a message
-                ' box and is not rethrown, so execution goes on to build and run the command.
+                ' box and then rethrown to the caller.
                 If cnn.State <> ConnectionState.Open Then
                     cnn.Open()
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
             Dim cmp As New SqlCommand
             cmp.Connection = cnn
@@ -487,14 +488,16 @@ Namespace Datos
             ' Errors raised inside the procedure surface here as SqlException and reach the
             ' caller, because this method does not catch them. The return status is filled in only
             ' after the call completes.
-            cmp.ExecuteNonQuery()
-            ' The value is read by the same name it was added under. Renaming one without the
-            ' other makes the lookup fail at run time.
-            RetVal = cmp.Parameters("@RETURN_VALUE").Value
-
-            ' Closing returns the connection to the ADO.NET pool. The return value has already
-            ' been copied into RetVal, so closing does not affect what is returned.
-            cnn.Close()
+            Try
+                cmp.ExecuteNonQuery()
+                ' The value is read by the same name it was added under. Renaming one without the
+                ' other makes the lookup fail at run time.
+                RetVal = cmp.Parameters("@RETURN_VALUE").Value
+            Finally
+                ' Closing returns the connection to the ADO.NET pool. The return value has already
+                ' been copied into RetVal, so closing does not affect what is returned.
+                cnn.Close()
+            End Try
             Return RetVal
         End Function
 
