@@ -27,9 +27,8 @@ Dim ConexionSql As New SqlClient.SqlConnection(CadenaConexion)
   
 
 
-        ' Only a SqlException raised while opening is caught. It is shown to the user and
-        ' execution continues to the command setup and ExecuteNonQuery, which require an open
-        ' connection.
+        ' Only a SqlException raised while opening is caught. It is shown to the user and then
+        ' passed on to the caller.
         Try
             If ConexionSql.State <> ConnectionState.Open Then
                 ConexionSql.Open()
@@ -38,6 +37,7 @@ Dim ConexionSql As New SqlClient.SqlConnection(CadenaConexion)
             ' MessageBox.Show blocks until the user dismisses it, so this data method waits on the
             ' UI at this point.
             MessageBox.Show(sqlex.Message)
+            Throw
 
         End Try
 
