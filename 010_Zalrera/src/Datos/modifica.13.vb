@@ -25,10 +25,10 @@ Partial Public Class Modifica
                 conn.Open()
             End If
         Catch exepted As SqlException
-            ' Only a SqlException from Open is caught here. The message is shown to the user,
-            ' nothing is rethrown, and the method goes on to build and run the command on that
-            ' connection.
+            ' Only a SqlException from Open is caught here. The message is shown to the user and
+            ' the exception is then rethrown.
             MessageBox.Show(exepted.Message)
+            Throw
         End Try
 
         Dim _SqlCommand As New SqlCommand
@@ -461,16 +461,19 @@ Partial Public Class Modifica
         Parameter51x.Direction = ParameterDirection.ReturnValue
         _SqlCommand.Parameters.Add(Parameter51x)
 
+        Dim resultado As Integer
         '' ejecutar sentencia de actualizacion
-        _SqlCommand.ExecuteNonQuery()
-        ' The procedure returns an int, but it is converted to Int16 here. A return code outside
-        ' -32768 to 32767, for example 40000, throws an OverflowException instead of being
-        ' returned.
-        Dim resultado As Integer = CType(_SqlCommand.Parameters("@RETURN_VALUE").Value, Int16)
-
-        ' Reached only when the call and the conversion above succeed. An exception thrown before
-        ' this point leaves the method before the connection is closed.
-        conn.Close()
+        Try
+            _SqlCommand.ExecuteNonQuery()
+            ' The procedure returns an int, but it is converted to Int16 here. A return code outside
+            ' -32768 to 32767, for example 40000, throws an OverflowException instead of being
+            ' returned.
+            resultado = CType(_SqlCommand.Parameters("@RETURN_VALUE").Value, Int16)
+        Finally
+            ' Reached whether or not the call and the conversion above succeed, so the connection is
+            ' closed before any exception leaves the method.
+            conn.Close()
+        End Try
 
         ' The meaning of this code is set by the procedure. This method passes it back unchanged.
         Return resultado
