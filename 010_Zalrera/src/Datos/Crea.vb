@@ -20,36 +20,39 @@ Partial Public Class Crea
                 Conexion.Open()
             End If
         Catch ex As SqlClient.SqlException
-            ' A failed Open is only shown to the user and execution continues. ExecuteReader below
-            ' then throws InvalidOperationException because the connection is not open.
+            ' A failed Open is shown to the user and then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
-        Dim DR As SqlClient.SqlDataReader = Comando.ExecuteReader
+        Try
+            Dim DR As SqlClient.SqlDataReader = Comando.ExecuteReader
 
-        ' Every row is read. Unlike CreaBD, this loop does not stop at the first match, so with
-        ' several matching rows the last one decides the result.
-        While DR.Read
+            ' Every row is read. Unlike CreaBD, this loop does not stop at the first match, so with
+            ' several matching rows the last one decides the result.
+            While DR.Read
 
-            ' Both sides are trimmed, so leading or trailing spaces in NombreBD or in the column
-            ' never prevent a match.
-            If Trim(DR.GetSqlString(0).ToString) = Trim(NombreBD) Then
-                Select Case Accion
-                    Case 0
-                        Existe = True
-                    Case 1
-                        ' CreaBD runs on this same connection, and the state the connection is in
-                        ' at this point decides which branch it takes. Its return value replaces
-                        ' Existe.
-                        Existe = CreaBD(NombreBD, Servidor, Conexion)
-                End Select
+                ' Both sides are trimmed, so leading or trailing spaces in NombreBD or in the column
+                ' never prevent a match.
+                If Trim(DR.GetSqlString(0).ToString) = Trim(NombreBD) Then
+                    Select Case Accion
+                        Case 0
+                            Existe = True
+                        Case 1
+                            ' CreaBD runs on this same connection, and the state the connection is in
+                            ' at this point decides which branch it takes. Its return value replaces
+                            ' Existe.
+                            Existe = CreaBD(NombreBD, Servidor, Conexion)
+                    End Select
 
-            End If
+                End If
 
-        End While
+            End While
 
-        DR.Close()
-        Conexion.Close()
+            DR.Close()
+        Finally
+            Conexion.Close()
+        End Try
 
         Return Existe
 
@@ -155,9 +158,9 @@ Partial Public Class Crea
             End If
 
         Catch ex As SqlClient.SqlException
-            ' Only reported to the user. ExecuteNonQuery below then throws
-            ' InvalidOperationException on the unopened connection.
+            ' Reported to the user, then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -188,13 +191,12 @@ Partial Public Class Crea
         ParamRETURN_VALUE1.Direction = ParameterDirection.ReturnValue
         Comando1.Parameters.Add(ParamRETURN_VALUE1)
 
-        Comando1.ExecuteNonQuery()
-        ' CShort narrows the procedure's Int return value to 16 bits before it is widened back to
-        ' Integer. A return value outside -32768 to 32767, such as 40000, raises OverflowException
-        ' instead of being returned.
-        Resultado = CShort(Comando1.Parameters.Item("@RETURN_VALUE").Value)
-
-        ConexionInterna1.Close()
+        Try
+            Comando1.ExecuteNonQuery()
+            Resultado = CInt(Comando1.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ConexionInterna1.Close()
+        End Try
 
         Return Resultado
 
@@ -231,9 +233,9 @@ Partial Public Class Crea
             End If
 
         Catch ex As SqlClient.SqlException
-            ' Only reported to the user. ExecuteNonQuery below then throws
-            ' InvalidOperationException on the unopened connection.
+            ' Reported to the user, then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -791,14 +793,16 @@ Partial Public Class Crea
         ParamRETURN_VALUE2.Direction = ParameterDirection.ReturnValue
         Comando2.Parameters.Add(ParamRETURN_VALUE2)
 
-        Comando2.ExecuteNonQuery()
+        Try
+            Comando2.ExecuteNonQuery()
 
-        ' Same narrowing as in the other methods: the Int return value must lie between -32768 and
-        ' 32767, or CShort throws OverflowException.
-        Resultado = CShort(Comando2.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' The connection is opened and closed inside this method, so the caller never shares it.
-        ConexionInterna2.Close()
+            ' The Int return value must lie between -32768 and 32767, or CShort throws
+            ' OverflowException.
+            Resultado = CShort(Comando2.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' The connection is opened and closed inside this method, so the caller never shares it.
+            ConexionInterna2.Close()
+        End Try
 
         Return Resultado
 
@@ -822,9 +826,9 @@ Partial Public Class Crea
             End If
 
         Catch ex As SqlClient.SqlException
-            ' Only reported to the user. ExecuteNonQuery below then throws
-            ' InvalidOperationException on the unopened connection.
+            ' Reported to the user, then passed on to the caller.
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -859,13 +863,14 @@ Partial Public Class Crea
         ParamRETURN_VALUE1.Direction = ParameterDirection.ReturnValue
         Comando1.Parameters.Add(ParamRETURN_VALUE1)
 
-        Comando1.ExecuteNonQuery()
-        ' The return value must fit in 16 bits, or CShort throws OverflowException.
-        Resultado = CShort(Comando1.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' Closing here keeps one connection per call. Every call opens a new one from
-        ' CadenaConexion.
-        ConexionInterna1.Close()
+        Try
+            Comando1.ExecuteNonQuery()
+            Resultado = CInt(Comando1.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Closing here keeps one connection per call. Every call opens a new one from
+            ' CadenaConexion.
+            ConexionInterna1.Close()
+        End Try
         Return Resultado
     End Function
 
