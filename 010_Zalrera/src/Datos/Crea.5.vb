@@ -14,13 +14,14 @@ Partial Public Class Crea
         Dim conn As New SqlClient.SqlConnection(CadenaConexion)
         Dim Llave As Integer
         ' Only a SqlException thrown by Open is caught. Its message is shown to the user, and the
-        ' method then goes on to build and run the command.
+        ' exception is then passed on to the caller.
         Try
             If conn.State <> ConnectionState.Open Then
                 conn.Open()
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmnd As New SqlClient.SqlCommand
@@ -58,10 +59,13 @@ Partial Public Class Crea
         ' The return parameter is filled only when execution finishes, so it is read after this
         ' call. The row count that ExecuteNonQuery returns is not used. The key comes only from
         ' RETURN.
-        cmnd.ExecuteNonQuery()
-        Llave = CShort(cmnd.Parameters("@RETURN_VALUE").Value)
-        ' When pooling is on, Close gives the connection back to the pool.
-        conn.Close()
+        Try
+            cmnd.ExecuteNonQuery()
+            Llave = CInt(cmnd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' When pooling is on, Close gives the connection back to the pool.
+            conn.Close()
+        End Try
 
         Return Llave
     End Function
@@ -83,6 +87,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmnd As New SqlClient.SqlCommand
@@ -98,9 +103,12 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmnd.Parameters.Add(RETURN_VALUE)
 
-        cmnd.ExecuteNonQuery()
-        Llave = CShort(cmnd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            cmnd.ExecuteNonQuery()
+            Llave = CInt(cmnd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
 
         Return Llave
 
@@ -123,6 +131,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmnd As New SqlClient.SqlCommand
@@ -142,9 +151,12 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmnd.Parameters.Add(RETURN_VALUE)
 
-        cmnd.ExecuteNonQuery()
-        Llave = CShort(cmnd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            cmnd.ExecuteNonQuery()
+            Llave = CInt(cmnd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
 
         Return Llave
 
@@ -169,6 +181,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmnd As New SqlClient.SqlCommand
@@ -201,9 +214,12 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmnd.Parameters.Add(RETURN_VALUE)
 
-        cmnd.ExecuteNonQuery()
-        Llave = CShort(cmnd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            cmnd.ExecuteNonQuery()
+            Llave = CInt(cmnd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
 
         Return Llave
 
@@ -250,6 +266,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmnd As New SqlClient.SqlCommand
@@ -363,9 +380,12 @@ Partial Public Class Crea
         RETURN_VALUE.Direction = ParameterDirection.ReturnValue
         cmnd.Parameters.Add(RETURN_VALUE)
 
-        cmnd.ExecuteNonQuery()
-        Llave = CShort(cmnd.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            cmnd.ExecuteNonQuery()
+            Llave = CInt(cmnd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
 
         Return Llave
 
@@ -420,6 +440,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmnd As New SqlClient.SqlCommand
@@ -590,10 +611,13 @@ Partial Public Class Crea
 
         Dim llave As Integer
 
-        cmnd.ExecuteNonQuery()
+        Try
+            cmnd.ExecuteNonQuery()
 
-        llave = 0
-        conn.Close()
+            llave = 0
+        Finally
+            conn.Close()
+        End Try
 
         Return llave
 
