@@ -15,12 +15,13 @@ Partial Public Class Crea
 
 
         Dim cn As New SqlConnection(CadenaConexion)
-        ' A SqlException while opening is only shown to the user and not rethrown, so execution
-        ' carries on to the command below.
+        ' A SqlException while opening is shown to the user and then rethrown, so the command
+        ' below never runs on a closed connection.
         Try
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cmd As New System.Data.SqlClient.SqlCommand
@@ -192,12 +193,15 @@ Partial Public Class Crea
         Dim parReturn As New SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int)
         parReturn.Direction = System.Data.ParameterDirection.ReturnValue
         cmd.Parameters.Add(parReturn)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' CBool maps any nonzero code to True and CInt(True) is -1 in VB, so a procedure return of
-        ' 1 or 5 both yield -1. Callers get only that success flag, not the code itself.
-        valor = CInt(CBool(cmd.Parameters("@RETURN_VALUE").Value))
-        cn.Close()
+            ' CBool maps any nonzero code to True and CInt(True) is -1 in VB, so a procedure return of
+            ' 1 or 5 both yield -1. Callers get only that success flag, not the code itself.
+            valor = CInt(CBool(cmd.Parameters("@RETURN_VALUE").Value))
+        Finally
+            cn.Close()
+        End Try
         Return valor
     End Function
 
