@@ -46,6 +46,7 @@ Partial Public Class Crea
             If Conn.State <> ConnectionState.Open Then Conn.Open()
         Catch mySqlEx As SqlException
             MessageBox.Show(mySqlEx.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conn
@@ -387,12 +388,15 @@ Partial Public Class Crea
 
         ' Errors raised inside the procedure surface here as SqlException, outside the Try above.
         ' Any rows the procedure returns are discarded.
-        cmd.ExecuteNonQuery()
-        ' The return value is only filled in after ExecuteNonQuery has run. It arrives as an
-        ' Object holding an Int and is narrowed into a Short, so a code outside -32768 to 32767
-        ' raises OverflowException here instead of being returned.
-        RetError = cmd.Parameters.Item("@RETURN_VALUE").Value
-        Conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The return value is only filled in after ExecuteNonQuery has run. It arrives as an
+            ' Object holding an Int and is narrowed into a Short, so a code outside -32768 to 32767
+            ' raises OverflowException here instead of being returned.
+            RetError = cmd.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            Conn.Close()
+        End Try
         Return RetError
     End Function
 #End Region
