@@ -12,7 +12,8 @@ Namespace Datos
             Dim sqlConexion As New SqlConnection(CadenaConexion)
 
             ' Only a SqlException raised while opening is caught, and its message goes to the user
-            ' in a message box. An exception of any other type from Open propagates to the caller.
+            ' in a message box before it is passed on. An exception of any other type from Open
+            ' propagates to the caller.
             Try
                 ' A newly constructed SqlConnection starts closed, so this check leads to Open on
                 ' every call.
@@ -21,6 +22,7 @@ Namespace Datos
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             Dim Sqlcmd As New SqlCommand
@@ -314,7 +316,11 @@ Namespace Datos
             ' The row count returned by ExecuteNonQuery is not used. An error raised inside the
             ' procedure surfaces as an exception from this call, which lies outside the Try block
             ' above and so reaches the caller.
-            Sqlcmd.ExecuteNonQuery()
+            Try
+                Sqlcmd.ExecuteNonQuery()
+            Finally
+                sqlConexion.Close()
+            End Try
 
         End Function
 
