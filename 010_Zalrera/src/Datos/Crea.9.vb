@@ -81,6 +81,7 @@ Partial Public Class Crea
             End If
         Catch myerror As SqlClient.SqlException
             MessageBox.Show(myerror.Message)
+            Throw
         End Try
 
         Cmd = New SqlClient.SqlCommand
@@ -350,15 +351,17 @@ Partial Public Class Crea
 
         ' Result sets from the procedure are discarded. A procedure error with severity above 10
         ' raises SqlException to the caller.
-        Cmd.ExecuteNonQuery()
+        Try
+            Cmd.ExecuteNonQuery()
 
-        ' CShort narrows the Int return code to Short before it is widened back to Integer, so a
-        ' code outside -32768 to 32767 raises OverflowException instead of being returned.
-        Ret = CShort(Cmd.Parameters("@RETURN_VALUE").Value)
-
-        ' With connection pooling on, Close returns the connection to the pool rather than ending
-        ' the session.
-        Conexion.Close()
+            ' CShort narrows the Int return code to Short before it is widened back to Integer, so a
+            ' code outside -32768 to 32767 raises OverflowException instead of being returned.
+            Ret = CShort(Cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' With connection pooling on, Close returns the connection to the pool rather than ending
+            ' the session.
+            Conexion.Close()
+        End Try
 
         Return Ret
     End Function
