@@ -37,10 +37,10 @@ Partial Public Class Crea
                 objConexion.Open()
             End If
         Catch e As SqlClient.SqlException
-            ' When Open fails, the message is shown and execution carries on with a closed
-            ' connection. ExecuteNonQuery below then throws InvalidOperationException to the
-            ' caller instead of running the procedure.
+            ' When Open fails, the message is shown and the exception is passed on to the caller
+            ' instead of running the procedure.
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         ' The procedure's Int return value is stored in a Short. A value outside -32768 to 32767
@@ -511,12 +511,15 @@ Partial Public Class Crea
 
         ' No result set is read. The only output used is the return value, and any error raised by
         ' the procedure reaches the caller as a SqlException.
-        objComando.ExecuteNonQuery()
+        Try
+            objComando.ExecuteNonQuery()
 
-        ' The return value is filled in only after execution completes, so it must be read after
-        ' ExecuteNonQuery and not before.
-        codigo = objComando.Parameters("@RETURN_VALUE").Value
-        objConexion.Close()
+            ' The return value is filled in only after execution completes, so it must be read after
+            ' ExecuteNonQuery and not before.
+            codigo = objComando.Parameters("@RETURN_VALUE").Value
+        Finally
+            objConexion.Close()
+        End Try
         Return codigo
 
     End Function
