@@ -11,14 +11,15 @@ Partial Public Class Crea
     ''' </summary>
     Public Function NuevoPrevistoCompras1(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, Optional ByVal Fecha As Date = #1/1/2000#, Optional ByVal descripcion As String = "", Optional ByVal previstoanual As Double = 0.0, Optional ByVal periodo As Integer = 0) As Integer
         Dim Conexion As New SqlConnection(CadenaConexion)
-        ' Only SqlException is caught, and the user sees its message. Execution then goes on to
-        ' build and run the command whether or not the connection opened.
+        ' Only SqlException is caught, and the user sees its message. It is then passed on to the
+        ' caller, so the command is built and run only when the connection opened.
         Try
             If (Conexion.State <> ConnectionState.Open) Then
                 Conexion.Open()
             End If
         Catch SQLexc As SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -76,14 +77,17 @@ Partial Public Class Crea
 
         ' With CommandType.StoredProcedure the parameters are passed by name. The order of the Add
         ' calls does not matter, but every name must match a parameter the procedure declares.
-        cmd.ExecuteNonQuery()
+        Dim RetornoProc As Integer
+        Try
+            cmd.ExecuteNonQuery()
 
-        ' The return value comes back boxed as an Int32 and is narrowed to Short before it widens
-        ' to Integer. The procedure's code must therefore lie between -32768 and 32767; a code of
-        ' 40000 raises OverflowException here instead of being returned.
-        Dim RetornoProc As Integer = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-
-        Conexion.Close()
+            ' The return value comes back boxed as an Int32 and is narrowed to Short before it widens
+            ' to Integer. The procedure's code must therefore lie between -32768 and 32767; a code of
+            ' 40000 raises OverflowException here instead of being returned.
+            RetornoProc = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            Conexion.Close()
+        End Try
 
         Return RetornoProc
     End Function
@@ -97,14 +101,15 @@ Partial Public Class Crea
     Public Function NuevoPedidoVentasL(ByVal CadenaConexion As String, ByVal Ejercicio As Integer, ByVal Centro As Integer, ByVal Serie As String, ByVal Numero As Integer, ByVal Cliente As Integer, ByVal Nli As Integer, ByVal Articulo As String, ByVal Descripcion As String, ByVal Cantidad As Double, ByVal Precio As Double, ByVal Dto As Double, ByVal Dtolinea As Double, ByVal Comision1 As Double, ByVal Comision2 As Double, ByVal Idpverde As Integer, ByVal Iva As Integer, ByVal Idalmacen As Integer, ByVal Dtokilo As Double, ByVal Dtoeuros As Double, ByVal Comisioneuros1 As Double, ByVal Comisioneuros2 As Double, ByVal Canservida As Double, ByVal Lineacompleta As Boolean, ByVal Cajas As Integer, ByVal Largo As Double, ByVal Ancho As Double, ByVal Alto As Double, ByVal Nserie As String, ByVal Idtalla As Integer, ByVal Idcolor As Integer, ByVal idmodelo As Integer, ByVal Idacabado As Integer, ByVal Idplaca As Integer, ByVal Suplemento As Double, ByVal Tipo As Integer, ByVal Cantidadb As Double, ByVal Idpartida As Integer, ByVal Idincidencia As Integer, ByVal Peso As Double, ByVal Idembalaje As Integer, ByVal Descripcion2 As String, ByVal Observaciones As String, ByVal Idarticulo2 As String, ByVal Seriedoc As String, ByVal Numerodoc As Integer, ByVal Idusuario As Integer, ByVal Fijo As Boolean, ByVal Marco As Boolean, ByVal lateralizquierdoalto As Double, ByVal lateralizquierdoancho As Double, ByVal lateralderechoalto As Double, ByVal lateralderechoancho As Double, ByVal frontalalto As Double, ByVal frontalancho As Double, ByVal tipomarco As Integer, ByVal tipoplegable As Integer, ByVal plegablederechoalto As Double, ByVal plegablederechoancho As Double, ByVal plegableizquierdoalto As Double, ByVal plegableizquierdoancho As Double, ByVal ruta As String, ByVal lateralfijoanguloalto As Double, ByVal lateralfijoanguloancho As Double, ByVal lateralfijofrontalalto As Double, ByVal lateralfijofrontalancho As Double, ByVal serieticke As String, ByVal numeroticke As Integer, ByVal serieoferta As String, ByVal numerooferta As Integer, ByVal seriepedido As String, ByVal numeropedido As Integer, ByVal seriealbaran As String, ByVal numeroalbaran As Integer, ByVal seriefactura As String, ByVal numerofactura As Integer) As Integer
 
         Dim Conexion As New SqlConnection(CadenaConexion)
-        ' As in the purchase forecast call, only SqlException is caught and shown, and the command
-        ' is still built and run afterwards.
+        ' As in the purchase forecast call, only SqlException is caught and shown, and it is then
+        ' passed on to the caller.
         Try
             If (Conexion.State <> ConnectionState.Open) Then
                 Conexion.Open()
             End If
         Catch SQLexc As SqlException
             MessageBox.Show(SQLexc.Message)
+            Throw
         End Try
         Dim cmd As New SqlCommand
         cmd.Connection = Conexion
@@ -427,12 +432,15 @@ Partial Public Class Crea
         ReturnValue.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(ReturnValue)
 
-        cmd.ExecuteNonQuery()
-        ' The same Short range applies here: a return code outside -32768 to 32767 raises
-        ' OverflowException.
-        Dim RetornoProc As Integer = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
-
-        Conexion.Close()
+        Dim RetornoProc As Integer
+        Try
+            cmd.ExecuteNonQuery()
+            ' The same Short range applies here: a return code outside -32768 to 32767 raises
+            ' OverflowException.
+            RetornoProc = CType(cmd.Parameters("@RETURN_VALUE").Value, Short)
+        Finally
+            Conexion.Close()
+        End Try
 
         Return RetornoProc
     End Function
