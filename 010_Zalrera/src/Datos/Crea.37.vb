@@ -15,6 +15,7 @@ Partial Public Class Crea
             End If
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         Dim cm As SqlCommand = New SqlCommand
@@ -144,14 +145,17 @@ Partial Public Class Crea
         cm.Parameters.Add(ParamReturnValue)
         ' The return value is filled in only once execution completes, so it must be read after
         ' this call.
-        cm.ExecuteNonQuery()
-        ' The procedure's RETURN code lands here, not a row count. CShort narrows it to 16 bits
-        ' first, so a code outside -32768 to 32767 raises an OverflowException instead of being
-        ' returned. A code inside that range comes back unchanged as an Integer.
-        RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        ' Closing hands the connection back to the pool for the next call with the same connection
-        ' string.
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The procedure's RETURN code lands here, not a row count. CShort narrows it to 16 bits
+            ' first, so a code outside -32768 to 32767 raises an OverflowException instead of being
+            ' returned. A code inside that range comes back unchanged as an Integer.
+            RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Closing hands the connection back to the pool for the next call with the same connection
+            ' string.
+            cn.Close()
+        End Try
         Return RowsAffected
     End Function
     ''' <summary>
@@ -168,6 +172,7 @@ Partial Public Class Crea
             End If
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         Dim cm As SqlCommand = New SqlCommand
@@ -347,11 +352,14 @@ Partial Public Class Crea
         Dim ParamReturnValue As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParamReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(ParamReturnValue)
-        cm.ExecuteNonQuery()
-        ' The same 16-bit narrowing applies: a RETURN code outside -32768 to 32767 raises an
-        ' OverflowException.
-        RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The same 16-bit narrowing applies: a RETURN code outside -32768 to 32767 raises an
+            ' OverflowException.
+            RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
         Return RowsAffected
     End Function
     ''' <summary>
@@ -367,6 +375,7 @@ Partial Public Class Crea
             End If
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         Dim cm As SqlCommand = New SqlCommand
@@ -396,10 +405,12 @@ Partial Public Class Crea
         Dim ParamReturnValue As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParamReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(ParamReturnValue)
-        cm.ExecuteNonQuery()
-        ' The same 16-bit narrowing applies here as in the other methods.
-        RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            RowsAffected = CInt(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
         Return RowsAffected
     End Function
     Public Function NuevoCuenta(ByVal CadenaConexion As String, ByVal cuenta As String, ByVal descripcion As String, ByVal ejercicio As Integer, ByVal de1 As Double, ByVal de2 As Double, ByVal de3 As Double, ByVal de4 As Double, ByVal de5 As Double, ByVal de6 As Double, ByVal de7 As Double, ByVal de8 As Double, ByVal de9 As Double, ByVal de10 As Double, ByVal de11 As Double, ByVal de12 As Double, ByVal ha1 As Double, ByVal ha2 As Double, ByVal ha3 As Double, ByVal ha4 As Double, ByVal ha5 As Double, ByVal ha6 As Double, ByVal ha7 As Double, ByVal ha8 As Double, ByVal ha9 As Double, ByVal ha10 As Double, ByVal ha11 As Double, ByVal ha12 As Double, ByVal de1b As Double, ByVal de2b As Double, ByVal de3b As Double, ByVal de4b As Double, ByVal de5b As Double, ByVal de6b As Double, ByVal de7b As Double, ByVal de8b As Double, ByVal de9b As Double, ByVal de10b As Double, ByVal de11b As Double, ByVal de12b As Double, ByVal ha1b As Double, ByVal ha2b As Double, ByVal ha3b As Double, ByVal ha4b As Double, ByVal ha5b As Double, ByVal ha6b As Double, ByVal ha7b As Double, ByVal ha8b As Double, ByVal ha9b As Double, ByVal ha10b As Double, ByVal ha11b As Double, ByVal ha12b As Double, ByVal deapertura As Double, ByVal haapertura As Double, ByVal deapertur2 As Double, ByVal haapertur2 As Double, ByVal deregula As Double, ByVal haregula As Double, ByVal deregulab As Double, ByVal haregulab As Double, ByVal decierre As Double, ByVal hacierre As Double, ByVal decierreb As Double, ByVal hacierreb As Double, ByVal observaciones As String, ByVal tipo As Integer) As Integer
@@ -411,6 +422,7 @@ Partial Public Class Crea
             End If
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         Dim cm As SqlCommand = New SqlCommand
@@ -691,10 +703,13 @@ Partial Public Class Crea
         Dim ParamReturnValue As SqlParameter = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParamReturnValue.Direction = ParameterDirection.ReturnValue
         cm.Parameters.Add(ParamReturnValue)
-        cm.ExecuteNonQuery()
-        ' The same 16-bit narrowing applies here as in the other methods.
-        RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            cm.ExecuteNonQuery()
+            ' The same 16-bit narrowing applies here as in the other methods.
+            RowsAffected = CShort(cm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
         Return RowsAffected
     End Function
 End Class
