@@ -26,6 +26,7 @@ Partial Public Class Crea
             If conn.State <> ConnectionState.Open Then conn.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim comm As New SqlCommand
@@ -631,15 +632,18 @@ Partial Public Class Crea
         ' Nothing is read from result sets. Only the RETURN code is used, so any rows the
         ' procedure selects are discarded. A SqlException raised by the procedure propagates to
         ' the caller from this line.
-        comm.ExecuteNonQuery()
-        ' CShort narrows the return code to the 16-bit range before the function widens it back to
-        ' Integer. A procedure returning 40000, for example, raises OverflowException here even
-        ' though it fits in @RETURN_VALUE. Assigning to the function name sets the value that the
-        ' function returns.
-        NuevoExpediente = CShort(comm.Parameters("@RETURN_VALUE").Value)
-        ' Close returns the underlying connection to the SqlClient pool when pooling is on, which
-        ' is the default.
-        conn.Close()
+        Try
+            comm.ExecuteNonQuery()
+            ' CShort narrows the return code to the 16-bit range before the function widens it back to
+            ' Integer. A procedure returning 40000, for example, raises OverflowException here even
+            ' though it fits in @RETURN_VALUE. Assigning to the function name sets the value that the
+            ' function returns.
+            NuevoExpediente = CShort(comm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close returns the underlying connection to the SqlClient pool when pooling is on, which
+            ' is the default.
+            conn.Close()
+        End Try
 
     End Function
 
