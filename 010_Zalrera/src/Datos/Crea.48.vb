@@ -25,6 +25,7 @@ Partial Public Class Crea
             End If
         Catch sqlexc As SqlException
             MessageBox.Show(sqlexc.Message)
+            Throw
         End Try
         Dim cmd As SqlCommand = New SqlCommand
         cmd.Connection = Connection
@@ -218,11 +219,14 @@ Partial Public Class Crea
         cmd.Parameters.Add(prmValueRetorno)
 
         ' Any rows the procedure selects are discarded. Only the return status is used.
-        cmd.ExecuteNonQuery()
-        'obtenemos el valor de retorno
-        NuevoMatriculacion = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Int16)
-        ' The connection is closed only when every step above finished without an exception.
-        Connection.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            'obtenemos el valor de retorno
+            NuevoMatriculacion = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Int16)
+        Finally
+            ' The connection is closed even when a step above threw an exception.
+            Connection.Close()
+        End Try
     End Function
 
 #End Region
@@ -243,6 +247,7 @@ Partial Public Class Crea
             End If
         Catch sqlexc As SqlException
             MessageBox.Show(sqlexc.Message)
+            Throw
         End Try
         Dim cmd As SqlCommand = New SqlCommand
         cmd.Connection = Connection
@@ -306,11 +311,14 @@ Partial Public Class Crea
         prmValueRetorno.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(prmValueRetorno)
 
-        cmd.ExecuteNonQuery()
-        'obtenemos el valor de retorno
-        NuevoPuerto = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Int16)
-        ' The connection is closed only when nothing above threw.
-        Connection.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            'obtenemos el valor de retorno
+            NuevoPuerto = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Integer)
+        Finally
+            ' The connection is closed even when something above threw.
+            Connection.Close()
+        End Try
     End Function
 
 #End Region
