@@ -18,9 +18,8 @@ Partial Public Class Crea
         ' before the Try below, so it goes straight to the caller.
         Dim conx1 As SqlConnection = New SqlConnection(CadenaConexion)
 
-        ' Only SqlException from Open is caught. After the message box the method carries on with
-        ' a connection that is not open, and ExecuteNonQuery then throws InvalidOperationException
-        ' to the caller.
+        ' Only SqlException from Open is caught. After the message box it is passed on to the
+        ' caller.
         Try
             ' A connection that was just built is always Closed, so this test passes and Open runs
             ' on every call.
@@ -29,6 +28,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Holds the procedure's return value. Despite the name, nothing here counts rows.
@@ -830,16 +830,15 @@ Partial Public Class Crea
         ' The row count that ExecuteNonQuery reports is discarded. The return value parameter is
         ' filled only once this call completes. An error raised inside the procedure surfaces here
         ' as a SqlException and propagates to the caller.
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
 
-        ' CShort narrows the Int32 return value to 16 bits before it widens back to Integer. The
-        ' procedure must therefore return a value between -32768 and 32767; a return of 40000
-        ' throws OverflowException here.
-        filas = CShort(comando.Parameters("@RETURN_VALUE").Value)
-
-        ' This line runs only when execution completed. Under the default pooling, Close returns
-        ' the connection to the pool rather than ending it.
-        conx1.Close()
+            filas = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' This line runs whether or not execution completed. Under the default pooling, Close
+            ' returns the connection to the pool rather than ending it.
+            conx1.Close()
+        End Try
 
         ' The meaning of this value, whether a status or a new id, is set by the procedure, not by
         ' this method.
