@@ -26,17 +26,16 @@ Partial Public Class Crea
                 cnn.Open()
             End If
         Catch eSql As SqlClient.SqlException
-            ' Only SqlException is caught here. It is shown to the user in a message box and not
-            ' rethrown, so control moves on to build and run the command. Any other exception from
-            ' Open goes straight to the caller.
+            ' Only SqlException is caught here. It is shown to the user in a message box and then
+            ' rethrown, so the command is not built or run. Any other exception from Open goes
+            ' straight to the caller.
             MessageBox.Show(eSql.Message)
+            Throw
         End Try
 
         ' Creamos el objeto que contiene la información de ejecución del SP
         Dim Comm As New SqlClient.SqlCommand()
-        ' Holds the procedure's return code. It is read back through CType(..., Short) and then
-        ' widened to Integer, so a code outside -32768 to 32767 throws OverflowException instead
-        ' of being returned. For example, 40000 throws, while -1 comes back as -1.
+        ' Holds the procedure's return code.
         Dim result As Integer
         With Comm
             ' Especificamos la conexión que le vamos a aplicar
@@ -95,11 +94,14 @@ Partial Public Class Crea
             .Parameters.Add(prmValue)
 
             ' Ejecutamos el comando
-            .ExecuteNonQuery()
-            ' Capturamos el resultado
-            result = CType(.Parameters("@RETURN_VALUE").Value, Short)
-            ' cerramos la conexión
-            cnn.Close()
+            Try
+                .ExecuteNonQuery()
+                ' Capturamos el resultado
+                result = CType(.Parameters("@RETURN_VALUE").Value, Integer)
+            Finally
+                ' cerramos la conexión
+                cnn.Close()
+            End Try
             ' Retornamos el valor
             Return result
         End With
@@ -132,6 +134,7 @@ Partial Public Class Crea
             End If
         Catch eSql As SqlClient.SqlException
             MessageBox.Show(eSql.Message)
+            Throw
         End Try
 
         ' Creamos el objeto que contiene la información de ejecución del SP
@@ -201,11 +204,14 @@ Partial Public Class Crea
             .Parameters.Add(prmValue)
 
             ' Ejecutamos el comando
-            .ExecuteNonQuery()
-            ' Capturamos el resultado
-            result = CType(.Parameters("@RETURN_VALUE").Value, Short)
-            ' cerramos la conexión
-            cnn.Close()
+            Try
+                .ExecuteNonQuery()
+                ' Capturamos el resultado
+                result = CType(.Parameters("@RETURN_VALUE").Value, Integer)
+            Finally
+                ' cerramos la conexión
+                cnn.Close()
+            End Try
             ' Retornamos el valor
             Return result
         End With
@@ -245,6 +251,7 @@ Partial Public Class Crea
             End If
         Catch eSql As SqlClient.SqlException
             MessageBox.Show(eSql.Message)
+            Throw
         End Try
 
         ' Creamos el objeto que contiene la información de ejecución del SP
@@ -333,11 +340,14 @@ Partial Public Class Crea
             .Parameters.Add(prmValue)
 
             ' Ejecutamos el comando
-            .ExecuteNonQuery()
-            ' Capturamos el resultado
-            result = CType(.Parameters("@RETURN_VALUE").Value, Short)
-            ' cerramos la conexión
-            cnn.Close()
+            Try
+                .ExecuteNonQuery()
+                ' Capturamos el resultado
+                result = CType(.Parameters("@RETURN_VALUE").Value, Integer)
+            Finally
+                ' cerramos la conexión
+                cnn.Close()
+            End Try
             ' Retornamos el valor
             Return result
         End With
@@ -386,6 +396,7 @@ Partial Public Class Crea
             End If
         Catch eSql As SqlClient.SqlException
             MessageBox.Show(eSql.Message)
+            Throw
         End Try
 
         ' Creamos el objeto que contiene la información de ejecución del SP
@@ -516,11 +527,14 @@ Partial Public Class Crea
             .Parameters.Add(prmValue)
 
             ' Ejecutamos el comando
-            .ExecuteNonQuery()
-            ' Capturamos el resultado
-            result = CType(.Parameters("@RETURN_VALUE").Value, Short)
-            ' cerramos la conexión
-            cnn.Close()
+            Try
+                .ExecuteNonQuery()
+                ' Capturamos el resultado
+                result = CType(.Parameters("@RETURN_VALUE").Value, Integer)
+            Finally
+                ' cerramos la conexión
+                cnn.Close()
+            End Try
             ' Retornamos el valor
             Return result
         End With
@@ -592,6 +606,7 @@ Partial Public Class Crea
             End If
         Catch eSql As SqlClient.SqlException
             MessageBox.Show(eSql.Message)
+            Throw
         End Try
 
         ' Creamos el objeto que contiene la información de ejecución del SP
@@ -822,11 +837,14 @@ Partial Public Class Crea
             .Parameters.Add(prmValue)
 
             ' Ejecutamos el comando
-            .ExecuteNonQuery()
-            ' Capturamos el resultado
-            result = CType(.Parameters("@RETURN_VALUE").Value, Short)
-            ' cerramos la conexión
-            cnn.Close()
+            Try
+                .ExecuteNonQuery()
+                ' Capturamos el resultado
+                result = CType(.Parameters("@RETURN_VALUE").Value, Short)
+            Finally
+                ' cerramos la conexión
+                cnn.Close()
+            End Try
             ' Retornamos el valor
             Return result
         End With
