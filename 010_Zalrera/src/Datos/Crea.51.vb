@@ -91,10 +91,11 @@ Partial Public Class Crea
                 conexion.Open()
             End If
         Catch err As SqlClient.SqlException
-            ' Only SqlException is caught here and shown to the user. Any other exception from
+            ' Only SqlException is caught here, shown and rethrown. Any other exception from
             ' Open propagates to the caller. An empty connection string, for example, raises
             ' InvalidOperationException.
             MessageBox.Show(err.Message)
+            Throw
         End Try
 
         '-------------Montamos la llamada al procedimiento almacenado.
@@ -335,12 +336,15 @@ Partial Public Class Crea
         ' The affected-row count is discarded; the result depends only on the RETURN value. An
         ' error raised inside the procedure surfaces here as a SqlException and goes straight to
         ' the caller.
-        comando.ExecuteNonQuery()
-        ' The lookup name must match the one given to rtn. The value passes through CShort before
-        ' widening to Integer, so the procedure's return codes must lie in -32768..32767. A larger
-        ' code throws OverflowException. A procedure that never executes RETURN yields 0.
-        Resultado = CShort(comando.Parameters.Item("@RETURN_VALUE").Value)
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            ' The lookup name must match the one given to rtn. The value passes through CShort before
+            ' widening to Integer, so the procedure's return codes must lie in -32768..32767. A larger
+            ' code throws OverflowException. A procedure that never executes RETURN yields 0.
+            Resultado = CShort(comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            conexion.Close()
+        End Try
 
         Return Resultado
 
@@ -428,9 +432,10 @@ Partial Public Class Crea
                 conexion.Open()
             End If
         Catch err As SqlClient.SqlException
-            ' Only SqlException is caught and shown to the user; other exceptions from Open reach
-            ' the caller.
+            ' Only SqlException is caught and shown to the user, then rethrown; other exceptions
+            ' from Open reach the caller directly.
             MessageBox.Show(err.Message)
+            Throw
         End Try
 
         '-------------Montamos la llamada al procedimiento almacenado.
@@ -640,11 +645,12 @@ Partial Public Class Crea
         comando.Parameters.Add(rtn)
 
         ' An error raised by the procedure reaches the caller as a SqlException.
-        comando.ExecuteNonQuery()
-        ' The procedure's return code must fit in -32768..32767, or CShort throws
-        ' OverflowException.
-        Resultado = CShort(comando.Parameters.Item("@RETURN_VALUE").Value)
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            Resultado = CInt(comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            conexion.Close()
+        End Try
 
         Return Resultado
 
