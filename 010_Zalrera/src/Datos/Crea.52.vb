@@ -7,9 +7,7 @@ Partial Public Class Crea
 
     ''' <summary>
     ''' Records one new request through dbo.gestion_NuevoTitulos and returns the procedure's return
-    ''' code. Each argument sent to the server goes to the procedure parameter of the same name. The
-    ''' code is read as a Short and then widened to Integer, so callers only ever see values from
-    ''' -32768 to 32767.
+    ''' code. Each argument sent to the server goes to the procedure parameter of the same name.
     ''' </summary>
     Public Function NuevoTitulos( _
                             ByVal CadenaConexion As String, _
@@ -97,10 +95,9 @@ Partial Public Class Crea
         ' Creamos el objeto cnxBase de conexión.
         Dim cnxBase As SqlConnection = New SqlConnection(CadenaConexion)
 
-        ' If Open fails, the SqlException message is shown in a message box and execution goes on
-        ' with the connection closed. ExecuteNonQuery below then throws InvalidOperationException
-        ' to the caller. A malformed connection string fails earlier, in the SqlConnection
-        ' constructor, with an ArgumentException that this block does not catch.
+        ' If Open fails, the SqlException message is shown in a message box and the exception is
+        ' then passed on to the caller. A malformed connection string fails earlier, in the
+        ' SqlConnection constructor, with an ArgumentException that this block does not catch.
         Try
             ' Intentamos abrir la conexión con los datos de conexión establecidos.
             ' Sólo se abre si está cerrada para evitar error.
@@ -111,6 +108,7 @@ Partial Public Class Crea
         Catch excepcionSQL As SqlException
             ' Se produce si ha ocurrido error al abrir la conexión con la Base de Datos.
             MessageBox.Show(excepcionSQL.Message)
+            Throw
         End Try
 
         ' Creamos el objeto Command para realizar la inserción.
@@ -462,21 +460,23 @@ Partial Public Class Crea
 
         ' The procedure's RETURN value comes back only through this ReturnValue parameter, which
         ' is read after ExecuteNonQuery. Its name is not sent to the server. A procedure that ends
-        ' without RETURN gives 0. CShort throws OverflowException if the code falls outside -32768
-        ' to 32767.
+        ' without RETURN gives 0.
         Dim param00 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param00.Direction = ParameterDirection.ReturnValue
         cmdInsertar.Parameters.Add(param00)
 
         ' Ejecutamos. El método ExecuteNonQuery se utiliza para lanzar consultas
         ' de inserción ya que no devuelven filas de resultados.
-        cmdInsertar.ExecuteNonQuery()
+        Dim devuelve As Integer
+        Try
+            cmdInsertar.ExecuteNonQuery()
 
-        ' Recogemos el resultado del Return_Value del procedimiento de inserción
-        Dim devuelve As Short = CShort(cmdInsertar.Parameters("@RETURN_VALUE").Value)
-
-        ' Cerramos el objeto de conexión.
-        cnxBase.Close()
+            ' Recogemos el resultado del Return_Value del procedimiento de inserción
+            devuelve = CInt(cmdInsertar.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Cerramos el objeto de conexión.
+            cnxBase.Close()
+        End Try
 
         ' Devolvemos el valor de la inserción.
         Return devuelve
@@ -489,7 +489,7 @@ Partial Public Class Crea
 
     ''' <summary>
     ''' Records a new professional certificate type through dbo.gestion_NuevaCertificado and returns
-    ''' the procedure's return code, limited to the Short range as in NuevoTitulos.
+    ''' the procedure's return code, as in NuevoTitulos.
     ''' </summary>
     Public Function NuevoCertificado( _
                             ByVal CadenaConexion As String, _
@@ -519,6 +519,7 @@ Partial Public Class Crea
         Catch excepcionSQL As SqlException
             ' Se produce si ha ocurrido error al abrir la conexión con la Base de Datos.
             MessageBox.Show(excepcionSQL.Message)
+            Throw
         End Try
 
         ' Creamos el objeto Command para realizar la inserción.
@@ -579,21 +580,23 @@ Partial Public Class Crea
         param09.Value = idcertificado
         cmdInsertar.Parameters.Add(param09)
 
-        ' Read after ExecuteNonQuery and converted with CShort. A code outside -32768 to 32767
-        ' throws OverflowException, and a procedure without RETURN gives 0.
+        ' Read after ExecuteNonQuery. A procedure without RETURN gives 0.
         Dim param00 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         param00.Direction = ParameterDirection.ReturnValue
         cmdInsertar.Parameters.Add(param00)
 
         ' Ejecutamos. El método ExecuteNonQuery se utiliza para lanzar consultas
         ' de inserción ya que no devuelven filas de resultados.
-        cmdInsertar.ExecuteNonQuery()
+        Dim devuelve As Integer
+        Try
+            cmdInsertar.ExecuteNonQuery()
 
-        ' Recogemos el resultado del Return_Value del procedimiento de inserción
-        Dim devuelve As Short = CShort(cmdInsertar.Parameters("@RETURN_VALUE").Value)
-
-        ' Cerramos el objeto de conexión.
-        cnxBase.Close()
+            ' Recogemos el resultado del Return_Value del procedimiento de inserción
+            devuelve = CInt(cmdInsertar.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Cerramos el objeto de conexión.
+            cnxBase.Close()
+        End Try
 
         ' Devolvemos el valor de la inserción.
         Return devuelve
