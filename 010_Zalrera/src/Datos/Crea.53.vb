@@ -277,6 +277,7 @@ Partial Public Class Crea
 
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         cmdToExecute = New SqlClient.SqlCommand()
@@ -1336,9 +1337,12 @@ Partial Public Class Crea
 
         ' This runs the procedure. The return code exists only after this call completes. Errors
         ' raised inside the procedure reach the caller as a SqlException thrown from here.
-        cmdToExecute.ExecuteNonQuery()
-        RetVal = CShort(cmdToExecute.Parameters("@RETURN_VALUE").Value)
-        conn.Close()
+        Try
+            cmdToExecute.ExecuteNonQuery()
+            RetVal = CShort(cmdToExecute.Parameters("@RETURN_VALUE").Value)
+        Finally
+            conn.Close()
+        End Try
 
         ' Return RetVal to the front end
         Return RetVal
