@@ -23,6 +23,7 @@ Partial Public Class Crea
             End If
         Catch cne As SqlException
             MessageBox.Show((cne.Message))
+            Throw
         End Try
 
         Dim cms As New SqlCommand
@@ -78,15 +79,15 @@ Partial Public Class Crea
         cms.Parameters.Add(RetVal)
 
         ' Ejecutamos y devolvemos
-        cms.ExecuteNonQuery()
-        ' The return value is converted to Short before being widened to the Integer result. The
-        ' identifier must therefore fit in -32768 to 32767: a return of 40000 raises
-        ' OverflowException instead of being returned. A DBNull value also fails the conversion.
-        NuevoCapitania = CType(cms.Parameters("@RETURN_VALUE").Value, Short)
-
-        ' The connection is closed only after the return value has been read. The value is held in
-        ' the parameter object, so closing afterwards does not lose it.
-        cn.Close()
+        Try
+            cms.ExecuteNonQuery()
+            ' A DBNull value fails the conversion.
+            NuevoCapitania = CType(cms.Parameters("@RETURN_VALUE").Value, Integer)
+        Finally
+            ' The connection is closed only after the return value has been read. The value is held in
+            ' the parameter object, so closing afterwards does not lose it.
+            cn.Close()
+        End Try
 
     End Function
 
@@ -105,6 +106,7 @@ Partial Public Class Crea
             End If
         Catch cne As SqlException
             MessageBox.Show((cne.Message))
+            Throw
         End Try
 
         Dim cms As New SqlCommand
@@ -128,12 +130,12 @@ Partial Public Class Crea
         cms.Parameters.Add(RetVal)
 
         ' Ejecutamos y devolvemos
-        cms.ExecuteNonQuery()
-        ' The same Short conversion applies here: zone identifiers outside -32768 to 32767 raise
-        ' OverflowException.
-        NuevoZonaNavegacion = CType(cms.Parameters("@RETURN_VALUE").Value, Short)
-
-        cn.Close()
+        Try
+            cms.ExecuteNonQuery()
+            NuevoZonaNavegacion = CType(cms.Parameters("@RETURN_VALUE").Value, Integer)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -155,6 +157,7 @@ Partial Public Class Crea
             End If
         Catch cne As SqlException
             MessageBox.Show((cne.Message))
+            Throw
         End Try
 
         Dim cms As New SqlCommand
@@ -603,12 +606,12 @@ Partial Public Class Crea
         cms.Parameters.Add(RetVal)
 
         ' Ejecutamos y devolvemos
-        cms.ExecuteNonQuery()
-        ' The new valuation's identifier passes through Short as well, so a return above 32767
-        ' raises OverflowException even though the insert has already been executed.
-        NuevoValoracion = CType(cms.Parameters("@RETURN_VALUE").Value, Short)
-
-        cn.Close()
+        Try
+            cms.ExecuteNonQuery()
+            NuevoValoracion = CType(cms.Parameters("@RETURN_VALUE").Value, Integer)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
