@@ -61,17 +61,17 @@ Partial Public Class Crea
         ' Each call opens and closes its own connection. No connection is shared between methods
         ' or kept in the class.
         Dim conexion As New SqlConnection(CadenaConexion)
-        ' If Open throws SqlException, the message is shown and execution goes on with a closed
-        ' connection. ExecuteNonQuery below then throws InvalidOperationException to the caller.
-        ' Exceptions from Open that are not SqlException pass straight to the caller.
+        ' If Open throws SqlException, the message is shown and the exception is then passed on to
+        ' the caller. Exceptions from Open that are not SqlException pass straight to the caller.
         Try
             If conexion.State <> ConnectionState.Open Then
                 conexion.Open()
             End If   'Open Connection
         Catch ex As SqlException
             ' This shows a modal dialog from the data layer and blocks the calling thread until it
-            ' is dismissed. Nothing in the return value tells the caller that the open failed.
+            ' is dismissed. The exception then tells the caller that the open failed.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Now make a SqlCommand object
@@ -346,23 +346,22 @@ Partial Public Class Crea
         comando.Parameters.Add(paramRetorno)
 
         'Ahora ejecutamos el comando
-        comando.ExecuteNonQuery()
-        'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
-        'Precisamente el valor almacenado en la Instrucción RETURN.
-        returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        'Se cierra la conexión
-        conexion.Close()
-        ' returnValue went through CShort, so the RETURN value must fit in -32768..32767. For
-        ' example, 32767 comes back unchanged, but 40000 throws OverflowException. The Close above
-        ' is reached only when both ExecuteNonQuery and the cast succeed.
+        Try
+            comando.ExecuteNonQuery()
+            'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
+            'Precisamente el valor almacenado en la Instrucción RETURN.
+            returnValue = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Se cierra la conexión
+            conexion.Close()
+        End Try
         Return returnValue
     End Function
 
 
     ''' <summary>
     ''' Stores a terminal through dbo.gestion_NuevoTerminal. It follows the same open, execute and
-    ''' return sequence as NuevoTrabajador, with the same behaviour when the open fails and the same
-    ''' 16-bit limit on the returned value.
+    ''' return sequence as NuevoTrabajador, with the same behaviour when the open fails.
     ''' </summary>
     Public Function NuevoTerminal(ByVal CadenaConexion As String, _
                                   ByVal descripcion As String, _
@@ -394,6 +393,7 @@ Partial Public Class Crea
             End If   'Open Connection
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Now make a SqlCommand object
@@ -449,16 +449,16 @@ Partial Public Class Crea
         comando.Parameters.Add(paramRetorno)
 
         'Ahora ejecutamos el comando
-        comando.ExecuteNonQuery()
-        'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
-        'Precisamente el valor almacenado en la Instrucción RETURN.
         Dim returnValue As Integer
-        ' CShort narrows the Integer RETURN value. For example, 1200 comes back as 1200, while
-        ' anything above 32767 or below -32768 throws OverflowException and skips the Close that
-        ' follows.
-        returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        'Se cierra la conexión
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
+            'Precisamente el valor almacenado en la Instrucción RETURN.
+            returnValue = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Se cierra la conexión
+            conexion.Close()
+        End Try
         Return returnValue
     End Function
 
@@ -487,6 +487,7 @@ Partial Public Class Crea
             End If   'Open Connection
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Now make a SqlCommand object
@@ -521,15 +522,16 @@ Partial Public Class Crea
         comando.Parameters.Add(paramRetorno)
 
         'Ahora ejecutamos el comando
-        comando.ExecuteNonQuery()
-        'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
-        'Precisamente el valor almacenado en la Instrucción RETURN.
         Dim returnValue As Integer
-        ' The same 16-bit narrowing applies here: values outside -32768..32767 throw
-        ' OverflowException.
-        returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        'Se cierra la conexión
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
+            'Precisamente el valor almacenado en la Instrucción RETURN.
+            returnValue = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Se cierra la conexión
+            conexion.Close()
+        End Try
         Return returnValue
     End Function
 
@@ -565,6 +567,7 @@ Partial Public Class Crea
             End If   'Open Connection
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Now make a SqlCommand object
@@ -615,13 +618,16 @@ Partial Public Class Crea
         comando.Parameters.Add(paramRetorno)
 
         'Ahora ejecutamos el comando
-        comando.ExecuteNonQuery()
-        'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
-        'Precisamente el valor almacenado en la Instrucción RETURN.
         Dim returnValue As Integer
-        returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        'Se cierra la conexión
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
+            'Precisamente el valor almacenado en la Instrucción RETURN.
+            returnValue = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Se cierra la conexión
+            conexion.Close()
+        End Try
         Return returnValue
     End Function
 
@@ -655,6 +661,7 @@ Partial Public Class Crea
             End If   'Open Connection
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Now make a SqlCommand object
@@ -699,13 +706,16 @@ Partial Public Class Crea
         comando.Parameters.Add(paramRetorno)
 
         'Ahora ejecutamos el comando
-        comando.ExecuteNonQuery()
-        'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
-        'Precisamente el valor almacenado en la Instrucción RETURN.
         Dim returnValue As Integer
-        returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        'Se cierra la conexión
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
+            'Precisamente el valor almacenado en la Instrucción RETURN.
+            returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Se cierra la conexión
+            conexion.Close()
+        End Try
         Return returnValue
     End Function
 
@@ -739,6 +749,7 @@ Partial Public Class Crea
             End If   'Open Connection
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         'Now make a SqlCommand object
@@ -805,15 +816,16 @@ Partial Public Class Crea
         comando.Parameters.Add(paramRetorno)
 
         'Ahora ejecutamos el comando
-        comando.ExecuteNonQuery()
-        'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
-        'Precisamente el valor almacenado en la Instrucción RETURN.
         Dim returnValue As Integer
-        ' The RETURN value is narrowed by CShort as in the other methods, so an identifier above
-        ' 32767 throws OverflowException here.
-        returnValue = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        'Se cierra la conexión
-        conexion.Close()
+        Try
+            comando.ExecuteNonQuery()
+            'NEWID es el valor de retorno devuelto por el PROCEDIMIENTO ALMACEnado.
+            'Precisamente el valor almacenado en la Instrucción RETURN.
+            returnValue = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            'Se cierra la conexión
+            conexion.Close()
+        End Try
         Return returnValue
     End Function
 End Class
