@@ -91,9 +91,10 @@ Partial Public Class Crea
                 sqlconexion.Open()
             End If
         Catch ex As SqlException
-            ' Only SqlException is caught and shown to the user. Any other exception thrown by
-            ' Open, such as InvalidOperationException, goes to the caller.
+            ' Only SqlException is caught, shown to the user and rethrown. Any other exception
+            ' thrown by Open, such as InvalidOperationException, goes to the caller.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         sqlComm = New SqlCommand
@@ -575,13 +576,16 @@ Partial Public Class Crea
         sqlComm.Parameters.Add(parReturn)
 
         ' Any error raised by the procedure, or a failed parameter conversion, is thrown from this
-        ' call to the caller. The Close below does not run in that case.
-        sqlComm.ExecuteNonQuery()
+        ' call to the caller. The connection is still closed in that case.
+        Try
+            sqlComm.ExecuteNonQuery()
 
-        ' The return value is filled in only after ExecuteNonQuery has completed, so this read
-        ' must stay after the execution.
-        NuevoContrato1 = CShort(sqlComm.Parameters("@RETURN_VALUE").Value)
-        sqlconexion.Close()
+            ' The return value is filled in only after ExecuteNonQuery has completed, so this read
+            ' must stay after the execution.
+            NuevoContrato1 = CInt(sqlComm.Parameters("@RETURN_VALUE").Value)
+        Finally
+            sqlconexion.Close()
+        End Try
 
     End Function
 
