@@ -22,6 +22,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Create the command and set its properties.
@@ -210,11 +211,13 @@ Partial Public Class Crea
 
 
         ' Execute the command.
-        myCommand.ExecuteNonQuery()
-        newID = CShort(myCommand.Parameters("@RETURN_VALUE").Value)
-
-        ' Close the connection.
-        conn.Close()
+        Try
+            myCommand.ExecuteNonQuery()
+            newID = CInt(myCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close the connection.
+            conn.Close()
+        End Try
 
         ' Return the new IdOid.
         Return newID
@@ -237,6 +240,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Create the command and set its properties.
@@ -313,11 +317,13 @@ Partial Public Class Crea
 
 
         ' Execute the command.
-        myCommand.ExecuteNonQuery()
-        newID = CShort(myCommand.Parameters("@RETURN_VALUE").Value)
-
-        ' Close the connection.
-        conn.Close()
+        Try
+            myCommand.ExecuteNonQuery()
+            newID = CInt(myCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close the connection.
+            conn.Close()
+        End Try
 
         ' Return the new IdOid.
         Return newID
@@ -341,6 +347,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' Create the command and set its properties.
@@ -401,11 +408,13 @@ Partial Public Class Crea
 
 
         ' Execute the command.
-        myCommand.ExecuteNonQuery()
-        newID = CShort(myCommand.Parameters("@RETURN_VALUE").Value)
-
-        ' Close the connection.
-        conn.Close()
+        Try
+            myCommand.ExecuteNonQuery()
+            newID = CInt(myCommand.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' Close the connection.
+            conn.Close()
+        End Try
 
         ' Return the new IdOid.
         Return newID
