@@ -12,6 +12,7 @@ Partial Public Class Crea
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sentencia As New SqlClient.SqlCommand()
@@ -57,11 +58,13 @@ Partial Public Class Crea
         parametroRetorno.Direction = ParameterDirection.ReturnValue
         sentencia.Parameters.Add(parametroRetorno)
 
-        sentencia.ExecuteNonQuery()
-        ' The code passes through Short, so it must lie between -32768 and 32767 or the conversion
-        ' throws OverflowException.
-        Dim numero As Integer = CShort(sentencia.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim numero As Integer
+        Try
+            sentencia.ExecuteNonQuery()
+            numero = CInt(sentencia.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return numero
     End Function
 
@@ -77,6 +80,7 @@ Partial Public Class Crea
             If Conexion.State <> ConnectionState.Open Then Conexion.Open()
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim sentencia As New SqlClient.SqlCommand()
@@ -117,10 +121,13 @@ Partial Public Class Crea
         parametroRetorno.Direction = ParameterDirection.ReturnValue
         sentencia.Parameters.Add(parametroRetorno)
 
-        sentencia.ExecuteNonQuery()
-        ' The Short range rule from NuevoPlanAmortizacion applies here as well.
-        Dim numero As Integer = CShort(sentencia.Parameters.Item("@RETURN_VALUE").Value)
-        Conexion.Close()
+        Dim numero As Integer
+        Try
+            sentencia.ExecuteNonQuery()
+            numero = CInt(sentencia.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            Conexion.Close()
+        End Try
         Return numero
     End Function
 
