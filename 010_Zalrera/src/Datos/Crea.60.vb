@@ -164,6 +164,7 @@ Partial Public Class Crea
             If cn.State <> ConnectionState.Open Then cn.Open()
         Catch exc As SqlException
             MessageBox.Show(exc.Message)
+            Throw
         End Try
 
         '***** creamos el objeto comando
@@ -784,15 +785,15 @@ Partial Public Class Crea
         param93.Direction = ParameterDirection.ReturnValue
         cmd.Parameters.Add(param93)
 
-        ' The return value is available only after ExecuteNonQuery finishes. The next line narrows
-        ' it with CShort before it becomes the Integer result. A RETURN value outside -32768 to
-        ' 32767 therefore raises an OverflowException there, and a fractional value cannot occur
-        ' because the source is an int.
-        cmd.ExecuteNonQuery()
-        '***** recogemos el valor devuelto por el SP 
-        NuevoCharter = CShort(cmd.Parameters("@RETURN_VALUE").Value)
-
-        cn.Close()
+        ' The return value is available only after ExecuteNonQuery finishes. A fractional value
+        ' cannot occur because the source is an int.
+        Try
+            cmd.ExecuteNonQuery()
+            '***** recogemos el valor devuelto por el SP 
+            NuevoCharter = CInt(cmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
