@@ -15,13 +15,15 @@ Partial Public Class Crea
         ' ArgumentException straight to the caller, and no message box is shown.
         Dim ConexionAux As SqlConnection = New SqlConnection(CadenaConexion)
         ' A connection made on the line above is always closed here, so Open always runs. Only
-        ' SqlException is caught and shown; any other exception from Open reaches the caller.
+        ' SqlException is caught, shown and rethrown; any other exception from Open reaches the
+        ' caller directly.
         Try
             If ConexionAux.State <> ConnectionState.Open Then
                 ConexionAux.Open()
             End If
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim comandoQ As SqlCommand = New SqlCommand()
@@ -148,9 +150,12 @@ Partial Public Class Crea
         comandoQ.Parameters.Add(parmResult)
         ' A ReturnValue parameter is filled only once the procedure has finished. ExecuteNonQuery
         ' waits for that, so the value can be read on the next line.
-        comandoQ.ExecuteNonQuery()
-        NuevoVehiculo = CShort(comandoQ.Parameters("@RETURN_VALUE").Value)
-        ConexionAux.Close()
+        Try
+            comandoQ.ExecuteNonQuery()
+            NuevoVehiculo = CInt(comandoQ.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionAux.Close()
+        End Try
     End Function
 
     'Modulo para grabar un nuevo REGISTRO en la tabla Etiqueta
@@ -167,6 +172,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim comandoQ As SqlCommand = New SqlCommand()
@@ -274,9 +280,12 @@ Partial Public Class Crea
         Dim parmResult As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parmResult.Direction = ParameterDirection.ReturnValue
         comandoQ.Parameters.Add(parmResult)
-        comandoQ.ExecuteNonQuery()
-        NuevoEtiqueta = CShort(comandoQ.Parameters("@RETURN_VALUE").Value)
-        ConexionAux.Close()
+        Try
+            comandoQ.ExecuteNonQuery()
+            NuevoEtiqueta = CShort(comandoQ.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionAux.Close()
+        End Try
     End Function
 
     'Modulo para grabar un nuevo REGISTRO en la tabla tarifacharter
@@ -294,6 +303,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim comandoQ As SqlCommand = New SqlCommand()
@@ -620,9 +630,12 @@ Partial Public Class Crea
         Dim parmResult As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parmResult.Direction = ParameterDirection.ReturnValue
         comandoQ.Parameters.Add(parmResult)
-        comandoQ.ExecuteNonQuery()
-        NuevaTarifaCharter = CShort(comandoQ.Parameters("@RETURN_VALUE").Value)
-        ConexionAux.Close()
+        Try
+            comandoQ.ExecuteNonQuery()
+            NuevaTarifaCharter = CShort(comandoQ.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionAux.Close()
+        End Try
     End Function
 
 End Class
