@@ -10,9 +10,8 @@ Partial Public Class Crea
                                 ByVal dia As Double, ByVal mediodia As Double, ByVal semana As Double, ByVal fin As Double, ByVal dto As Double) As Integer
 
         Dim cn As New SqlConnection(CadenaConexion)
-        ' A failed Open only shows the message and execution carries on. ExecuteNonQuery then
-        ' throws InvalidOperationException because the connection is still closed, so the caller
-        ' gets an exception instead of a result code.
+        ' A failed Open shows the message and then passes the exception on, so the caller gets
+        ' an exception instead of a result code.
         Try
             If cn.State <> ConnectionState.Open Then
                 cn.Open()
@@ -20,6 +19,7 @@ Partial Public Class Crea
 
         Catch x As SqlException
             MessageBox.Show(x.Message)
+            Throw
         End Try
 
         Dim sqlCmd As New SqlCommand
@@ -80,12 +80,15 @@ Partial Public Class Crea
         returnValueParam.Direction = ParameterDirection.ReturnValue
         sqlCmd.Parameters.Add(returnValueParam)
 
-        sqlCmd.ExecuteNonQuery()
-        ' CShort narrows the Int return value to Short before it widens back to Integer. A
-        ' procedure result outside -32768 to 32767, such as 40000, raises OverflowException after
-        ' the procedure has already run.
-        NuevoDiaCharter = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            sqlCmd.ExecuteNonQuery()
+            ' CShort narrows the Int return value to Short before it widens back to Integer. A
+            ' procedure result outside -32768 to 32767, such as 40000, raises OverflowException after
+            ' the procedure has already run.
+            NuevoDiaCharter = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -105,6 +108,7 @@ Partial Public Class Crea
 
         Catch x As SqlException
             MessageBox.Show(x.Message)
+            Throw
         End Try
 
         Dim sqlCmd As New SqlCommand
@@ -136,9 +140,12 @@ Partial Public Class Crea
         returnValueParam.Direction = ParameterDirection.ReturnValue
         sqlCmd.Parameters.Add(returnValueParam)
 
-        sqlCmd.ExecuteNonQuery()
-        NuevoBookung = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            sqlCmd.ExecuteNonQuery()
+            NuevoBookung = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -157,6 +164,7 @@ Partial Public Class Crea
 
         Catch x As SqlException
             MessageBox.Show(x.Message)
+            Throw
         End Try
 
         Dim sqlCmd As New SqlCommand
@@ -190,9 +198,12 @@ Partial Public Class Crea
         returnValueParam.Direction = ParameterDirection.ReturnValue
         sqlCmd.Parameters.Add(returnValueParam)
 
-        sqlCmd.ExecuteNonQuery()
-        NuevoCopiaTarifaCharter = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            sqlCmd.ExecuteNonQuery()
+            NuevoCopiaTarifaCharter = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -213,6 +224,7 @@ Partial Public Class Crea
 
         Catch x As SqlException
             MessageBox.Show(x.Message)
+            Throw
         End Try
 
         Dim sqlCmd As New SqlCommand
@@ -282,9 +294,12 @@ Partial Public Class Crea
         returnValueParam.Direction = ParameterDirection.ReturnValue
         sqlCmd.Parameters.Add(returnValueParam)
 
-        sqlCmd.ExecuteNonQuery()
-        NuevoVentasMes = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            sqlCmd.ExecuteNonQuery()
+            NuevoVentasMes = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -303,6 +318,7 @@ Partial Public Class Crea
 
         Catch x As SqlException
             MessageBox.Show(x.Message)
+            Throw
         End Try
 
         Dim sqlCmd As New SqlCommand
@@ -322,9 +338,12 @@ Partial Public Class Crea
         returnValueParam.Direction = ParameterDirection.ReturnValue
         sqlCmd.Parameters.Add(returnValueParam)
 
-        sqlCmd.ExecuteNonQuery()
-        NuevoTipoAmarre = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            sqlCmd.ExecuteNonQuery()
+            NuevoTipoAmarre = CInt(sqlCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
@@ -346,6 +365,7 @@ Partial Public Class Crea
 
         Catch x As SqlException
             MessageBox.Show(x.Message)
+            Throw
         End Try
 
         Dim sqlCmd As New SqlCommand
@@ -452,9 +472,12 @@ Partial Public Class Crea
         returnValueParam.Direction = ParameterDirection.ReturnValue
         sqlCmd.Parameters.Add(returnValueParam)
 
-        sqlCmd.ExecuteNonQuery()
-        NuevoDiaAmarre = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
-        cn.Close()
+        Try
+            sqlCmd.ExecuteNonQuery()
+            NuevoDiaAmarre = CShort(sqlCmd.Parameters("@RETURN_VALUE").Value)
+        Finally
+            cn.Close()
+        End Try
 
     End Function
 
