@@ -19,13 +19,12 @@ Partial Public Class Crea
 
         ' Open the connection if necessary.
         Try
-            ' If Open throws a SqlException, the message is shown in a box and execution carries
-            ' on. ExecuteNonQuery then runs against a closed connection and throws
-            ' InvalidOperationException to the caller. Other exception types from Open are not
-            ' caught here.
+            ' If Open throws a SqlException, the message is shown in a box and the exception is
+            ' then passed on to the caller. Other exception types from Open are not caught here.
             If cnConexionBD.State <> ConnectionState.Open Then cnConexionBD.Open()
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         ' Definició del comando y sus propiedades
@@ -401,13 +400,16 @@ Partial Public Class Crea
         Comando.Parameters.Add(parReturn)
 
         ' Ejecución del comando
-        Comando.ExecuteNonQuery()
+        Dim retorno As Integer
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' Recuperamos el valor de retorno
-        Dim retorno As Integer = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' Cerramos la conexión con la BD
-        cnConexionBD.Close()
+            ' Recuperamos el valor de retorno
+            retorno = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Cerramos la conexión con la BD
+            cnConexionBD.Close()
+        End Try
 
         ' Valor de retorno
         Return retorno
@@ -417,7 +419,7 @@ Partial Public Class Crea
     ''' <summary>
     ''' Registers a berth booking through dbo.gestion_NuevoBookingAmarre and returns the procedure's
     ''' RETURN code, passed through CShort as in NuevaTarifaAmarre. An Open failure is handled the
-    ''' same way: the message is shown, then ExecuteNonQuery throws.
+    ''' same way: the message is shown, then the exception is passed on.
     ''' </summary>
     Public Function NuevoBookingAmarre(ByVal CadenaConexion As String, ByVal idcodigo As Integer, ByVal fecha As Date, ByVal amarre As String, ByVal reserva As Integer, ByVal Puerto As Integer, ByVal Pantalan As Integer, ByVal Barco As Integer) As Integer
         'Establecemos conexión con base de datos
@@ -428,6 +430,7 @@ Partial Public Class Crea
             If cnConexionBD.State <> ConnectionState.Open Then cnConexionBD.Open()
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         ' Definició del comando y sus propiedades
@@ -481,13 +484,16 @@ Partial Public Class Crea
         Comando.Parameters.Add(parReturn)
 
         ' Ejecución del comando
-        Comando.ExecuteNonQuery()
+        Dim retorno As Integer
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' Recuperamos el valor de retorno
-        Dim retorno As Integer = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' Cerramos la conexión con la BD
-        cnConexionBD.Close()
+            ' Recuperamos el valor de retorno
+            retorno = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Cerramos la conexión con la BD
+            cnConexionBD.Close()
+        End Try
 
         ' Valor de retorno
         Return retorno
@@ -509,6 +515,7 @@ Partial Public Class Crea
             If cnConexionBD.State <> ConnectionState.Open Then cnConexionBD.Open()
         Catch e As SqlException
             MessageBox.Show(e.Message)
+            Throw
         End Try
 
         ' Definició del comando y sus propiedades
@@ -546,13 +553,16 @@ Partial Public Class Crea
         Comando.Parameters.Add(parReturn)
 
         ' Ejecución del comando
-        Comando.ExecuteNonQuery()
+        Dim retorno As Integer
+        Try
+            Comando.ExecuteNonQuery()
 
-        ' Recuperamos el valor de retorno
-        Dim retorno As Integer = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
-
-        ' Cerramos la conexión con la BD
-        cnConexionBD.Close()
+            ' Recuperamos el valor de retorno
+            retorno = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+        Finally
+            ' Cerramos la conexión con la BD
+            cnConexionBD.Close()
+        End Try
 
         ' Valor de retorno
         Return retorno
