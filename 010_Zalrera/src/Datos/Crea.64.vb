@@ -69,6 +69,7 @@ ByVal servicio39 As Boolean, ByVal servicio40 As Boolean _
 			End If
 		Catch oError As SqlClient.SqlException
 			MessageBox.Show(oError.Message)
+			Throw
 		End Try
 
 		' The command runs on the connection opened above. It carries no transaction, so the
@@ -885,16 +886,16 @@ ByVal servicio39 As Boolean, ByVal servicio40 As Boolean _
 		' The return value parameter is filled in only after the procedure finishes, so it must be
 		' read after this call and not before. Any SqlException raised by the procedure, a type
 		' conversion or a range check surfaces here and propagates to the caller.
-		oCmd.ExecuteNonQuery()
-
 		Dim idReturn As Integer
-		' The procedure's int return value is narrowed through Int16 here, so it must lie between
-		' -32,768 and 32,767. A value such as 40,000 raises OverflowException before the
-		' connection is closed, and nothing reaches the caller.
-		idReturn = CType(oCmd.Parameters("@RETURN_VALUE").Value, Int16)
-		' The value has already been copied into idReturn, so closing here does not affect what is
-		' returned.
-		oConn.Close()
+		Try
+			oCmd.ExecuteNonQuery()
+
+			idReturn = CType(oCmd.Parameters("@RETURN_VALUE").Value, Integer)
+		Finally
+			' The value has already been copied into idReturn, so closing here does not affect what is
+			' returned.
+			oConn.Close()
+		End Try
 		Return idReturn
 	End Function
 
