@@ -12,13 +12,14 @@ Partial Public Class Crea
 
         Try
             ' A new SqlConnection is always closed, so Open is always attempted here. Only
-            ' SqlException is caught, and its message is shown in a dialog instead of being passed
+            ' SqlException is caught, and its message is shown in a dialog before it is passed on
             ' to the caller.
             If cn.State <> ConnectionState.Open Then
                 cn.Open()
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -122,18 +123,17 @@ Partial Public Class Crea
 
         ' The procedure's result code comes back through @RETURN_VALUE, not through a row count,
         ' so the count returned here is ignored.
-        cms.ExecuteNonQuery()
+        Dim Resultado As Integer
+        Try
+            cms.ExecuteNonQuery()
 
-        ' The procedure's return code must fit in a Short (-32,768 to 32,767). A code such as
-        ' 40000 raises OverflowException on the assignment below, after the row has already been
-        ' written.
-        Dim Resultado As Short
-        Resultado = cms.Parameters("@RETURN_VALUE").Value
-        ' The return value is read before Close. Execution has already completed at that point, so
-        ' the order of these two steps does not change the result.
-        cn.Close()
+            Resultado = cms.Parameters("@RETURN_VALUE").Value
+        Finally
+            ' The return value is read before Close. Execution has already completed at that point, so
+            ' the order of these two steps does not change the result.
+            cn.Close()
+        End Try
 
-        ' CInt only widens the Short, so the sign is kept and a code of -1 is returned as -1.
         Return CInt(Resultado)
     End Function
 
@@ -151,6 +151,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -248,13 +249,14 @@ Partial Public Class Crea
         prmResultado.Direction = ParameterDirection.ReturnValue
         cms.Parameters.Add(prmResultado)
 
-        cms.ExecuteNonQuery()
+        Dim Resultado As Integer
+        Try
+            cms.ExecuteNonQuery()
 
-        Dim Resultado As Short
-        ' The same Short limit applies here: a booking procedure that returns a code above 32,767
-        ' throws on this line after the insert has already run.
-        Resultado = cms.Parameters("@RETURN_VALUE").Value
-        cn.Close()
+            Resultado = cms.Parameters("@RETURN_VALUE").Value
+        Finally
+            cn.Close()
+        End Try
 
         Return CInt(Resultado)
     End Function
@@ -273,6 +275,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cms As New SqlClient.SqlCommand
@@ -378,13 +381,14 @@ Partial Public Class Crea
         prmResultado.Direction = ParameterDirection.ReturnValue
         cms.Parameters.Add(prmResultado)
 
-        cms.ExecuteNonQuery()
+        Dim Resultado As Integer
+        Try
+            cms.ExecuteNonQuery()
 
-        Dim Resultado As Short
-        ' The same Short limit applies here: a code outside the Short range throws after the
-        ' equipment record has been written.
-        Resultado = cms.Parameters("@RETURN_VALUE").Value
-        cn.Close()
+            Resultado = cms.Parameters("@RETURN_VALUE").Value
+        Finally
+            cn.Close()
+        End Try
 
         Return CInt(Resultado)
     End Function
@@ -402,6 +406,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         Dim cms As New SqlClient.SqlCommand
@@ -418,12 +423,14 @@ Partial Public Class Crea
         prmResultado.Direction = ParameterDirection.ReturnValue
         cms.Parameters.Add(prmResultado)
 
-        cms.ExecuteNonQuery()
+        Dim Resultado As Integer
+        Try
+            cms.ExecuteNonQuery()
 
-        Dim Resultado As Short
-        Resultado = cms.Parameters("@RETURN_VALUE").Value
-
-        cn.Close()
+            Resultado = cms.Parameters("@RETURN_VALUE").Value
+        Finally
+            cn.Close()
+        End Try
 
         Return CInt(Resultado)
     End Function
@@ -439,6 +446,7 @@ Partial Public Class Crea
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim cms As New SqlClient.SqlCommand
         cms.Connection = cn
@@ -688,19 +696,18 @@ Partial Public Class Crea
         prmResultado.Direction = ParameterDirection.ReturnValue
         cms.Parameters.Add(prmResultado)
 
-        cms.ExecuteNonQuery()
-
-        ' Unlike the other methods, this one keeps the full Integer range and turns a DBNull
-        ' return value into 0. A result of 0 therefore covers both a procedure that returned 0 and
+        ' Unlike the other methods, this one turns a DBNull return value into 0. A result of 0 therefore covers both a procedure that returned 0 and
         ' one that returned no value.
         Dim Resultado As Integer = 0
+        Try
+            cms.ExecuteNonQuery()
 
-        If Not IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
-            Resultado = cms.Parameters("@RETURN_VALUE").Value
-        End If
-
-
-        cn.Close()
+            If Not IsDBNull(cms.Parameters("@RETURN_VALUE").Value) Then
+                Resultado = cms.Parameters("@RETURN_VALUE").Value
+            End If
+        Finally
+            cn.Close()
+        End Try
         Return Resultado
     End Function
 
