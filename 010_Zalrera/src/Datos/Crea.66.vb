@@ -18,6 +18,7 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
@@ -121,16 +122,19 @@ Partial Public Class Crea
         Comand.Parameters.Add(parameter21)
         ' The return parameter is filled only after the procedure has finished, which is why it is
         ' read after this call. The affected-row count that ExecuteNonQuery returns is not used.
-        Comand.ExecuteNonQuery()
-        Return_ID = 0
-        ' If the return parameter comes back as DBNull, the result stays 0. A procedure that
-        ' returns 0 gives the caller the same value, so the two cases cannot be told apart.
-        If Not IsDBNull(Comand.Parameters("@RETURN_VALUE").Value) Then
-            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value)
-        End If
-        ' Close hands the connection back to the ADO.NET pool, so opening a new one on each call
-        ' does not cost a full login.
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = 0
+            ' If the return parameter comes back as DBNull, the result stays 0. A procedure that
+            ' returns 0 gives the caller the same value, so the two cases cannot be told apart.
+            If Not IsDBNull(Comand.Parameters("@RETURN_VALUE").Value) Then
+                Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            ' Close hands the connection back to the ADO.NET pool, so opening a new one on each call
+            ' does not cost a full login.
+            Coneccion.Close()
+        End Try
         NuevoCosteEmbarcacion = Return_ID
     End Function
     ''' <summary>
@@ -145,6 +149,7 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
@@ -252,12 +257,15 @@ Partial Public Class Crea
         parameter24 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter24.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter24)
-        Comand.ExecuteNonQuery()
-        Return_ID = 0
-        If Not IsDBNull(Comand.Parameters("@RETURN_VALUE").Value) Then
-            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value)
-        End If
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = 0
+            If Not IsDBNull(Comand.Parameters("@RETURN_VALUE").Value) Then
+                Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value)
+            End If
+        Finally
+            Coneccion.Close()
+        End Try
         NuevoPantalan = Return_ID
     End Function
     ''' <summary>
@@ -270,10 +278,11 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
-        Dim Return_ID As Short
+        Dim Return_ID As Integer
         Dim parameter1 As SqlParameter
         Dim parameter3 As SqlParameter
         Comand.Connection = Coneccion
@@ -285,9 +294,12 @@ Partial Public Class Crea
         parameter3 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter3.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter3)
-        Comand.ExecuteNonQuery()
-        Return_ID = CShort(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
+        Finally
+            Coneccion.Close()
+        End Try
         NuevoTiposAmarres = Return_ID
     End Function
     ''' <summary>
@@ -300,10 +312,11 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
-        Dim Return_ID As Short
+        Dim Return_ID As Integer
         Dim parameter1 As SqlParameter
         Dim parameter3 As SqlParameter
         Comand.Connection = Coneccion
@@ -315,9 +328,12 @@ Partial Public Class Crea
         parameter3 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter3.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter3)
-        Comand.ExecuteNonQuery()
-        Return_ID = CShort(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
+        Finally
+            Coneccion.Close()
+        End Try
         NuevoTipoProveedor = Return_ID
     End Function
     ''' <summary>
@@ -330,10 +346,11 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
-        Dim Return_ID As Short
+        Dim Return_ID As Integer
         Dim parameter1 As SqlParameter
         Dim parameter3 As SqlParameter
         Comand.Connection = Coneccion
@@ -345,9 +362,12 @@ Partial Public Class Crea
         parameter3 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter3.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter3)
-        Comand.ExecuteNonQuery()
-        Return_ID = CShort(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
+        Finally
+            Coneccion.Close()
+        End Try
         NuevoTipoCliente = Return_ID
     End Function
     ''' <summary>
@@ -360,10 +380,11 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
-        Dim Return_ID As Short
+        Dim Return_ID As Integer
         Dim parameter1 As SqlParameter
         Dim parameter2 As SqlParameter
         Dim parameter3 As SqlParameter
@@ -391,9 +412,12 @@ Partial Public Class Crea
         parameter6 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter6.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter6)
-        Comand.ExecuteNonQuery()
-        Return_ID = CShort(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
+        Finally
+            Coneccion.Close()
+        End Try
         NuevaPractica = Return_ID
     End Function
     ''' <summary>
@@ -406,10 +430,11 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
-        Dim Return_ID As Short
+        Dim Return_ID As Integer
         Dim parameter1 As SqlParameter
         Dim parameter2 As SqlParameter
         Dim parameter3 As SqlParameter
@@ -455,9 +480,12 @@ Partial Public Class Crea
         parameter10 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter10.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter10)
-        Comand.ExecuteNonQuery()
-        Return_ID = CShort(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
+        Finally
+            Coneccion.Close()
+        End Try
         NuevaTasa = Return_ID
     End Function
     ''' <summary>
@@ -470,10 +498,11 @@ Partial Public Class Crea
             If Coneccion.State <> ConnectionState.Open Then Coneccion.Open()
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
         Dim Comand As SqlCommand
         Comand = New SqlCommand
-        Dim Return_ID As Short
+        Dim Return_ID As Integer
         Dim parameter1 As SqlParameter
         Dim parameter2 As SqlParameter
         Dim parameter3 As SqlParameter
@@ -559,9 +588,12 @@ Partial Public Class Crea
         parameter20 = New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         parameter20.Direction = ParameterDirection.ReturnValue
         Comand.Parameters.Add(parameter20)
-        Comand.ExecuteNonQuery()
-        Return_ID = CShort(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
-        Coneccion.Close()
+        Try
+            Comand.ExecuteNonQuery()
+            Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value) 'recogida via variable de salida
+        Finally
+            Coneccion.Close()
+        End Try
         NuevaConvocatoria = Return_ID
     End Function
 End Class
