@@ -29,9 +29,9 @@ Partial Public Class Crea
         Dim dtoParameter As SqlClient.SqlParameter
         Dim precioParameter As SqlClient.SqlParameter
 
-        ' Only an SqlException raised while opening is caught. The message is shown and the method
-        ' carries on with the command. Exceptions from ExecuteNonQuery are not caught here and
-        ' reach the caller.
+        ' Only an SqlException raised while opening is caught. The message is shown and the
+        ' exception is passed on to the caller. Exceptions from ExecuteNonQuery are not caught
+        ' here and reach the caller.
         Try
             If (Conexion.State <> ConnectionState.Open) Then
                 Conexion.Open()
@@ -39,6 +39,7 @@ Partial Public Class Crea
 
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -122,16 +123,18 @@ Partial Public Class Crea
         returnParameter.Direction = ParameterDirection.ReturnValue
         returnCommand.Parameters.Add(returnParameter)
 
-        returnCommand.ExecuteNonQuery()
+        Try
+            returnCommand.ExecuteNonQuery()
 
 
-        ' The Object value is converted to Integer implicitly, which compiles only with Option
-        ' Strict Off. A DBNull value makes this conversion throw.
-        returnValue = returnCommand.Parameters.Item("@RETURN_VALUE").Value
-
-        ' Close hands the connection back to the pool. It is reached only when no exception has
-        ' left the method first.
-        Conexion.Close()
+            ' The Object value is converted to Integer implicitly, which compiles only with Option
+            ' Strict Off. A DBNull value makes this conversion throw.
+            returnValue = returnCommand.Parameters.Item("@RETURN_VALUE").Value
+        Finally
+            ' Close hands the connection back to the pool. It is reached even when an exception
+            ' leaves the method.
+            Conexion.Close()
+        End Try
 
         Return returnValue
 
@@ -154,6 +157,7 @@ Partial Public Class Crea
 
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -195,19 +199,21 @@ Partial Public Class Crea
         returnParameter.Direction = ParameterDirection.ReturnValue
         returnCommand.Parameters.Add(returnParameter)
 
-        returnCommand.ExecuteNonQuery()
+        Try
+            returnCommand.ExecuteNonQuery()
 
-        ' 0 is returned when the procedure yields no value, so callers cannot tell that case from
-        ' a real return of 0.
-        returnValue = 0
-        If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
-            ' CShort narrows to Int16 although both the parameter and returnValue are Int32. A
-            ' return value above 32,767, for example 40,000, throws OverflowException instead of
-            ' being returned.
-            returnValue = CShort(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
-        End If
-
-        Conexion.Close()
+            ' 0 is returned when the procedure yields no value, so callers cannot tell that case from
+            ' a real return of 0.
+            returnValue = 0
+            If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
+                ' CShort narrows to Int16 although both the parameter and returnValue are Int32. A
+                ' return value above 32,767, for example 40,000, throws OverflowException instead of
+                ' being returned.
+                returnValue = CShort(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
         Return returnValue
 
@@ -257,6 +263,7 @@ Partial Public Class Crea
 
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -361,16 +368,17 @@ Partial Public Class Crea
         returnParameter.Direction = ParameterDirection.ReturnValue
         returnCommand.Parameters.Add(returnParameter)
 
-        returnCommand.ExecuteNonQuery()
+        Try
+            returnCommand.ExecuteNonQuery()
 
-        ' As in NuevaLineaPractica, 0 stands both for a null return value and for a real 0.
-        returnValue = 0
-        If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
-            ' Values outside -32,768 to 32,767 throw OverflowException at this narrowing.
-            returnValue = CShort(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
-        End If
-
-        Conexion.Close()
+            ' As in NuevaLineaPractica, 0 stands both for a null return value and for a real 0.
+            returnValue = 0
+            If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
+                returnValue = CInt(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
         Return returnValue
 
@@ -405,6 +413,7 @@ Partial Public Class Crea
 
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
 
         End Try
 
@@ -462,16 +471,17 @@ Partial Public Class Crea
         returnParameter.Direction = ParameterDirection.ReturnValue
         returnCommand.Parameters.Add(returnParameter)
 
-        returnCommand.ExecuteNonQuery()
+        Try
+            returnCommand.ExecuteNonQuery()
 
-        ' 0 is returned for a null return value, so it cannot be told apart from a real 0.
-        returnValue = 0
-        If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
-            ' The Int16 range applies here too: a return value of 40,000 throws OverflowException.
-            returnValue = CShort(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
-        End If
-
-        Conexion.Close()
+            ' 0 is returned for a null return value, so it cannot be told apart from a real 0.
+            returnValue = 0
+            If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
+                returnValue = CInt(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
+            End If
+        Finally
+            Conexion.Close()
+        End Try
 
         Return returnValue
 
