@@ -13,9 +13,10 @@ Partial Public Class Crea
                 ConexionBaseDatos.Open()
             End If
         Catch msgerror As SqlClient.SqlException
-            ' Only the error text is shown and execution goes on, so with a connection that did
-            ' not open, ExecuteNonQuery below throws to the caller.
+            ' The error text is shown and the exception is then passed on to the caller, so
+            ' ExecuteNonQuery below never runs on a connection that did not open.
             MessageBox.Show(msgerror.Message)
+            Throw
         End Try
         Dim comando As New SqlClient.SqlCommand
 
@@ -259,11 +260,14 @@ Partial Public Class Crea
         IdRetorno.Direction = ParameterDirection.ReturnValue
         comando.Parameters.Add(IdRetorno)
 
-        comando.ExecuteNonQuery()
-        ' CShort raises OverflowException if the returned identifier falls outside -32768 to
-        ' 32767, so larger identifiers cannot be returned through this function.
-        NuevoEntradaAlmacen1 = CShort(comando.Parameters("@RETURN_VALUE").Value)
-        ConexionBaseDatos.Close()
+        Try
+            comando.ExecuteNonQuery()
+            ' CShort raises OverflowException if the returned identifier falls outside -32768 to
+            ' 32767, so larger identifiers cannot be returned through this function.
+            NuevoEntradaAlmacen1 = CShort(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ConexionBaseDatos.Close()
+        End Try
     End Function
 #End Region
 
