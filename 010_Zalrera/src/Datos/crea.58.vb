@@ -188,9 +188,10 @@ ByVal servicio40 As Boolean) As Integer
                 acceso.Open()
             End If
         Catch ex As System.Data.SqlClient.SqlException
-            ' Only SqlException is handled here; any other exception type raised by Open passes to
-            ' the caller unchanged.
+            ' Only SqlException is shown here and then rethrown; any other exception type raised by
+            ' Open passes to the caller unchanged.
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
         ' No CommandTimeout is set, so SqlClient's default of 30 seconds applies to the procedure
@@ -1291,12 +1292,15 @@ ByVal servicio40 As Boolean) As Integer
         ' The row count that ExecuteNonQuery returns is discarded. The record number comes only
         ' from the RETURN value, which is filled in after the call completes. A procedure that
         ' ends without an explicit RETURN value yields 0.
-        comando.ExecuteNonQuery()
-        Dim valor_retorno As Integer = CShort(comando.Parameters("@RETURN_VALUE").Value)
-
-        ' With connection pooling, which SqlClient enables by default, Close hands the connection
-        ' back to the pool instead of ending the server session.
-        acceso.Close()
+        Dim valor_retorno As Integer
+        Try
+            comando.ExecuteNonQuery()
+            valor_retorno = CInt(comando.Parameters("@RETURN_VALUE").Value)
+        Finally
+            ' With connection pooling, which SqlClient enables by default, Close hands the connection
+            ' back to the pool instead of ending the server session.
+            acceso.Close()
+        End Try
         Return valor_retorno
 
     End Function
