@@ -75,6 +75,7 @@ Public Class Menu
             End If
         Catch ex As SqlClient.SqlException
             MessageBox.Show(ex.Message)
+            Throw
         End Try
 
 
@@ -107,12 +108,15 @@ Public Class Menu
         p3.Direction = ParameterDirection.InputOutput
         cmdSql.Parameters.Add(p3)
 
-        cmdSql.ExecuteNonQuery()
-        AccesoItemMenu = False
-        If Not IsDBNull(cmdSql.Parameters("@Visible").Value) Then
-            AccesoItemMenu = CBool(cmdSql.Parameters("@Visible").Value)
-        End If
-        cnSql.Close()
+        Try
+            cmdSql.ExecuteNonQuery()
+            AccesoItemMenu = False
+            If Not IsDBNull(cmdSql.Parameters("@Visible").Value) Then
+                AccesoItemMenu = CBool(cmdSql.Parameters("@Visible").Value)
+            End If
+        Finally
+            cnSql.Close()
+        End Try
 
 
     End Function
