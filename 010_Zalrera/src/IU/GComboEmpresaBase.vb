@@ -111,19 +111,22 @@ Namespace IU
             Sql = Cadena
             Command = New SqlClient.SqlCommand(Sql, Connection)
             Connection.Open()
-            DataReader = Command.ExecuteReader
-            ' Items are cleared only after the reader opens, so a failed query leaves the previous
-            ' list in place.
-            Items.Clear()
+            Try
+                DataReader = Command.ExecuteReader
+                ' Items are cleared only after the reader opens, so a failed query leaves the previous
+                ' list in place.
+                Items.Clear()
 
-            While DataReader.Read()
-                ' The query in Cadena must return a nombrecomercial column, or reading a row
-                ' fails.
-                Me.Items.Add(DataReader("nombrecomercial"))
-            End While
+                While DataReader.Read()
+                    ' The query in Cadena must return a nombrecomercial column, or reading a row
+                    ' fails.
+                    Me.Items.Add(DataReader("nombrecomercial"))
+                End While
 
-            DataReader.Close()
-            Connection.Close()
+                DataReader.Close()
+            Finally
+                Connection.Close()
+            End Try
 
         End Sub
 #End Region
