@@ -73,18 +73,22 @@ Namespace IU
                 End If
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
-            DataReader = Command.ExecuteReader
-            Items.Clear()
+            Try
+                DataReader = Command.ExecuteReader
+                Items.Clear()
 
-            While DataReader.Read()
-                ' Every row of empresas must have a nombrecomercial column.
-                Me.Items.Add(DataReader("nombrecomercial"))
-                Me.Empresas += 1
-            End While
+                While DataReader.Read()
+                    ' Every row of empresas must have a nombrecomercial column.
+                    Me.Items.Add(DataReader("nombrecomercial"))
+                    Me.Empresas += 1
+                End While
 
-            DataReader.Close()
-            Connection.Close()
+                DataReader.Close()
+            Finally
+                Connection.Close()
+            End Try
 
             ' The new button is enabled only when the table holds no companies, so the first one
             ' can be created.
