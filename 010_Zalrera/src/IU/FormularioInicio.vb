@@ -94,6 +94,7 @@ Namespace IU
                 If cn.State <> ConnectionState.Open Then cn.Open()
             Catch ex As SqlClient.SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             ' Crea el objeto command.
@@ -158,39 +159,41 @@ Namespace IU
             cm.Parameters.Add(parPropiedades)
 
             ' Ejecuta el procedimiento almacenado.
-            cm.ExecuteNonQuery()
+            Try
+                cm.ExecuteNonQuery()
 
-            ' Recoge los valores de los parámetros de salida.
-            UltEjercicio = CType(cm.Parameters("@Ejercicio").Value, Integer)
-            ' The procedure must return non-null @Ejercicio and @Empresa, because CType of DBNull
-            ' to Integer throws.
-            UltEmpresa = CType(cm.Parameters("@Empresa").Value, Integer)
+                ' Recoge los valores de los parámetros de salida.
+                UltEjercicio = CType(cm.Parameters("@Ejercicio").Value, Integer)
+                ' The procedure must return non-null @Ejercicio and @Empresa, because CType of DBNull
+                ' to Integer throws.
+                UltEmpresa = CType(cm.Parameters("@Empresa").Value, Integer)
 
-            If Not IsDBNull(cm.Parameters("@Nuevo").Value) Then
-                BtnNuevo = CType(cm.Parameters("@Nuevo").Value, Boolean)
-            End If
-            If Not IsDBNull(cm.Parameters("@Borra").Value) Then
-                BtnBorra = CType(cm.Parameters("@Borra").Value, Boolean)
-            End If
-            If Not IsDBNull(cm.Parameters("@Imprime").Value) Then
-                BtnImprime = CType(cm.Parameters("@Imprime").Value, Boolean)
-            End If
-            If Not IsDBNull(cm.Parameters("@Supervisor").Value) Then
-                Supervisor = CType(cm.Parameters("@Supervisor").Value, Boolean)
-            End If
-            If Not IsDBNull(cm.Parameters("@Propiedades").Value) Then
-                Propiedades = CType(cm.Parameters("@Propiedades").Value, Boolean)
-            End If
-            ' Save is turned off when either New or Delete is denied, for example Nuevo True and
-            ' Borra False gives BtnGuarda False. Nothing here turns it back on.
-            If (Not (BtnNuevo) Or Not (BtnBorra)) Then
-                BtnGuarda = False
-            End If
+                If Not IsDBNull(cm.Parameters("@Nuevo").Value) Then
+                    BtnNuevo = CType(cm.Parameters("@Nuevo").Value, Boolean)
+                End If
+                If Not IsDBNull(cm.Parameters("@Borra").Value) Then
+                    BtnBorra = CType(cm.Parameters("@Borra").Value, Boolean)
+                End If
+                If Not IsDBNull(cm.Parameters("@Imprime").Value) Then
+                    BtnImprime = CType(cm.Parameters("@Imprime").Value, Boolean)
+                End If
+                If Not IsDBNull(cm.Parameters("@Supervisor").Value) Then
+                    Supervisor = CType(cm.Parameters("@Supervisor").Value, Boolean)
+                End If
+                If Not IsDBNull(cm.Parameters("@Propiedades").Value) Then
+                    Propiedades = CType(cm.Parameters("@Propiedades").Value, Boolean)
+                End If
+                ' Save is turned off when either New or Delete is denied, for example Nuevo True and
+                ' Borra False gives BtnGuarda False. Nothing here turns it back on.
+                If (Not (BtnNuevo) Or Not (BtnBorra)) Then
+                    BtnGuarda = False
+                End If
 
-            ' @idUsuario must also come back non-null for this cast.
-            idUsuario = CType(cm.Parameters("@idUsuario").Value, Integer)
-
-            cn.Close()
+                ' @idUsuario must also come back non-null for this cast.
+                idUsuario = CType(cm.Parameters("@idUsuario").Value, Integer)
+            Finally
+                cn.Close()
+            End Try
 
             ' Runs after the first connection is closed, on its own connection. It receives the
             ' company just read, which is 0 if the procedure left the starting value.
@@ -215,6 +218,7 @@ Namespace IU
                 If cn.State <> ConnectionState.Open Then cn.Open()
             Catch ex As SqlClient.SqlException
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
 
             ' Crea el objeto command.
@@ -247,11 +251,15 @@ Namespace IU
             cm.Parameters.Add(NombreF)
 
             ' Ejecuta el procedimiento almacenado.
-            cm.ExecuteNonQuery()
+            Try
+                cm.ExecuteNonQuery()
 
-            ' Both outputs must be non-null, since CType of DBNull to String throws.
-            DirectorioBD = CType(cm.Parameters("@Path").Value, String)
-            NombreEmpresa = CType(cm.Parameters("@NombreF").Value, String)
+                ' Both outputs must be non-null, since CType of DBNull to String throws.
+                DirectorioBD = CType(cm.Parameters("@Path").Value, String)
+                NombreEmpresa = CType(cm.Parameters("@NombreF").Value, String)
+            Finally
+                cn.Close()
+            End Try
         End Sub
 
     End Class
