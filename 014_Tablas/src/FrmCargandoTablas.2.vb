@@ -36,8 +36,9 @@ Partial Public Class FrmCargandoTablas
                 Conx1.Open()
             End If
         Catch Sexc As SqlException
-            ' A failed open is only shown. The command below then throws on the closed connection.
+            ' A failed open is shown and then passed on to the caller.
             MessageBox.Show(Sexc.Message)
+            Throw
         End Try
         Dim Comd1 As New SqlCommand()
         Comd1.Connection = Conx1
@@ -63,18 +64,20 @@ Partial Public Class FrmCargandoTablas
         Dim prm4 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm4.Direction = System.Data.ParameterDirection.ReturnValue
         Comd1.Parameters.Add(prm4)
-        Comd1.ExecuteNonQuery()
+        Try
+            Comd1.ExecuteNonQuery()
 
-        iRetorno = 0
+            iRetorno = 0
 
-        If Not IsDBNull(Comd1.Parameters("@RETURN_VALUE").Value) Then iRetorno = CInt(Comd1.Parameters("@RETURN_VALUE").Value)
-
-        Conx1.Close()
+            If Not IsDBNull(Comd1.Parameters("@RETURN_VALUE").Value) Then iRetorno = CInt(Comd1.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conx1.Close()
+        End Try
         Return iRetorno
     End Function
     ''' <summary>
-    ''' Returns the RETURN value of dbo.INDEX_OBJECT_ID, or 0 when it is NULL. Open errors are
-    ''' ignored, so a failed open surfaces from ExecuteNonQuery.
+    ''' Returns the RETURN value of dbo.INDEX_OBJECT_ID, or 0 when it is NULL. An open error is
+    ''' passed on to the caller.
     ''' </summary>
     Private Function ExisteIndice(ByVal cadenaconexion As String, ByVal NombreIX As String, ByVal Tabla As String) As Integer
         Dim Conx1 As New SqlConnection(cadenaconexion)
@@ -84,7 +87,7 @@ Partial Public Class FrmCargandoTablas
                 Conx1.Open()
             End If
         Catch Sexc As SqlException
-
+            Throw
         End Try
         Dim CmdObjeto2 As New SqlCommand()
         CmdObjeto2.Connection = Conx1
@@ -101,13 +104,15 @@ Partial Public Class FrmCargandoTablas
         Dim prm4 As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         prm4.Direction = System.Data.ParameterDirection.ReturnValue
         CmdObjeto2.Parameters.Add(prm4)
-        CmdObjeto2.ExecuteNonQuery()
+        Try
+            CmdObjeto2.ExecuteNonQuery()
 
-        iRetorno = 0
+            iRetorno = 0
 
-        If Not IsDBNull(CmdObjeto2.Parameters("@RETURN_VALUE").Value) Then iRetorno = CInt(CmdObjeto2.Parameters("@RETURN_VALUE").Value)
-
-        Conx1.Close()
+            If Not IsDBNull(CmdObjeto2.Parameters("@RETURN_VALUE").Value) Then iRetorno = CInt(CmdObjeto2.Parameters("@RETURN_VALUE").Value)
+        Finally
+            Conx1.Close()
+        End Try
         Return iRetorno
     End Function
 
