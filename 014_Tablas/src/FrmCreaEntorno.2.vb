@@ -8,9 +8,10 @@ Partial Public Class FrmCreaEntorno
         Form1.ProgressBar1.Visible = True
         Form1.ProgressBar1.Value = 0
         Dim Contador As Integer = 0
+        Dim Conn As SqlConnection = Nothing
         Try
             Dim objCommand As SqlCommand
-            Dim Conn As New SqlConnection(Servidor)
+            Conn = New SqlConnection(Servidor)
             If Conn.State = ConnectionState.Closed Then Conn.Open()
             Form1.ProgressBar1.Maximum = 35
             Contador = 0
@@ -274,6 +275,8 @@ Partial Public Class FrmCreaEntorno
             sw.Close()
         Catch ex As Exception
 
+        Finally
+            If Conn IsNot Nothing AndAlso Conn.State = ConnectionState.Open Then Conn.Close()
         End Try
         Form1.ProgressBar1.Visible = False
     End Sub
