@@ -14,11 +14,12 @@ Partial Public Class FrmCreaEntorno
         Form1.ProgressBar1.Visible = True
         Form1.ProgressBar1.Value = 0
         Dim Pos As Integer = 0
+        Dim SqlConexion As SqlConnection = Nothing
         Try
             Dim SqlCom As SqlCommand
             ' Servidor is a full connection string, not a server name. No statement names a
             ' database, so every object goes into the database that connection opens.
-            Dim SqlConexion As New SqlConnection(Servidor)
+            SqlConexion = New SqlConnection(Servidor)
             If SqlConexion.State = ConnectionState.Closed Then
                 SqlConexion.Open()
             End If
@@ -879,6 +880,8 @@ Partial Public Class FrmCreaEntorno
                 SqlConexion.Close()
             End If
         Catch ex As Exception
+        Finally
+            If SqlConexion IsNot Nothing AndAlso SqlConexion.State = ConnectionState.Open Then SqlConexion.Close()
         End Try
         ' Outside the Try, so the bar is hidden both after success and after a swallowed error.
         Form1.ProgressBar1.Visible = False
