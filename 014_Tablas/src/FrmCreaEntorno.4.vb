@@ -16,8 +16,9 @@ Partial Public Class FrmCreaEntorno
         Form1.ProgressBar1.Value = 0
 
         Fin = 5
+        Dim cn As SqlConnection = Nothing
         Try
-            Dim cn As New SqlConnection(Servidor)
+            cn = New SqlConnection(Servidor)
 
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
@@ -151,6 +152,8 @@ Partial Public Class FrmCreaEntorno
             End If
         Catch ex As Exception
 
+        Finally
+            If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
         End Try
 
         ' Reached after success and after failure alike.
