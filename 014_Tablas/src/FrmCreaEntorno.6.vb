@@ -17,8 +17,9 @@ Partial Public Class FrmCreaEntorno
         Form1.ProgressBar1.Visible = True
         Form1.ProgressBar1.Value = 0
         Form1.ProgressBar1.Maximum = Sentencias.Count
+        Dim cn As SqlConnection = Nothing
         Try
-            Dim cn As New SqlConnection(Servidor)
+            cn = New SqlConnection(Servidor)
 
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
@@ -32,6 +33,8 @@ Partial Public Class FrmCreaEntorno
             cn.Close()
         Catch ex As Exception
 
+        Finally
+            If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
         End Try
         Form1.ProgressBar1.Visible = False
     End Sub
