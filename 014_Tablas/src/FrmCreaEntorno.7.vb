@@ -10,8 +10,9 @@ Partial Public Class FrmCreaEntorno
     ''' value is not there yet, so a second call adds nothing. As in its callers, an error ends it without a message.
     ''' </summary>
     Sub CreaRegistros(ByVal Servidor As String, ByVal Tipo As Integer)
+        Dim cn As SqlConnection = Nothing
         Try
-            Dim cn As New SqlConnection(Servidor)
+            cn = New SqlConnection(Servidor)
             If cn.State = ConnectionState.Closed Then cn.Open()
             Select Case Tipo
                 Case 43
@@ -63,6 +64,8 @@ Partial Public Class FrmCreaEntorno
             If cn.State = ConnectionState.Open Then cn.Close()
         Catch ex As Exception
 
+        Finally
+            If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
         End Try
     End Sub
 
