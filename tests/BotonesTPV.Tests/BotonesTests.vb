@@ -15,7 +15,7 @@ Public Class BotonesTests
     Private Const Ejercicio As Integer = 2902
 
     Public Sub New()
-        ' The till is Spanish: the tabs build their dates as day/month/year text.
+        ' The till is Spanish.
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-ES")
     End Sub
 
@@ -127,6 +127,20 @@ Public Class BotonesTests
             Menu.Items(1).PerformClick()
             Assert.Equal(Ejercicio & "/1/B02A/2", Visto)
             Assert.Equal(Ejercicio & "/1/B02A/2", Visualizado)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaPestanaTicketsTomaSuDiaEnUnaCulturaQueLeeElMesPrimero()
+        Dim Dia As New Date(2029, 3, 5)
+        Sql("DELETE FROM tickets WHERE serie = 'B02E'")
+        Ticket(1, 1, Dia.AddHours(10), True, 0, "B02E")
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        Using Botones As UserControl1 = Abre()
+            Botones.FechaDia = Dia.AddHours(18)
+            Dim Grid As DataGridView = Pestana(Botones, 1, "TicketsDataGridView")
+            Assert.Equal(1, DelTest(Grid, "SerieDataGridViewTextBoxColumn", "B02E").Count)
+            Assert.Equal(Dia, Botones.FechaDia)
         End Using
     End Sub
 
