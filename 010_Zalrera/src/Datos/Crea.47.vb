@@ -634,15 +634,14 @@ Partial Public Class Crea
         ' the caller from this line.
         Try
             comm.ExecuteNonQuery()
-            ' CShort narrows the return code to the 16-bit range before the function widens it back to
-            ' Integer. A procedure returning 40000, for example, raises OverflowException here even
-            ' though it fits in @RETURN_VALUE. Assigning to the function name sets the value that the
-            ' function returns.
-            NuevoExpediente = CShort(comm.Parameters("@RETURN_VALUE").Value)
+            ' CInt reads the return code as the full Integer that @RETURN_VALUE holds. Assigning
+            ' to the function name sets the value that the function returns.
+            NuevoExpediente = CInt(comm.Parameters("@RETURN_VALUE").Value)
         Finally
             ' Close returns the underlying connection to the SqlClient pool when pooling is on, which
             ' is the default.
             conn.Close()
+            comm.Dispose()
         End Try
 
     End Function
