@@ -222,7 +222,7 @@ Partial Public Class Crea
         Try
             cmd.ExecuteNonQuery()
             'obtenemos el valor de retorno
-            NuevoMatriculacion = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Int16)
+            NuevoMatriculacion = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Integer)
         Finally
             ' The connection is closed even when a step above threw an exception.
             Connection.Close()
