@@ -1339,9 +1339,10 @@ Partial Public Class Crea
         ' raised inside the procedure reach the caller as a SqlException thrown from here.
         Try
             cmdToExecute.ExecuteNonQuery()
-            RetVal = CShort(cmdToExecute.Parameters("@RETURN_VALUE").Value)
+            RetVal = CInt(cmdToExecute.Parameters("@RETURN_VALUE").Value)
         Finally
             conn.Close()
+            cmdToExecute.Dispose()
         End Try
 
         ' Return RetVal to the front end
