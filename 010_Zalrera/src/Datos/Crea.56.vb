@@ -584,6 +584,7 @@ Partial Public Class Crea
             ' must stay after the execution.
             NuevoContrato1 = CInt(sqlComm.Parameters("@RETURN_VALUE").Value)
         Finally
+            sqlComm.Dispose()
             sqlconexion.Close()
         End Try
 
