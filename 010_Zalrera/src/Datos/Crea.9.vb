@@ -358,6 +358,7 @@ Partial Public Class Crea
             ' code outside -32768 to 32767 raises OverflowException instead of being returned.
             Ret = CShort(Cmd.Parameters("@RETURN_VALUE").Value)
         Finally
+            Cmd.Dispose()
             ' With connection pooling on, Close returns the connection to the pool rather than ending
             ' the session.
             Conexion.Close()
