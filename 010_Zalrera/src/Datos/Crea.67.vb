@@ -206,10 +206,8 @@ Partial Public Class Crea
             ' a real return of 0.
             returnValue = 0
             If Not (IsDBNull(returnCommand.Parameters.Item("@RETURN_VALUE").Value)) Then
-                ' CShort narrows to Int16 although both the parameter and returnValue are Int32. A
-                ' return value above 32,767, for example 40,000, throws OverflowException instead of
-                ' being returned.
-                returnValue = CShort(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
+                ' CInt converts to Int32, matching both the parameter and returnValue.
+                returnValue = CInt(returnCommand.Parameters.Item("@RETURN_VALUE").Value)
             End If
         Finally
             Conexion.Close()
