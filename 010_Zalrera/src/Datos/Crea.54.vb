@@ -87,6 +87,8 @@ Partial Public Class Crea
             ' The connection is closed only after the return value has been read. The value is held in
             ' the parameter object, so closing afterwards does not lose it.
             cn.Close()
+            cms.Dispose()
+            cn.Dispose()
         End Try
 
     End Function
@@ -135,6 +137,8 @@ Partial Public Class Crea
             NuevoZonaNavegacion = CType(cms.Parameters("@RETURN_VALUE").Value, Integer)
         Finally
             cn.Close()
+            cms.Dispose()
+            cn.Dispose()
         End Try
 
     End Function
@@ -611,6 +615,8 @@ Partial Public Class Crea
             NuevoValoracion = CType(cms.Parameters("@RETURN_VALUE").Value, Integer)
         Finally
             cn.Close()
+            cms.Dispose()
+            cn.Dispose()
         End Try
 
     End Function
