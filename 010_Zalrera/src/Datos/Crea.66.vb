@@ -131,6 +131,7 @@ Partial Public Class Crea
                 Return_ID = CInt(Comand.Parameters("@RETURN_VALUE").Value)
             End If
         Finally
+            Comand.Dispose()
             ' Close hands the connection back to the ADO.NET pool, so opening a new one on each call
             ' does not cost a full login.
             Coneccion.Close()
