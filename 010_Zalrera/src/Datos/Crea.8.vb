@@ -320,6 +320,8 @@ Namespace Datos
                 Sqlcmd.ExecuteNonQuery()
             Finally
                 sqlConexion.Close()
+                Sqlcmd.Dispose()
+                sqlConexion.Dispose()
             End Try
 
         End Function
