@@ -4,15 +4,16 @@ Partial Public Class Crea
     ''' <summary>
     ''' Opens its own connection to master on Servidor under the Windows account of the running
     ''' process, separate from any company connection string. With Accion 0 the result is True when
-    ''' some row's first column matches NombreBD. With Accion 1 the result is whatever CreaBD
-    ''' returns for a matching row. Any other Accion value leaves the result False.
+    ''' some row's first column matches NombreBD. With Accion 1 CreaBD runs once the search is done,
+    ''' creating the database when it is missing, and the result is what CreaBD returns. Any other
+    ''' Accion value leaves the result False.
     ''' </summary>
     Public Function ExisteBD(ByVal NombreBD As String, ByVal Servidor As String, Optional ByVal Accion As Integer = 0) As Boolean
 
         Dim Existe As Boolean = False
         Dim CadenaConexion As String = "Initial Catalog=master;Integrated Security=SSPI;Data Source=" & Servidor
         Dim Conexion As New SqlClient.SqlConnection(CadenaConexion)
-        Dim Cadena As String = "select * from INFORMATION_SCHEMA.SCHEMATA"
+        Dim Cadena As String = "select name from sys.databases"
         Dim Comando As New SqlClient.SqlCommand(Cadena, Conexion)
 
         Try
@@ -28,8 +29,7 @@ Partial Public Class Crea
         Try
             Dim DR As SqlClient.SqlDataReader = Comando.ExecuteReader
 
-            ' Every row is read. Unlike CreaBD, this loop does not stop at the first match, so with
-            ' several matching rows the last one decides the result.
+            ' Every row is read. Unlike CreaBD, this loop does not stop at the first match.
             While DR.Read
 
                 ' Both sides are trimmed, so leading or trailing spaces in NombreBD or in the column
@@ -38,11 +38,6 @@ Partial Public Class Crea
                     Select Case Accion
                         Case 0
                             Existe = True
-                        Case 1
-                            ' CreaBD runs on this same connection, and the state the connection is in
-                            ' at this point decides which branch it takes. Its return value replaces
-                            ' Existe.
-                            Existe = CreaBD(NombreBD, Servidor, Conexion)
                     End Select
 
                 End If
@@ -50,6 +45,13 @@ Partial Public Class Crea
             End While
 
             DR.Close()
+
+            If Accion = 1 Then
+                ' CreaBD runs on this same connection once the reader is closed, and the state the
+                ' connection is in at this point decides which branch it takes. Its return value
+                ' replaces Existe.
+                Existe = CreaBD(NombreBD, Servidor, Conexion)
+            End If
         Finally
             Conexion.Close()
         End Try
@@ -59,7 +61,7 @@ Partial Public Class Crea
     End Function
 
     ''' <summary>
-    ''' Searches the first column of INFORMATION_SCHEMA.SCHEMATA on the given connection for
+    ''' Searches the first column of sys.databases on the given connection for
     ''' NombreBD and issues CREATE DATABASE when no row matches. Servidor is not read in this
     ''' method. The connection belongs to the caller and is never closed here.
     ''' </summary>
@@ -76,10 +78,10 @@ Partial Public Class Crea
                     Case 0
                         MessageBox.Show(LError.LeError("ConexionCerrada"), LError.LeError("Informa"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     Case 16
-                        MessageBox.Show("ConexionPerdida", LError.LeError("Informa"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(LError.LeError("ConexionPerdida"), LError.LeError("Informa"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Select
             Case Else
-                Cadena = "select * from INFORMATION_SCHEMA.SCHEMATA"
+                Cadena = "select name from sys.databases"
                 Dim Comando As New SqlClient.SqlCommand(Cadena, Conexion)
                 Try
                     If Conexion.State <> ConnectionState.Open Then Conexion.Open()
@@ -796,9 +798,8 @@ Partial Public Class Crea
         Try
             Comando2.ExecuteNonQuery()
 
-            ' The Int return value must lie between -32768 and 32767, or CShort throws
-            ' OverflowException.
-            Resultado = CShort(Comando2.Parameters.Item("@RETURN_VALUE").Value)
+            ' The Int return value is read as Integer, the type this method returns.
+            Resultado = CInt(Comando2.Parameters.Item("@RETURN_VALUE").Value)
         Finally
             ' The connection is opened and closed inside this method, so the caller never shares it.
             ConexionInterna2.Close()
