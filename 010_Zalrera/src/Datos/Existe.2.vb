@@ -502,11 +502,10 @@ Partial Public Class Existe
       PReturnValue.Direction = ParameterDirection.ReturnValue
       cmd.Parameters.Add(PReturnValue)
 
-      Dim Retorno As Short
+      Dim Retorno As Integer
       Try
          cmd.ExecuteNonQuery()
-         ' The Int32 return value is narrowed to Short, so anything outside -32768 to 32767 throws
-         ' OverflowException. For example, 40000 fails even though the function returns Integer.
+         ' The Int32 return value is kept as Integer, matching the function's return type.
          Retorno = cmd.Parameters("@RETURN_VALUE").Value
       Finally
          Conex.Close()
@@ -538,10 +537,10 @@ Partial Public Class Existe
       PReturnValue.Direction = ParameterDirection.ReturnValue
       cmd.Parameters.Add(PReturnValue)
 
-      Dim Retorno As Short
+      Dim Retorno As Integer
       Try
          cmd.ExecuteNonQuery()
-         ' Same Short range limit as in CodigoArticulo.
+         ' Read as Integer, as in CodigoArticulo.
          Retorno = cmd.Parameters("@RETURN_VALUE").Value
       Finally
          Conex.Close()
@@ -594,8 +593,9 @@ Partial Public Class Existe
    End Function
 
    ''' <summary>
-   ''' Accion sets what a name match does. 0 reports it, 1 passes the still-open connection to
-   ''' CreaBD and returns its result, and 2 leaves the result False.
+   ''' Accion sets what is done. 0 reports a name match, 1 passes the still-open connection to
+   ''' CreaBD once the search is done, so a missing database is created, and returns its result,
+   ''' and 2 leaves the result False.
    ''' </summary>
    Function ExisteBD(ByVal NombreBD As String, ByVal Servidor As String, _
                      Optional ByVal Accion As Integer = 0) As Boolean
@@ -607,7 +607,7 @@ Partial Public Class Existe
       ' Connects to master with the Windows identity of the current user. Servidor goes into the
       ' connection string exactly as given.
       MiConexion = New SqlConnection("Initial Catalog=master;Integrated Security=SSPI;Data Source=" & Servidor)
-      cm = New SqlCommand("select * from INFORMATION_SCHEMA.SCHEMATA", MiConexion)
+      cm = New SqlCommand("select name from sys.databases", MiConexion)
       Try
          If MiConexion.State <> ConnectionState.Open Then
             MiConexion.Open()
@@ -619,28 +619,27 @@ Partial Public Class Existe
 
       Try
          Registro = cm.ExecuteReader
-         ' Every matching row runs the Accion branch, not only the first one.
          While Registro.Read
-            ' Column 0 is CATALOG_NAME. Both sides are trimmed so surrounding spaces do not prevent a
-            ' match.
+            ' Column 0 is the database name. Both sides are trimmed so surrounding spaces do not
+            ' prevent a match.
             If Trim(Registro.GetSqlString(0).ToString) = Trim(NombreBD) Then
                Select Case Accion
                   Case 0
                      Existe = True
-                  Case 1
-                     Existe = CreaBD(NombreBD, Servidor, MiConexion)
                   Case 2
                End Select
             End If
          End While
          Registro.Close()
+         ' CreaBD needs the reader closed, since the connection allows only one open reader.
+         If Accion = 1 Then Existe = CreaBD(NombreBD, Servidor, MiConexion)
       Finally
          MiConexion.Close()
       End Try
       Return Existe
    End Function
    ''' <summary>
-   ''' Creates NombreBD on the given connection when the schema query does not find it. Returns True
+   ''' Creates NombreBD on the given connection when sys.databases does not list it. Returns True
    ''' only when the name was already present; after creating the database it returns False.
    ''' </summary>
    Function CreaBD(ByVal NombreBD As String, ByVal Servidor As String, ByVal Conexion As SqlClient.SqlConnection) As Boolean
@@ -658,11 +657,11 @@ Partial Public Class Existe
                             MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             Exit Function
          Case ConnectionState.Broken
-            MessageBox.Show("ConexionPerdida", Mensajes.LeError("Informa"), MessageBoxButtons.OK, _
+            MessageBox.Show(Mensajes.LeError("ConexionPerdida"), Mensajes.LeError("Informa"), MessageBoxButtons.OK, _
                             MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             Exit Function
       End Select
-      cad = "select * from INFORMATION_SCHEMA.SCHEMATA"
+      cad = "select name from sys.databases"
       cm = New SqlCommand(cad, Conexion)
       Try
          If Conexion.State <> ConnectionState.Open Then
