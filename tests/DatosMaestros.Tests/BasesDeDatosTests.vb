@@ -16,6 +16,19 @@ Public Class BasesDeDatosTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ExisteBDDeExisteConAccion1CreaLaBaseQueFalta()
+        Dim Lee As New Existe
+        Dim Nombre As String = "prueba" & NuevoId()
+        Try
+            Assert.True(Lee.ExisteBD("gestion1", "localhost", 1))
+            Assert.False(Lee.ExisteBD(Nombre, "localhost", 1))
+            Assert.True(Lee.ExisteBD(Nombre, "localhost"))
+        Finally
+            Borra(Nombre)
+        End Try
+    End Sub
+
     Private Sub Borra(ByVal Nombre As String)
         If CInt(Escalar("SELECT COUNT(*) FROM sys.databases WHERE name = @p0", Nombre)) > 0 Then Escalar("DROP DATABASE [" & Nombre & "]")
     End Sub
