@@ -236,9 +236,8 @@ Partial Public Class Existe
 
         Try
             CMD.ExecuteNonQuery()
-            ' CShort narrows the result to -32768..32767 before it widens back to Integer. A larger
-            ' return value raises OverflowException here.
-            LeeEmbarcacionSolicitud = CShort(CMD.Parameters("@RETURN_VALUE").Value)
+            ' CInt keeps the full Integer range of the return value.
+            LeeEmbarcacionSolicitud = CInt(CMD.Parameters("@RETURN_VALUE").Value)
         Finally
             CONN.Close()
         End Try
