@@ -43,9 +43,8 @@ Partial Public Class Existe
             ' A null result gives 0, so the caller cannot tell a missing agent from an agent whose
             ' code is 0.
             If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
-                ' CShort narrows to 16 bits. Codes above 32767 raise OverflowException, even though
-                ' both the parameter and the return type are Integer.
-                CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
+                ' CInt keeps the whole Int range of the agent code.
+                CodigoAgente = CInt(cmd.Parameters("@Agente1").Value)
             End If
         Finally
             cn.Close()
@@ -84,7 +83,7 @@ Partial Public Class Existe
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Agente1").Value) Then
-                CodigoAgente = CShort(cmd.Parameters("@Agente1").Value)
+                CodigoAgente = CInt(cmd.Parameters("@Agente1").Value)
             End If
         Finally
             cn.Close()
@@ -214,9 +213,8 @@ Partial Public Class Existe
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
-                ' Same 16-bit limit as the agent code: values outside -32768..32767 throw
-                ' OverflowException.
-                CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
+                ' CInt keeps the whole Int range, as for the agent code.
+                CodigoFPago = CInt(cmd.Parameters("@FPago").Value)
             End If
         Finally
             cn.Close()
@@ -262,7 +260,7 @@ Partial Public Class Existe
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@FPago").Value) Then
-                CodigoFPago = CShort(cmd.Parameters("@FPago").Value)
+                CodigoFPago = CInt(cmd.Parameters("@FPago").Value)
             End If
         Finally
             cn.Close()
@@ -301,8 +299,8 @@ Partial Public Class Existe
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
-                ' CShort limits the carrier code to -32768..32767; anything outside that range throws.
-                CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
+                ' CInt keeps the whole Int range of the carrier code.
+                CodigoAgencia = CInt(cmd.Parameters("@Agencia").Value)
             End If
         Finally
             cn.Close()
@@ -345,7 +343,7 @@ Partial Public Class Existe
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Agencia").Value) Then
-                CodigoAgencia = CShort(cmd.Parameters("@Agencia").Value)
+                CodigoAgencia = CInt(cmd.Parameters("@Agencia").Value)
             End If
         Finally
             cn.Close()
