@@ -84,10 +84,9 @@ Partial Public Class Existe
         oComando.Parameters.Add(oParametro4)
         Try
             oComando.ExecuteNonQuery()
-            ' CShort narrows the Int output to Int16 before it widens back to Integer, so the line
-            ' number must lie between -32768 and 32767; 40000 throws OverflowException. A NULL @Nli
-            ' throws InvalidCastException, as nothing checks for DBNull here.
-            UltimaLineaInventarioAlmacen2 = CShort(oComando.Parameters("@Nli").Value)
+            ' CInt keeps the whole Int range of the line number. A NULL @Nli throws
+            ' InvalidCastException, as nothing checks for DBNull here.
+            UltimaLineaInventarioAlmacen2 = CInt(oComando.Parameters("@Nli").Value)
         Finally
             oConexion.Close()
         End Try
