@@ -328,9 +328,9 @@ Partial Public Class Existe
         Dim UltimaLinea As Integer
         Try
             cmd.ExecuteNonQuery()
-            ' CShort limits the line number to 32767, and a NULL @Nli raises InvalidCastException, so
-            ' the procedure has to assign it.
-            UltimaLinea = CShort(cmd.Parameters("@Nli").Value)
+            ' CInt keeps the whole Int range of the line number; a NULL @Nli raises
+            ' InvalidCastException, so the procedure has to assign it.
+            UltimaLinea = CInt(cmd.Parameters("@Nli").Value)
         Finally
             cn.Close()
         End Try
