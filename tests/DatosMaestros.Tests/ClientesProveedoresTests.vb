@@ -74,6 +74,15 @@ Public Class ClientesProveedoresTests
     End Sub
 
     <Fact>
+    Public Sub ElAgenteDeUnClienteSeLeeAunqueSuCodigoPaseDe32767()
+        Dim Cliente As Integer = CodigoLibre("clientes", "idcliente")
+
+        Assert.Equal(1, Llama(New Crea, "NuevoCliente", "idcliente", Cliente, "nombrefiscal", "Agente Alto SL", "recargo", "False", "catalogo", "False", "idagente", 40000))
+        Assert.Equal(40000, New Existe().LeeCodigoAgente(Cadena, Cliente))
+        Call New Borra().Cliente(Cadena, Cliente)
+    End Sub
+
+    <Fact>
     Public Sub LosTiposDeClienteYProveedorDanSuNombre()
         Dim Nombre As String = "Mayorista " & NuevoId()
         Dim Lee As New Existe
