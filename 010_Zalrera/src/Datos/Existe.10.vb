@@ -693,8 +693,8 @@ Public Class Existe
         Codigo = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         Codigo.Direction = ParameterDirection.ReturnValue
 
-        ' The value read after execution goes through CShort, so only -32,768 to 32,767 fits. A
-        ' code such as 40,000 raises OverflowException even though the function returns Integer.
+        ' The value read after execution goes through CInt, so any int code, 40,000 too, fits the
+        ' Integer result.
         Comando.Parameters.Add(Codigo)
 
         Try
@@ -702,7 +702,7 @@ Public Class Existe
             Comando.ExecuteNonQuery()
 
             'Devolvemos el Valor 
-            LeeIncidenciaCliente = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+            LeeIncidenciaCliente = CInt(Comando.Parameters.Item("@RETURN_VALUE").Value)
         Finally
             Conexion.Close()
         End Try
@@ -763,9 +763,8 @@ Public Class Existe
             'Devolvemos el Valor 
             LeeTipoIvaCliente = 0
             If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
-                ' CShort narrows the int output to Short before it widens back to Integer. A VAT code
-                ' outside -32,768 to 32,767 raises OverflowException.
-                LeeTipoIvaCliente = CShort(Comando.Parameters.Item("@TipoIva").Value)
+                ' CInt keeps the whole int range of the VAT code.
+                LeeTipoIvaCliente = CInt(Comando.Parameters.Item("@TipoIva").Value)
             End If
         Finally
             Conexion.Close()
@@ -827,9 +826,8 @@ Public Class Existe
             'Devolvemos el Valor 
             LeeTipoIvaProveedor = 0
             If IsDBNull(Comando.Parameters("@TipoIva").Value) = False Then
-                ' CShort narrows the int output to Short before it widens back to Integer. A VAT code
-                ' outside -32,768 to 32,767 raises OverflowException.
-                LeeTipoIvaProveedor = CShort(Comando.Parameters.Item("@TipoIva").Value)
+                ' CInt keeps the whole int range of the VAT code.
+                LeeTipoIvaProveedor = CInt(Comando.Parameters.Item("@TipoIva").Value)
             End If
         Finally
             Conexion.Close()
@@ -903,8 +901,8 @@ Public Class Existe
         Agente = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         Agente.Direction = ParameterDirection.ReturnValue
 
-        ' The value read after execution goes through CShort, so an agent code outside -32,768 to
-        ' 32,767 raises OverflowException.
+        ' The value read after execution goes through CInt, so any int agent code fits the
+        ' Integer result.
         Comando.Parameters.Add(Agente)
 
         Try
@@ -912,7 +910,7 @@ Public Class Existe
             Comando.ExecuteNonQuery()
 
             'Devolvemos el Valor 
-            LeeGestionAgente = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+            LeeGestionAgente = CInt(Comando.Parameters.Item("@RETURN_VALUE").Value)
         Finally
             Conexion.Close()
         End Try
@@ -985,8 +983,8 @@ Public Class Existe
         Agente = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Decimal)
         Agente.Direction = ParameterDirection.ReturnValue
 
-        ' The value read after execution goes through CShort, so an entry number outside -32,768
-        ' to 32,767 raises OverflowException even though the function returns Integer.
+        ' The procedure returns 1 when the entry exists and 0 when not; the value is read with
+        ' CInt.
         Comando.Parameters.Add(Agente)
 
         Try
@@ -994,7 +992,7 @@ Public Class Existe
             Comando.ExecuteNonQuery()
 
             'Devolvemos el Valor 
-            LeeEntradaAlmacen = CShort(Comando.Parameters.Item("@RETURN_VALUE").Value)
+            LeeEntradaAlmacen = CInt(Comando.Parameters.Item("@RETURN_VALUE").Value)
         Finally
             Conexion.Close()
         End Try
