@@ -181,9 +181,9 @@ Partial Public Class Existe
             If Not IsDBNull(sqlcmd.Parameters("@Bultos").Value) Then
                 valor = sqlcmd.Parameters("@Bultos").Value
             End If
-            ' A NULL result reads as 0. Otherwise CShort rounds half to even: a Float of 2.5 gives 2
-            ' and 3.5 gives 4. Values above 32767 raise OverflowException.
-            LeeBultosArticulo = CShort(valor)
+            ' A NULL result reads as 0. Otherwise CInt rounds half to even: a Float of 2.5 gives 2
+            ' and 3.5 gives 4. The whole int range fits.
+            LeeBultosArticulo = CInt(valor)
         Finally
             conn.Close()
         End Try
@@ -219,7 +219,7 @@ Partial Public Class Existe
             End If
             ' Same conversion as the package count. Fractional kilos round half to even, so 1.5
             ' becomes 2 and 0.5 becomes 0. NULL gives 0.
-            LeeKilosArticulo = CShort(valor)
+            LeeKilosArticulo = CInt(valor)
         Finally
             conn.Close()
         End Try
@@ -251,9 +251,9 @@ Partial Public Class Existe
         sqlcmd.Parameters.Add(sqlprmparamRe)
         Try
             sqlcmd.ExecuteNonQuery()
-            ' The return code passes through CShort, so a postal code above 32767 raises
-            ' OverflowException.
-            LeeCP = CShort(sqlcmd.Parameters("@RETURN_VALUE").Value)
+            ' The return code is the destination of the postal code, read with CInt so that any
+            ' int destination, 40000 too, comes back whole.
+            LeeCP = CInt(sqlcmd.Parameters("@RETURN_VALUE").Value)
         Finally
             conn.Close()
         End Try
@@ -373,9 +373,9 @@ Partial Public Class Existe
             If Not IsDBNull(sqlcmd.Parameters("@Bultos").Value) Then
                 valor = sqlcmd.Parameters("@Bultos").Value
             End If
-            ' @Bultos is Int on the wire but passes through Double and CShort. A count above 32767
-            ' raises OverflowException, and NULL gives 0.
-            LeeBultosPedido = CShort(valor)
+            ' @Bultos is Int on the wire and passes through Double and CInt, so the whole int range
+            ' fits. NULL gives 0.
+            LeeBultosPedido = CInt(valor)
         Finally
             conn.Close()
         End Try
