@@ -31,15 +31,14 @@ Partial Public Class Existe
             SqlComando.ExecuteNonQuery()
 
             If (Not IsDBNull(SqlComando.Parameters("@Almacen").Value)) Then
-                ' CShort limits the warehouse to -32768..32767; a larger value throws
-                ' OverflowException instead of being returned.
-                dato = CShort(SqlComando.Parameters("@Almacen").Value)
+                ' CInt keeps the whole int range of the warehouse id.
+                dato = CInt(SqlComando.Parameters("@Almacen").Value)
             End If
         Finally
             sqlConexion.Close()
         End Try
 
-        Return CShort(dato)
+        Return dato
 
     End Function
 
@@ -279,13 +278,14 @@ Partial Public Class Existe
         Parametro3.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(Parametro3)
 
-        Dim dato As String
+        Dim dato As String = ""
         Try
             SqlComando.ExecuteNonQuery()
 
-            ' There is no DBNull check. If the procedure leaves @Cuenta null, assigning it to a String
-            ' throws InvalidCastException.
-            dato = SqlComando.Parameters("@Cuenta").Value
+            ' A null @Cuenta returns "".
+            If Not IsDBNull(SqlComando.Parameters("@Cuenta").Value) Then
+                dato = SqlComando.Parameters("@Cuenta").Value
+            End If
         Finally
             sqlConexion.Close()
         End Try
@@ -315,8 +315,8 @@ Partial Public Class Existe
         Parametro1.Value = Codigo
         SqlComando.Parameters.Add(Parametro1)
         Dim Parametro2 As New SqlClient.SqlParameter("@Cuenta", SqlDbType.Char)
-        ' The same 13-character length applies here. Unlike the customer lookup, a null @Cuenta is
-        ' checked and the method returns "".
+        ' The same 13-character length applies here. As in the customer lookup, a null @Cuenta
+        ' returns "".
         Parametro2.Value = Space(13)
         Parametro2.Direction = ParameterDirection.InputOutput
         SqlComando.Parameters.Add(Parametro2)
@@ -451,10 +451,9 @@ Partial Public Class Existe
         Try
             SqlComando.ExecuteNonQuery()
 
-            ' CShort rounds the Float to a whole number, with ties going to the even number, before it
-            ' is widened back to Double. So 12.75 gives 13, 2.5 gives 2 and 3.5 gives 4. A null result
-            ' throws InvalidCastException, and a value outside -32768..32767 throws OverflowException.
-            dato = CShort(SqlComando.Parameters("@Unidades").Value)
+            ' The Float output is converted to Double with its decimals kept. A null result
+            ' throws InvalidCastException.
+            dato = CDbl(SqlComando.Parameters("@Unidades").Value)
         Finally
             sqlConexion.Close()
         End Try
