@@ -315,7 +315,8 @@ Partial Public Class Existe
     End Function
 
     ''' <summary>
-    ''' Keyed by agent only, with the key sent as Decimal like the client key.
+    ''' Keyed by agent only, with the key sent as Decimal like the client key. The line numbers run on
+    ''' over all of the agent's calls, so @Nli is read with CInt.
     ''' </summary>
     Public Function UltimaLineaGestionAgente2(ByVal Cadena As String, ByVal Agente As Integer) As Integer
         Dim cn As New SqlConnection(Cadena)
@@ -345,7 +346,7 @@ Partial Public Class Existe
 
         Try
             com.ExecuteNonQuery()
-            UltimaLineaGestionAgente2 = CShort(com.Parameters("@Nli").Value)
+            UltimaLineaGestionAgente2 = CInt(com.Parameters("@Nli").Value)
         Finally
             cn.Close()
         End Try
