@@ -54,6 +54,13 @@ Public Class TablasTests
     End Sub
 
     <Fact>
+    Public Sub UnCPConDestinoPasadoEl32767DevuelveSuDestino()
+        Dim CP As Integer = CodigoLibre("cp", "codigo")
+        Assert.Equal(1, New Crea().NuevoCP(Cadena, CP, 48001))
+        Assert.Equal(48001, New Existe().LeeCP(Cadena, CP))
+    End Sub
+
+    <Fact>
     Public Sub UnEjercicioSeCreaSeLeeYSeCambia()
         Dim Ejercicio As Integer = CodigoLibre("ejercicio", "ejercicio", 3000, 30000)
         Dim Lee As New Existe
