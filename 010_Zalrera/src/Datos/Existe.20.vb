@@ -36,6 +36,7 @@ Partial Public Class Existe
             ' converted implicitly to Integer.
             If Not IsDBNull(SqlCom.Parameters("@Puerto").Value) Then LeeEPuertoBaseBarco = SqlCom.Parameters("@Puerto").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -71,6 +72,7 @@ Partial Public Class Existe
             LeeEstadoCharter = 0
             If Not IsDBNull(SqlCom.Parameters("@Estado").Value) Then LeeEstadoCharter = SqlCom.Parameters("@Estado").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -119,6 +121,7 @@ Partial Public Class Existe
                 LeeEstadoDiaCharter = -1
             End If
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -161,6 +164,7 @@ Partial Public Class Existe
                 NombreEquipoSeguridad = SqlCom.Parameters("@Nombre").Value
             End If
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -192,6 +196,7 @@ Partial Public Class Existe
             UltimaLineaContrato2 = 0
             If Not IsDBNull(SqlCom.Parameters("@Nli").Value) Then UltimaLineaContrato2 = SqlCom.Parameters("@Nli").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -233,10 +238,11 @@ Partial Public Class Existe
         Try
             SqlCom.ExecuteNonQuery()
 
-            ' This read has no DBNull check. A NULL @Ultimo cannot be converted to Integer, so it
-            ' throws InvalidCastException instead of returning 0.
-            UltimoEfectoPagarCompras = SqlCom.Parameters("@Ultimo").Value
+            UltimoEfectoPagarCompras = 0
+            ' A NULL @Ultimo maps to 0, as in UltimoEfectoFacturaPagarCompras.
+            If Not IsDBNull(SqlCom.Parameters("@Ultimo").Value) Then UltimoEfectoPagarCompras = SqlCom.Parameters("@Ultimo").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -280,9 +286,10 @@ Partial Public Class Existe
         Try
             SqlCom.ExecuteNonQuery()
             UltimoEfectoFacturaPagarCompras = 0
-            ' A NULL @Ultimo maps to 0 here, unlike in UltimoEfectoPagarCompras.
+            ' A NULL @Ultimo maps to 0 here, as in UltimoEfectoPagarCompras.
             If Not IsDBNull(SqlCom.Parameters("@Ultimo").Value) Then UltimoEfectoFacturaPagarCompras = SqlCom.Parameters("@Ultimo").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -322,6 +329,7 @@ Partial Public Class Existe
                 LeeNombreTiposAmarres = SqlCom.Parameters("@Nombre").Value
             End If
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -360,6 +368,7 @@ Partial Public Class Existe
                 NombreTipoProveedor = SqlCom.Parameters("@Nombre").Value
             End If
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -398,6 +407,7 @@ Partial Public Class Existe
                 NombreTipoCliente = SqlCom.Parameters("@Nombre").Value
             End If
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -429,6 +439,7 @@ Partial Public Class Existe
             ' A NULL @Codigo maps to 0, so 0 also means no code was returned for Nombre.
             If Not IsDBNull(SqlCom.Parameters("@Codigo").Value) Then LeeCodigoMarca = SqlCom.Parameters("@Codigo").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
 
@@ -461,6 +472,7 @@ Partial Public Class Existe
             ' A NULL @Codigo maps to 0, so 0 also means no code was returned for Nombre.
             If Not IsDBNull(SqlCom.Parameters("@Codigo").Value) Then LeeCodigoSeccion = SqlCom.Parameters("@Codigo").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
 
@@ -504,6 +516,7 @@ Partial Public Class Existe
                 NombrePractica = SqlCom.Parameters("@Nombre").Value
             End If
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
     End Function
@@ -551,6 +564,7 @@ Partial Public Class Existe
             ' by fractions of a cent.
             If Not IsDBNull(SqlCom.Parameters("@Importe").Value) Then LeeImporteCuotaIVAR = SqlCom.Parameters("@Importe").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
 
@@ -592,6 +606,7 @@ Partial Public Class Existe
 
             If Not IsDBNull(SqlCom.Parameters("@Importe").Value) Then LeeImporteCuotaREQ = SqlCom.Parameters("@Importe").Value
         Finally
+            SqlCom.Dispose()
             cn.Close()
         End Try
 
