@@ -285,9 +285,10 @@ Partial Public Class Existe
         Try
             oComando.ExecuteNonQuery()
             ' The Decimal output is turned into Integer implicitly, which needs Option Strict Off and
-            ' rounds half to even: 12.5 becomes 12, 13.5 becomes 14. A NULL result throws
-            ' InvalidCastException, since this method has no IsDBNull check.
-            UltimoAsiento = oComando.Parameters("@Asiento").Value
+            ' rounds half to even: 12.5 becomes 12, 13.5 becomes 14. A NULL result, a year with no
+            ' entries yet, gives 0.
+            UltimoAsiento = 0
+            If Not IsDBNull(oComando.Parameters("@Asiento").Value) Then UltimoAsiento = oComando.Parameters("@Asiento").Value
         Finally
             oConexion.Close()
         End Try
@@ -367,9 +368,9 @@ Partial Public Class Existe
         oComando.Parameters.Add(oParametro1)
         Try
             oComando.ExecuteNonQuery()
-            ' Same conversion as in UltimoAsiento: the Decimal goes to Integer with half-to-even
-            ' rounding, a NULL throws InvalidCastException, and a value above 2,147,483,647 throws
-            ' OverflowException.
+            ' The same conversion as in UltimoAsiento: the Decimal goes to Integer with half-to-even
+            ' rounding, and a value above 2,147,483,647 throws OverflowException. There is no IsDBNull
+            ' check here, so a NULL throws InvalidCastException.
             TotalFacturasVentas = oComando.Parameters("@Ultimo").Value
         Finally
             oConexion.Close()
