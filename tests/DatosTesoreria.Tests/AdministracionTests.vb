@@ -46,6 +46,13 @@ Public Class AdministracionTests
     End Sub
 
     <Fact>
+    Public Sub ElUltimoAsientoDeUnEjercicioSinAsientosEsCero()
+        Dim Ejercicio As Integer = NuevoId(3000, 9999)
+        Assert.Equal(0, CInt(Escalar(Contabilidad, "SELECT COUNT(*) FROM asientos WHERE ejercicio = @p0", Ejercicio)))
+        Assert.Equal(0, New Existe().UltimoAsiento(Contabilidad, Ejercicio))
+    End Sub
+
+    <Fact>
     Public Sub LasLineasDeLosBalancesConfiguradosSeGuardanEnContabilidad()
         Dim Registro As Integer = NuevoId(1, 30000)
         Dim Crea As New Crea
