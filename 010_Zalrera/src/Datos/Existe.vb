@@ -64,10 +64,8 @@ Partial Public Class Existe
             Conexion.Close()
         End Try
 
-        ' CShort narrows the result to the Short range before it widens back to Integer. A return
-        ' value outside -32768 to 32767, such as 40000, raises OverflowException instead of being
-        ' returned.
-        Return CShort(Resultado)
+        ' The result is returned as the full Integer, with no narrowing.
+        Return Resultado
 
     End Function
     ''' <summary>
