@@ -105,7 +105,7 @@ Namespace Datos
                 Call Errores(ex)
                 Throw New Exception("Error en el metodo ProcedimientoDs", ex)
             Finally
-                If comando.Connection.State <> ConnectionState.Closed Then
+                If Not comando Is Nothing AndAlso comando.Connection.State <> ConnectionState.Closed Then
                     comando.Connection.Close()
                 End If
                 If Not oDataAdapter Is Nothing Then oDataAdapter.Dispose()
@@ -123,14 +123,14 @@ Namespace Datos
 
                 Call ConstruyeParametros(comando, Parametros)
                 ' The connection stays open on success because the returned reader needs it. It is
-                ' closed here only on failure, so the caller must close it once reading is done.
+                ' closed here only on failure; closing the returned reader closes it once reading is done.
                 comando.Connection.Open()
-                oSQLData = comando.ExecuteReader()
+                oSQLData = comando.ExecuteReader(CommandBehavior.CloseConnection)
 
                 Return oSQLData
 
             Catch ex As Exception
-                comando.Connection.Close()
+                If Not comando Is Nothing Then comando.Connection.Close()
                 Throw New Exception("Error en el metodo ProcedimientoDr", ex)
             End Try
         End Function
@@ -183,7 +183,7 @@ Namespace Datos
             Return Tabla.Rows(0)
         End Function
         Public Function ValorColumna(ByVal Tabla As DataTable, ByVal Columna As Integer) As String
-            If Tabla Is Nothing Then Return ""
+            If Tabla Is Nothing OrElse Tabla.Rows.Count = 0 Then Return ""
             Return Tabla.Rows(0).Item(Columna).ToString
         End Function
         Public Sub Procedimiento(ByVal NombreProcedimiento As String, Optional ByVal Parametros As ArrayList = Nothing)
