@@ -398,6 +398,7 @@ Partial Public Class Modifica
             ' -32,768 and 32,767. A value outside that range raises an OverflowException here.
             resultado = CType(cmd.Parameters.Item("@RETURN_VALUE").Value, Short)
         Finally
+            cmd.Dispose()
             cnccomandos.Close()
         End Try
         Return resultado
