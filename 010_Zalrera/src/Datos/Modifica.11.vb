@@ -526,9 +526,11 @@ Partial Public Class Modifica
                 ' leaving, so the Close below still runs.
                 ActualizaOrdenFabricacion1 = CShort(.Parameters.Item("@RETURN_VALUE").Value)
             Finally
+                sc.Dispose()
                 ' Closing hands the connection back to the pool. The result was already set above, so
                 ' closing does not change what the caller receives.
                 cnn.Close()
+                cnn.Dispose()
             End Try
         End With
     End Function
