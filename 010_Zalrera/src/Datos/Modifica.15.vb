@@ -379,9 +379,11 @@ Partial Public Class Modifica
                 ' must therefore fit in -32768..32767.
                 ActualizaPresupuestoVentas2 = CType(.Parameters("@RETURN_VALUE").Value, Int16)
             Finally
+                miComando.Dispose()
                 ' Closing returns the connection to the pool when pooling is enabled in the connection
                 ' string.
                 cnBD.Close()
+                cnBD.Dispose()
             End Try
         End With
     End Function
