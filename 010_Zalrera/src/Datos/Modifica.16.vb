@@ -396,6 +396,7 @@ Partial Public Class Modifica
             ' value is only filled in after ExecuteNonQuery has finished.
             RetVal = CShort(SQLComando.Parameters("@RETURN_VALUE").Value)
         Finally
+            SQLComando.Dispose()
             ' The result is already held in RetVal, so closing the connection here does not affect the
             ' value returned.
             SQLConexion.Close()
