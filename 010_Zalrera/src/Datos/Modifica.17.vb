@@ -354,9 +354,8 @@ Partial Public Class Modifica
 
         ' The procedure's RETURN value is placed in this parameter once ExecuteNonQuery completes.
         ' Only the ReturnValue direction ties it to the procedure, but the lookup after execution
-        ' reads it back by this exact name, so both must stay the same. CShort then narrows the
-        ' value, so a code outside -32768 to 32767 raises OverflowException instead of being
-        ' returned.
+        ' reads it back by this exact name, so both must stay the same. CInt then reads the full
+        ' Integer value the procedure returned.
         Dim ParDevuelto As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParDevuelto.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(ParDevuelto)
@@ -364,8 +363,9 @@ Partial Public Class Modifica
         Try
             SqlComando.ExecuteNonQuery()
             'Recogemos los parámetros devueltos
-            Retorno = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+            Retorno = CInt(SqlComando.Parameters("@RETURN_VALUE").Value)
         Finally
+            SqlComando.Dispose()
             sqlconexion.Close()
         End Try
         Return Retorno
@@ -374,7 +374,7 @@ Partial Public Class Modifica
     ''' <summary>
     ''' Updates the shipping address for customer Cliente and line Nli through
     ''' dbo.gestion_ActualizaDireccionEnvioClienteL and returns the procedure's RETURN code.
-    ''' Connection handling, error display and result narrowing match ActualizaPedidoCompras2.
+    ''' Connection handling, error display and result handling match ActualizaPedidoCompras2.
     ''' </summary>
     Public Function ActualizaDireccionEnvioCliente2(ByVal CadenaConexion As String, ByVal Cliente As Integer, ByVal Nli As Integer, ByVal direccion As String, ByVal cpostal As String, ByVal poblacion As String, ByVal provincia As String, ByVal contacto As String, ByVal telefono As String, ByVal fax As String, ByVal pais As String) As Integer
         'Crear nueva conexión.
@@ -435,8 +435,8 @@ Partial Public Class Modifica
         Par8.Value = pais
         SqlComando.Parameters.Add(Par8)
 
-        ' As in ActualizaPedidoCompras2, the value read back goes through CShort, so a RETURN code
-        ' outside -32768 to 32767 raises OverflowException.
+        ' As in ActualizaPedidoCompras2, the value read back goes through CInt, so the full
+        ' Integer RETURN code is passed on.
         Dim ParDevuelto As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
         ParDevuelto.Direction = ParameterDirection.ReturnValue
         SqlComando.Parameters.Add(ParDevuelto)
@@ -444,8 +444,9 @@ Partial Public Class Modifica
         Try
             SqlComando.ExecuteNonQuery()
             'Recogemos los parámetros devueltos
-            Retorno = CShort(SqlComando.Parameters("@RETURN_VALUE").Value)
+            Retorno = CInt(SqlComando.Parameters("@RETURN_VALUE").Value)
         Finally
+            SqlComando.Dispose()
             sqlconexion.Close()
         End Try
         Return Retorno
