@@ -43,4 +43,19 @@ Public Class LeeDatosTests
 
         Assert.Equal(1, CInt(Salida(0)))
     End Sub
+
+    <Fact>
+    Public Sub CerrarElLectorDejaLlamarOtraVez()
+        Dim Datos As New LeeDatos(CadenaZalrera, Descripcion)
+        Dim Valores As New ArrayList From {NuevoId(), NuevoId(), "Informes"}
+        Datos.Procedimiento("dbo.ges_GrabaOpcionMenu", Valores)
+
+        For Vez As Integer = 1 To 2
+            Dim Lector As SqlClient.SqlDataReader = Datos.ProcedimientoDr("dbo.ges_LeeOpcionMenu", Valores)
+            Assert.True(Lector.Read())
+            Assert.Equal("Informes", CStr(Lector("opcion")).Trim())
+            Lector.Close()
+        Next
+    End Sub
+
 End Class
