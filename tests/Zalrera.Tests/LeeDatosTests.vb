@@ -58,4 +58,11 @@ Public Class LeeDatosTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub UnaColumnaDeUnaTablaSinFilasEsVacia()
+        Dim Datos As New LeeDatos(CadenaZalrera, Descripcion)
+        Dim Tabla As DataTable = Datos.ProcedimientoDs("dbo.ges_LeeOpcionMenu", New ArrayList From {NuevoId(), NuevoId(), "Informes"}).Tables(0)
+
+        Assert.Equal("", Datos.ValorColumna(Tabla, 0))
+    End Sub
 End Class
