@@ -480,6 +480,7 @@ Partial Public Class Modifica
             ' fails, while -1 and 0 come back unchanged.
             Retorno = CShort(Comando.Parameters("@RETURN_VALUE").Value)
         Finally
+            Comando.Dispose()
             ' Close releases the connection whether or not ExecuteNonQuery succeeds.
             Conexion.Close()
         End Try
