@@ -292,6 +292,7 @@ Partial Public Class Modifica
             ' Get the ReturnValue
             ActualizaDepositoCliente2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
         Finally
+            sqlProduct.Dispose()
             ' Cierra la conexion.
             Conn.Close()
         End Try
@@ -414,6 +415,7 @@ Partial Public Class Modifica
             ' Get the ReturnValue
             ActualizaGestionComercial = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
         Finally
+            sqlProduct.Dispose()
             ' Close the connection.
             Conn.Close()
         End Try
@@ -491,6 +493,7 @@ Partial Public Class Modifica
             ' Get the ReturnValue
             ActualizaKit2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
         Finally
+            sqlProduct.Dispose()
             ' Cierra la conexion.
             Conn.Close()
         End Try
@@ -570,6 +573,7 @@ Partial Public Class Modifica
             ' Get the ReturnValue
             ActualizaKitModelo2 = CType(sqlProduct.Parameters("@RETURN_VALUE").Value, Short)
         Finally
+            sqlProduct.Dispose()
             ' Cierra la conexion.
             Conn.Close()
         End Try
