@@ -367,6 +367,7 @@ Partial Public Class Modifica
             ' -32768..32767 raises an OverflowException.
             ActualizaAlbaranVentas2 = CType(comando.Parameters("@RETURN_VALUE").Value, Short)
         Finally
+            comando.Dispose()
             Conexion.Close()
         End Try
     End Function
