@@ -329,6 +329,7 @@ Partial Public Class Modifica
             ' here must match the one given when the parameter was created.
             retorno = cm.Parameters("@RETURN_VALUE").Value
         Finally
+            cm.Dispose()
             cn.Close()
         End Try
         Return (retorno)
