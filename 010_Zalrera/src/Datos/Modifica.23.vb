@@ -467,7 +467,9 @@ Partial Public Class Modifica
             ' 32767. A value outside that range raises an OverflowException here.
             Retorno = CShort(cms.Parameters("@RETURN_VALUE").Value)
         Finally
+            cms.Dispose()
             cn.Close()
+            cn.Dispose()
         End Try
         Return Retorno
 
