@@ -403,6 +403,7 @@ Partial Public Class Modifica
             'Recogemos los parametros de salida
             _Return = CShort(_Command.Parameters("@RETURN_VALUE").Value)
         Finally
+            _Command.Dispose()
             ' Close runs whether or not execution succeeds. With pooling enabled by default, Close
             ' returns the connection to the pool.
             _Connection.Close()
