@@ -281,6 +281,7 @@ Partial Public Class Modifica
             ' returned.
             retorno = CShort(Sql.Parameters("@RETURN_VALUE").Value)
         Finally
+            Sql.Dispose()
             ' When this line runs, the connection goes back to the ADO.NET pool if pooling is enabled
             ' in the connection string.
             Conectar.Close()
