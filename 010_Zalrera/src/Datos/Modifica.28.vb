@@ -10,7 +10,7 @@ Partial Public Class Modifica
 
     ''' <summary>
     ''' Reinstalls gestion_ActualizaNumeroDocumento. Drop and create run as separate commands
-    ''' because CREATE PROCEDURE must start its own batch.
+    ''' because CREATE PROCEDURE must start its own batch. Returns True once the procedure is in place.
     ''' </summary>
     Public Function ActualizaNuevoDocumento(ByVal CadenaConexion As String) As Boolean
 
@@ -48,7 +48,9 @@ Partial Public Class Modifica
                 "WHERE idcentro=@Centro and ejercicio=@Ejercicio and serie=@Serie and tipo=@Tipo " & _
                 "RETURN 0"
             Cmm.ExecuteNonQuery()
+            Return True
         Finally
+            Cmm.Dispose()
             Cnn.Close()
         End Try
 
