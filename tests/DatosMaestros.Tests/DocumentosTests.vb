@@ -71,4 +71,10 @@ Public Class DocumentosTests
         Assert.Equal(0, Lee.LeeClienteTipoDocumento(Cadena, 2026, 1, "D", Numero, 4))
         Assert.Equal(0, Lee.LeeProveedorTipoDocumento(Cadena, 2026, 1, "D", Numero, 3))
     End Sub
+
+    <Fact>
+    Public Sub ReinstalarElProcedimientoDelNumeroDeDocumentoDevuelveTrue()
+        Assert.True(New Modifica().ActualizaNuevoDocumento(Cadena))
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM INFORMATION_SCHEMA.ROUTINES WHERE ROUTINE_NAME = 'gestion_ActualizaNumeroDocumento'")))
+    End Sub
 End Class
