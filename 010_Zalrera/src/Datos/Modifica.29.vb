@@ -573,6 +573,7 @@ Partial Public Class Modifica
                 ' the procedure has already run. A return of 200 comes back as 200, but 40,000 throws.
                 ReturnValue = CShort(.Parameters("@RETURN_VALUE").Value)
             Finally
+                cmd.Dispose()
                 ' The connection is closed whether or not the steps above completed without an exception.
                 Conn.Close()
             End Try
