@@ -596,7 +596,7 @@ Partial Public Class Modifica
         End Try
 
         ' Always returns 0 regardless of outcome. Failures reach the caller only as exceptions
-        ' raised by ExecuteNonQuery.
+        ' raised by Open or ExecuteNonQuery.
         Return 0
 
     End Function
