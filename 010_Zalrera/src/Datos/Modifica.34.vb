@@ -177,6 +177,7 @@ Partial Public Class Modifica
             ' has to be read after the call and not before.
             ActualizaCobroTicket = CShort(Comando.Parameters("@RETURN_VALUE").Value)
         Finally
+            Comando.Dispose()
             Conexion.Close()
         End Try
     End Function
@@ -239,6 +240,7 @@ Partial Public Class Modifica
             Comando.ExecuteNonQuery()
             EliminaPedidoPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
         Finally
+            Comando.Dispose()
             Conexion.Close()
         End Try
     End Function
@@ -300,6 +302,7 @@ Partial Public Class Modifica
             Comando.ExecuteNonQuery()
             EliminaAlbaranPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
         Finally
+            Comando.Dispose()
             Conexion.Close()
         End Try
 
@@ -362,6 +365,7 @@ Partial Public Class Modifica
             Comando.ExecuteNonQuery()
             EliminaFacturaPresupuesto = CShort(Comando.Parameters("@RETURN_VALUE").Value)
         Finally
+            Comando.Dispose()
             Conexion.Close()
         End Try
     End Function
