@@ -501,6 +501,7 @@ Partial Public Class Modifica
             ' added. Renaming one without the other makes this lookup fail.
             ActualizaSAT1 = CShort(command.Parameters("@RETURN_VALUE").Value)
         Finally
+            command.Dispose()
             CONN.Close()
         End Try
         Return ActualizaSAT1
