@@ -563,6 +563,7 @@ Partial Public Class Modifica
             ' even though the update has already run.
             miReturnValue = CShort(cmd.Parameters("@RETURN_VALUE").Value)
         Finally
+            cmd.Dispose()
             con.Close()
         End Try
         ' The caller receives the procedure's status code unchanged. Its meaning is defined by the
