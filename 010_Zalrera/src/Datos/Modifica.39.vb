@@ -405,6 +405,7 @@ Partial Public Class Modifica
             ' OverflowException, and the result is widened back to Integer.
             blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
         Finally
+            objComando.Dispose()
             ' This returns the physical connection to the pool for the next call.
             objConexion.Close()
         End Try
@@ -662,6 +663,7 @@ Partial Public Class Modifica
             ' OverflowException outside -32768 to 32767.
             blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
         Finally
+            objComando.Dispose()
             objConexion.Close()
         End Try
         ActualizaAgente = blnstatus
@@ -874,6 +876,7 @@ Partial Public Class Modifica
             ' 32767 makes CShort throw OverflowException.
             blnstatus = CShort(objComando.Parameters("@RETURN_VALUE").Value)
         Finally
+            objComando.Dispose()
             ' This returns the physical connection to the pool.
             objConexion.Close()
         End Try
