@@ -705,6 +705,7 @@ Partial Public Class Modifica
             ' Return.
             retorno = CShort(da.Parameters.Item("@RETURN_VALUE").Value)
         Finally
+            da.Dispose()
             ' Close hands the connection back to the SqlClient pool when pooling is on, which is the
             ' default.
             cn.Close()
