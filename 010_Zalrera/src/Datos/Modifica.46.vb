@@ -364,6 +364,7 @@ Partial Public Class Modifica
                 ' throws OverflowException here instead of being returned.
                 retValue = CType(.Parameters("@RETURN_VALUE").Value, Short)
             Finally
+                AdoComm.Dispose()
                 AdoConn.Close()
             End Try
             Return retValue
