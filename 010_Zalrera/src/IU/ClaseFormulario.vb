@@ -837,9 +837,11 @@ Public Class ClaseFormulario
             MessageBox.Show("Error en la lectura de los datos del fichero de recursos." + Microsoft.VisualBasic.ChrW(13) + Microsoft.VisualBasic.ChrW(10) + "Asegúrese de que el fichero de recursos existe.", "Recursos Dinámicos", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End Try
-        LeeTextoMenu(idRecurso.GetEnumerator, oIdioma, NombreMenu)
-
-        idRecurso.Close()
+        Try
+            LeeTextoMenu(idRecurso.GetEnumerator, oIdioma, NombreMenu)
+        Finally
+            idRecurso.Close()
+        End Try
     End Sub
     Public Overridable Sub LeeTexto(ByVal Diccionario As IDictionaryEnumerator, ByRef Idioma As ResourceReader)
     End Sub
@@ -965,6 +967,7 @@ Public Class ClaseFormulario
     ''' T alternates on every tick. Disabling and re-enabling the timer restarts its interval.
     ''' </summary>
     Private Sub TimerIco_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerIco.Tick
+        Dim IconoAnterior As Icon = IconoG.Icon
         If T = False Then
 
             IconoG.Icon = New Icon(System.Windows.Forms.Application.StartupPath + "\zalrera.ico")
@@ -973,6 +976,7 @@ Public Class ClaseFormulario
             IconoG.Icon = New Icon(System.Windows.Forms.Application.StartupPath + "\zalrera.ico")
             T = False
         End If
+        If IconoAnterior IsNot Nothing Then IconoAnterior.Dispose()
         TimerIco.Enabled = False
         TimerIco.Enabled = True
     End Sub
@@ -989,10 +993,11 @@ Public Class ClaseFormulario
         Dim Control As Boolean = True
         Dim pRef As IntPtr
         Dim lRef As Long
+        Dim Cerrados As New System.Collections.ArrayList
 
         Do
 
-            If Formularios.Count = 1 Then Exit Sub
+            If Formularios.Count <= 1 Then Exit Sub
             Dim MiEnumerador As System.Collections.IDictionaryEnumerator = Formularios.GetEnumerator
             ' Only one other form is picked per pass. Close runs after the enumeration has been
             ' left, so any change Close makes to Formularios cannot disturb the enumerator.
@@ -1000,7 +1005,7 @@ Public Class ClaseFormulario
 
                 pRef = CType(MiEnumerador.Key, IntPtr)
                 lRef = CLng(pRef)
-                If Not CLng(pRef.ToInt64) = Me.HandleFormulario.ToInt64 Then
+                If Not CLng(pRef.ToInt64) = Me.HandleFormulario.ToInt64 AndAlso Not Cerrados.Contains(MiEnumerador.Value) Then
                     Dim Frm As Form = MiEnumerador.Entry.Value
                     oFomularioMDI = Frm
                     Exit While
@@ -1009,13 +1014,16 @@ Public Class ClaseFormulario
             End While
 
             If Not IsNothing(oFomularioMDI) Then
+                ' A form whose close was cancelled, or that stays registered, is tried only once.
+                If Cerrados.Contains(oFomularioMDI) Then Exit Sub
+                Cerrados.Add(oFomularioMDI)
                 oFomularioMDI.Close()
             End If
 
             ' Control only ends the loop when the count is exactly one after a Close.
             If Formularios.Count = 1 Then Control = False
 
-        Loop Until Control
+        Loop While Control
 
     End Sub
 
@@ -1055,7 +1063,8 @@ Public Class ClaseFormulario
         Dim Decima As String = ""
         Dim Entera As String = ""
         ' Paso 2 : Extrae los enteros
-        Entera = Int(Numero)
+        Entera = Fix(Numero)
+        If Entera = "0" AndAlso Numero.StartsWith("-") Then Entera = "-0"
         ' Paso 3 : Extrae decimales 
         If (Len(Numero) - Len(Entera)) <> 0 Then
             ' The extra minus one drops the original decimal separator.
@@ -1066,6 +1075,7 @@ Public Class ClaseFormulario
             Decima = Strings.Left(Decima, Decimales)
         End If
 
+        If Decima = "" Then Return Entera
         Return Entera + "," + Decima
 
     End Function
@@ -1172,7 +1182,7 @@ Public Class ClaseFormulario
         'Redimensionar la fuente general de los controles
         RedimensionaFuente(Frm, SizeAux.Width, SizeAux.Height)
         'Redimensionar Tamaño Controles
-        Redimensiona(Frm, SizeAux.Width, SizeAux.Height)
+        Redimensiona(Frm, 1, 1)
         Frm.ResumeLayout()
     End Sub
     Private Sub Redimensiona(ByVal Control As Control, ByVal XProp As Single, ByVal YProp As Single)
@@ -1193,7 +1203,9 @@ Public Class ClaseFormulario
         Try
             ' This uses only the height ratio. A Font constructor error, such as a computed size
             ' of zero, is swallowed and leaves the previous font in place.
-            Control.Font = New Font(Control.Font.OriginalFontName, Control.Font.Size * Resolucion, Control.Font.Style, GraphicsUnit.Point)
+            If TypeOf Control Is Form OrElse Control.Font IsNot Control.Parent.Font Then
+                Control.Font = New Font(Control.Font.OriginalFontName, Control.Font.Size * Resolucion, Control.Font.Style, GraphicsUnit.Point)
+            End If
         Catch ex As Exception
 
         End Try
@@ -1204,7 +1216,9 @@ Public Class ClaseFormulario
                 RedimensionaFuente(Fuente, XProp, YProp)
             Else
                 Try
-                    Fuente.Font = New Font(Fuente.Font.OriginalFontName, Fuente.Font.Size * Resolucion, Fuente.Font.Style, GraphicsUnit.Point)
+                    If Fuente.Font IsNot Control.Font Then
+                        Fuente.Font = New Font(Fuente.Font.OriginalFontName, Fuente.Font.Size * Resolucion, Fuente.Font.Style, GraphicsUnit.Point)
+                    End If
                 Catch ex As Exception
 
                 End Try
