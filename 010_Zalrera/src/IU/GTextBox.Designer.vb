@@ -32,6 +32,13 @@ Namespace IU
             End If
         End Sub
 
+        Protected Overrides Sub OnReadOnlyChanged(ByVal e As System.EventArgs)
+            If Me.ReadOnly Then
+                Me.BorderStyle = BorderStyle.None
+            End If
+            MyBase.OnReadOnlyChanged(e)
+        End Sub
+
     End Class
 
 End Namespace
