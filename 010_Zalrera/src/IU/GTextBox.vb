@@ -162,7 +162,7 @@ Namespace IU
             ' Read-only boxes keep their color on both Enter and Leave.
             If Not Me.ReadOnly Then
                 Me.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
-                Dim texto As String = String.Format(Mascara)
+                Dim texto As String = Mascara
 
             End If
 
