@@ -56,7 +56,7 @@ Public Class Correo
             ' Each recipient gets a separate message, so none sees the others' addresses.
             For Each correo In strTo
                 ' create message handle with priority
-                Dim objMsg As MailMessage = New MailMessage(New MailAddress(strFrom.Trim), New MailAddress(correo))
+                Using objMsg As MailMessage = New MailMessage(New MailAddress(strFrom.Trim), New MailAddress(correo))
                 objMsg.BodyEncoding = System.Text.Encoding.Default
                 objMsg.Subject = strSubject.Trim()
                 objMsg.Body = strMessage.Trim() & vbCrLf
@@ -76,11 +76,13 @@ Public Class Correo
                 Dim MailClient As SmtpClient = New SmtpClient()
                 MailClient.Host = My.Settings.ServidorCorreo
                 MailClient.Send(objMsg)
+                End Using
 
             Next
 
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -88,7 +90,7 @@ Public Class Correo
     ''' </summary>
     Public Sub EnviarEmail(ByVal strFrom As String, ByVal strTo As String, ByVal strSubject As String, ByVal strMessage As String, ByVal file As String)
 
-        Dim objMsg As MailMessage = New MailMessage(New MailAddress(strFrom.Trim), New MailAddress(strTo))
+        Using objMsg As MailMessage = New MailMessage(New MailAddress(strFrom.Trim), New MailAddress(strTo))
         objMsg.BodyEncoding = System.Text.Encoding.Default
         objMsg.Subject = strSubject.Trim()
         objMsg.Body = strMessage.Trim() & vbCrLf
@@ -105,6 +107,7 @@ Public Class Correo
         Dim MailClient As SmtpClient = New SmtpClient()
         MailClient.Host = My.Settings.ServidorCorreo
         MailClient.Send(objMsg)
+        End Using
     End Sub
 
 
