@@ -10,7 +10,7 @@ Public Class Imagenes
                 Dim MS As New IO.MemoryStream
                 ' Saving in RawFormat keeps the image's own encoding rather than converting it.
                 PathImagen.Save(MS, PathImagen.RawFormat)
-                Bytes = MS.GetBuffer()
+                Bytes = MS.ToArray()
                 MS.Close()
                 Return Bytes
             End If
