@@ -89,7 +89,7 @@ Public Class Recursos
                 Return 8
             Case "System.Int32"
                 Return 9
-            Case "System.Int32"
+            Case "System.Int16"
                 Return 10
             Case "System.Int64"
                 Return 11
@@ -108,6 +108,7 @@ Public Class Recursos
             Case "System.String"
                 Return 18
         End Select
+        Throw New ArgumentException("Tipo de dato no reconocido: " & Tipo)
     End Function
 
     Public Shared Sub EscribeRecurso(ByVal Key As String, ByRef Valor As Object)
@@ -136,6 +137,7 @@ Public Class Recursos
         ResourceManagerZalrera = ResourceManager.CreateFileBasedResourceManager("zalrera", ".", Nothing)
         If Key Is Nothing Then Throw New Exception("Exception Valor Nulo en " & Key)
         ObjetoKey = ResourceManagerZalrera.GetObject(Key)
+        ResourceManagerZalrera.ReleaseAllResources()
         Return ObjetoKey
 
     End Function
