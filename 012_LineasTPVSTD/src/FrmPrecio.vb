@@ -1,8 +1,8 @@
 Public Class FrmPrecio
     Public oEntregado As Double = 0
     ''' <summary>
-    ''' Buffer for the on-screen keypad only. Typing on the keyboard does not update it, so pressing
-    ''' a keypad digit afterwards replaces the typed text with this buffer plus the digit.
+    ''' Buffer for the on-screen keypad. TextChanged keeps it equal to the text box, so pressing
+    ''' a keypad digit after typing on the keyboard appends the digit to the typed text.
     ''' </summary>
     Dim oClaveEntrada As String = ""
     Public Sub New(ByVal descripcion As String)
@@ -64,6 +64,7 @@ Public Class FrmPrecio
             ' current culture using a comma as the decimal separator.
             oEntregado = EntregadoRadTextBox.Text
         End If
+        oClaveEntrada = EntregadoRadTextBox.Text
         AceptarRadButton.Enabled = IIf(oEntregado <> 0, True, False)
     End Sub
     Private Sub EntregadoRadTextBox_KeyDown(ByVal sender As Object, _
@@ -72,8 +73,10 @@ Public Class FrmPrecio
             Case Keys.Enter
                 If IsNumeric(EntregadoRadTextBox.Text) Then
                     oEntregado = EntregadoRadTextBox.Text
+                Else
+                    oEntregado = 0
                 End If
-                ' Non-numeric text keeps the last valid oEntregado, so Enter can accept a stale
+                ' Non-numeric text sets oEntregado to zero, so Enter does not accept a stale
                 ' price.
                 If oEntregado <> 0 Then 'No aceptamos cantidades cero
                     Me.DialogResult = Windows.Forms.DialogResult.OK
