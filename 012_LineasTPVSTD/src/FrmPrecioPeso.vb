@@ -69,9 +69,14 @@ Public Class FrmPrecioPeso
             'cargo Iva
             Me.IvaTableAdapter.Connection.ConnectionString = My.Settings.ConexionGestion
             Me.IvaTableAdapter.Fill(Me.DSIva.Iva)
-            ' This needs at least three IVA rows. A failed connection or fill is swallowed, which
-            ' leaves the list empty.
+            ' This needs at least three IVA rows. A failed connection or fill is reported and the
+            ' form closes.
             IvaComboBox.SelectedIndex = 2
+        Catch ex As SqlException
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.DialogResult = DialogResult.Cancel
+            Me.Close()
+            Return
         Catch ex As Exception
         End Try
 
@@ -221,12 +226,13 @@ Public Class FrmPrecioPeso
         Catch ex As Exception
 
         End Try
+        oClaveEntrada = PrecioKiloRadTextBox.Text
 
 
     End Sub
     ''' <summary>
     ''' The keypad always writes to the price box, never to the weight. It rebuilds the text from
-    ''' its own buffer, so any digits typed directly are replaced.
+    ''' its own buffer, which TextChanged keeps equal to the digits typed directly.
     ''' </summary>
     Private Sub RadButton0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadButton0.Click
         oClaveEntrada = oClaveEntrada & "0"
@@ -284,7 +290,7 @@ Public Class FrmPrecioPeso
     ''' The comma only goes into the buffer. It shows once the next digit is pressed.
     ''' </summary>
     Private Sub RadButtonComa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadButtonComa.Click
-        Dim a As String = PrecioKiloRadTextBox.Text
+        Dim a As String = oClaveEntrada
         If a.IndexOf(",") = -1 Then
             oClaveEntrada = oClaveEntrada & ","
         End If
