@@ -51,6 +51,7 @@ Public Class FrmTarjetasCliente
             ' is passed.
             Me.TarjetasTableAdapter.Fill(Me.DSTarjetasCliente.tarjetas, BuscaTextBox.Text)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
