@@ -22,9 +22,9 @@ Partial Public Class UserControl1
         Try
             With PedidoRadGridView
                 For a As Int16 = 0 To .RowCount - 1
-                    ' Cell 8 holds the units. A cell that won't convert stops the loop, and the
-                    ' swallowed exception leaves the total as counted so far.
-                    TotalUnidades = TotalUnidades + CDbl(.Rows(a).Cells.Item(8).Value)
+                    ' Cell 8 holds the units. A cell that isn't numeric counts as zero, and the
+                    ' loop goes on with the remaining rows.
+                    If IsNumeric(.Rows(a).Cells.Item(8).Value) Then TotalUnidades = TotalUnidades + CDbl(.Rows(a).Cells.Item(8).Value)
                 Next
             End With
         Catch oKe As Exception
