@@ -13,13 +13,16 @@ Public Class Form1
 
         ' Any arguments require all six, and action, fiscal year and company must convert to
         ' Integer.
-        If System.Environment.GetCommandLineArgs.Length > 1 Then
+        If System.Environment.GetCommandLineArgs.Length > 6 Then
             oAccion = mArgs(1)
             oPrograma = mArgs(2).Trim
             oServidor = mArgs(3).Trim
             oEjercicio = mArgs(4)
             oEmpresa = mArgs(5)
             oPath = mArgs(6).Trim
+        ElseIf System.Environment.GetCommandLineArgs.Length > 1 Then
+            MessageBox.Show("Faltan parámetros en la línea de comandos" & vbCrLf & "Se requieren seis parámetros.")
+            oAccion = -1
         Else
             MessageBox.Show("No se han indicado parámetros en la línea de comandos" & vbCrLf & "El nombre (y path) del ejecutable es:" & vbCrLf & System.Environment.GetCommandLineArgs(0))
         End If
@@ -40,6 +43,7 @@ Public Class Form1
                     FrmCargando.ShowDialog()
             End Select
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         Me.Visible = False
