@@ -18,12 +18,13 @@ Partial Public Class FrmCreaEntorno
             ' sent.
             .IntegratedSecurity = True
         End With
-        Dim sqlcmd As String = "IF EXISTS (SELECT name FROM sysindexes WHERE name = @NombreIX) SELECT 1 ELSE SELECT 0"
+        Dim sqlcmd As String = "IF EXISTS (SELECT name FROM sysindexes WHERE name = @NombreIX AND id = OBJECT_ID(@Tabla)) SELECT 1 ELSE SELECT 0"
         Try
             Using Cnx As New SqlConnection(StrBuilder.ConnectionString)
                 If Cnx.State <> ConnectionState.Open Then Cnx.Open()
                 Dim cmd As New SqlCommand(sqlcmd, Cnx)
                 cmd.Parameters.AddWithValue("@nombreIX", NombreIX)
+                cmd.Parameters.AddWithValue("@Tabla", Tabla)
                 Dim ValorDevuelto As Integer = CInt(cmd.ExecuteScalar)
                 existe = ValorDevuelto
                 Cnx.Close()
@@ -31,7 +32,7 @@ Partial Public Class FrmCreaEntorno
         Catch
 
         End Try
-        ' Returns 1 when an index with this name exists anywhere in the database, otherwise 0. Any
+        ' Returns 1 when an index with this name exists on the given table, otherwise 0. Any
         ' connection or query error is swallowed and also gives 0.
         Return existe
     End Function
