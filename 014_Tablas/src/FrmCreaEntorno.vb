@@ -180,8 +180,10 @@ Partial Public Class FrmCreaEntorno
                 comando.ExecuteNonQuery()
                 CreaTablasAgenda("Server=" & Trim(oServidor) & "; database=SchedulerData; integrated security=yes")
             End If
+        Catch ex As SqlClient.SqlException When ex.Number = 1801 AndAlso conexionContabilidad.State = ConnectionState.Closed
+            ' gestionN already exists: nothing is created (action 1 brings existing databases up to date).
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Name, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         Finally
             ' Each connection is closed only if it was opened, since the step that opens it may
             ' never have run.
