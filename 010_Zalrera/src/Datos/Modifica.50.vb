@@ -476,6 +476,7 @@ Public Function ActualizaContrato(ByVal CadenaConexion As String, ByVal Registro
             ' Value is typed Object, and this assignment converts it implicitly to Int16.
             retval = micomando.Parameters("@RETURN_VALUE").Value
         Finally
+            micomando.Dispose()
             miconexion.Close()
         End Try
 
