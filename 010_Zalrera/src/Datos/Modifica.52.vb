@@ -738,6 +738,7 @@ Partial Public Class Modifica
             ' outside that range raises OverflowException here. A status of 5 comes back as 5.
             ActualizaAmarre = CShort(cm.Parameters.Item("@RETURN_VALUE").Value)
         Finally
+            cm.Dispose()
             ' Closing returns the connection to the SqlClient pool when pooling is enabled in the
             ' connection string, which is the default.
             cn.Close()
