@@ -758,6 +758,7 @@ Partial Public Class Modifica
             ' to Integer on return, so callers see the same number the procedure returned.
             valor = cmd.Parameters("@RETURN_VALUE").Value
         Finally
+            cmd.Dispose()
             ' Close is reached whether or not execution and the conversion above succeed.
             cnn.Close()
         End Try
