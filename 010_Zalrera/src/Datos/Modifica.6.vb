@@ -434,6 +434,7 @@ Partial Public Class Modifica
                 ' -32768 to 32767 throws OverflowException.
                 retval = CShort(.Parameters("@RETURN_VALUE").Value)
             Finally
+                cmd1.Dispose()
                 ' Close releases the connection; with pooling enabled in the connection string it goes
                 ' back to the pool.
                 conn.Close()
