@@ -71,6 +71,7 @@ Partial Public Class Modifica
             ' while 0 or -1 pass unchanged.
             ActualizaEANArticulo = CShort(cm.Parameters("@RETURN_VALUE").Value)
         Finally
+            cm.Dispose()
             ' Close is the last step. The connection belongs to this method alone and is created anew
             ' on every call.
             cn.Close()
