@@ -199,6 +199,7 @@ Partial Public Class Modifica
 
             SPReturnValue = SqlCmd.Parameters.Item("@RETURN_VALUE").Value
         Finally
+            SqlCmd.Dispose()
             'Cerramos la conexion
             SqlConexion.Close()
         End Try
@@ -509,6 +510,7 @@ Partial Public Class Modifica
             'Recoge el valor devuelto por el Stored Procedure
             SPReturnValue = sqlcmd.Parameters.Item("@RETURN_VALUE").Value
         Finally
+            sqlcmd.Dispose()
             'Cerramos la conexion
             SqlConexion.Close()
         End Try
