@@ -89,6 +89,7 @@ Partial Public Class Modifica
             ' OverflowException instead of being returned.
             If Not IsDBNull(dbCommand.Parameters("@RETURN_VALUE").Value) Then resultado = CShort(dbCommand.Parameters("@RETURN_VALUE").Value)
         Finally
+            dbCommand.Dispose()
             dbConnection.Close()
         End Try
         Return resultado
