@@ -407,10 +407,21 @@ Dim ConexionSql As New SqlClient.SqlConnection(CadenaConexion)
         Parameterbancoobs.Value = bancoobs
         SqlComand.Parameters.Add(Parameterbancoobs)
 
+        ' The procedure RETURNs the rows it updated.
+        Dim ParameterRetorno As New SqlParameter("@RETURN_VALUE", SqlDbType.Int)
+        ParameterRetorno.Direction = ParameterDirection.ReturnValue
+        SqlComand.Parameters.Add(ParameterRetorno)
+
         ' Runs the procedure on the connection opened above. Errors the procedure raises, such as
-        ' an unknown parameter name or a failed conversion, are outside the Try and propagate to
+        ' an unknown parameter name or a failed conversion, are not caught here and propagate to
         ' the caller as SqlException.
-        SqlComand.ExecuteNonQuery()
+        Try
+            SqlComand.ExecuteNonQuery()
+            Return CInt(ParameterRetorno.Value)
+        Finally
+            SqlComand.Dispose()
+            ConexionSql.Close()
+        End Try
 
     End Function
 #End Region
