@@ -262,9 +262,7 @@ Partial Public Class Crea
 
         Try
             comando.ExecuteNonQuery()
-            ' CShort raises OverflowException if the returned identifier falls outside -32768 to
-            ' 32767, so larger identifiers cannot be returned through this function.
-            NuevoEntradaAlmacen1 = CShort(comando.Parameters("@RETURN_VALUE").Value)
+            NuevoEntradaAlmacen1 = CInt(comando.Parameters("@RETURN_VALUE").Value)
         Finally
             ConexionBaseDatos.Close()
         End Try
