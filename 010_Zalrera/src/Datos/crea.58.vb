@@ -1297,6 +1297,7 @@ ByVal servicio40 As Boolean) As Integer
             comando.ExecuteNonQuery()
             valor_retorno = CInt(comando.Parameters("@RETURN_VALUE").Value)
         Finally
+            comando.Dispose()
             ' With connection pooling, which SqlClient enables by default, Close hands the connection
             ' back to the pool instead of ending the server session.
             acceso.Close()
