@@ -470,6 +470,7 @@ Partial Public Class Modifica
             ' returned.
             resultado = CType(_SqlCommand.Parameters("@RETURN_VALUE").Value, Int16)
         Finally
+            _SqlCommand.Dispose()
             ' Reached whether or not the call and the conversion above succeed, so the connection is
             ' closed before any exception leaves the method.
             conn.Close()
