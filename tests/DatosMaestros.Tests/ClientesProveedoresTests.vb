@@ -74,6 +74,15 @@ Public Class ClientesProveedoresTests
     End Sub
 
     <Fact>
+    Public Sub CambiarUnProveedorDevuelveLasFilasCambiadas()
+        Dim Proveedor As Integer = CodigoLibre("proveedores", "idproveedor")
+
+        Call New Crea().NuevoProveedor(Cadena, idproveedor:=Proveedor, nombrefiscal:="Suministros SL")
+        Assert.Equal(1, New Modifica().ActualizaProveedor(Cadena, idproveedor:=Proveedor, nombrefiscal:="Suministros Norte SL"))
+        Call New Borra().Proveedor(Cadena, Proveedor)
+    End Sub
+
+    <Fact>
     Public Sub ElAgenteDeUnClienteSeLeeAunqueSuCodigoPaseDe32767()
         Dim Cliente As Integer = CodigoLibre("clientes", "idcliente")
 
