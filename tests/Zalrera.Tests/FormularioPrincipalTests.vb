@@ -56,4 +56,23 @@ Public Class FormularioPrincipalTests
             Assert.True(CBool(Acceso("Nuevo")))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AlRedimensionarSeEscalaUnaSolaVez()
+        Using Frm As New ClaseFormulario With {.Size = New Size(300, 200)}
+            Dim Caja As New Panel With {.Location = New Point(10, 10), .Size = New Size(100, 40)}
+            Dim Etiqueta As New Label With {.Location = New Point(4, 4), .Size = New Size(80, 20)}
+            Caja.Controls.Add(Etiqueta)
+            Frm.Controls.Add(Caja)
+            Dim Letra As Single = Etiqueta.Font.Size
+
+            Frm.BeginResize(Frm)
+            Frm.Size = New Size(450, 300)
+            Frm.EndResize(Frm)
+
+            Assert.Equal(New Size(150, 60), Caja.Size)
+            Assert.Equal(New Point(6, 6), Etiqueta.Location)
+            Assert.Equal(Letra * 1.5, Etiqueta.Font.Size, 2)
+        End Using
+    End Sub
 End Class
