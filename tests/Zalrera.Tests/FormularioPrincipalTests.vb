@@ -75,4 +75,20 @@ Public Class FormularioPrincipalTests
             Assert.Equal(Letra * 1.5, Etiqueta.Font.Size, 2)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CerrarFormulariosCierraTodosLosDemas()
+        ClaseFormulario.Formularios.Clear()
+        Dim Abiertos() As ClaseFormulario = {New ClaseFormulario, New ClaseFormulario, New ClaseFormulario}
+        For Each Frm As ClaseFormulario In Abiertos
+            Frm.Show()
+        Next
+
+        Abiertos(0).CerrarFormularios()
+
+        Assert.False(Abiertos(0).IsDisposed)
+        Assert.True(Abiertos(1).IsDisposed)
+        Assert.True(Abiertos(2).IsDisposed)
+        Abiertos(0).Close()
+    End Sub
 End Class
