@@ -86,6 +86,7 @@ Namespace IU
 
             Set(ByVal Value As String)
                 cMiToolT = Value
+                ToolTip.SetToolTip(Me, Value)
             End Set
         End Property
  
