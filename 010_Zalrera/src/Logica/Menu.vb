@@ -115,6 +115,7 @@ Public Class Menu
                 AccesoItemMenu = CBool(cmdSql.Parameters("@Visible").Value)
             End If
         Finally
+            cmdSql.Dispose()
             cnSql.Close()
         End Try
 
@@ -136,11 +137,11 @@ Public Class Menu
     ''' here.
     ''' </summary>
     Public Sub RecorrerEstructuraMenu(ByVal oMenu As MenuStrip, ByVal Usuario As Integer, ByVal Aplicacion As Integer)
-        For Each Item As ToolStripMenuItem In oMenu.Items
+        For Each Item As ToolStripItem In oMenu.Items
             'Comprobamos que no es un separdor,
             '   el separador no tiene Items
-            If Item.DropDownItems.Count > 0 Then
-                RecorrerSubMenu(Item.DropDownItems, Usuario, Aplicacion)
+            If TypeOf Item Is ToolStripMenuItem AndAlso CType(Item, ToolStripMenuItem).DropDownItems.Count > 0 Then
+                RecorrerSubMenu(CType(Item, ToolStripMenuItem).DropDownItems, Usuario, Aplicacion)
             End If
         Next
     End Sub
