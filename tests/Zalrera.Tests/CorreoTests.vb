@@ -44,6 +44,13 @@ Public Class CorreoTests
     End Sub
 
     <Fact>
+    Public Sub VariosUsuariosAvisaDeUnDestinatarioNoValido()
+        Dim Asunto As String = "Prueba " & Guid.NewGuid().ToString("N")
+
+        Assert.Throws(Of FormatException)(Sub() Call New Correo(Servidor).EnviarEmailVariosUsuarios("zalrera@localhost", {"mail@localhost", "mail en localhost"}, Asunto, "Cuerpo", {""}))
+    End Sub
+
+    <Fact>
     Public Sub EnviarLlegaConCopiaCopiaOcultaYAdjunto()
         Dim Asunto As String = "Prueba " & Guid.NewGuid().ToString("N")
         Dim Adjunto As String = IO.Path.Combine(IO.Path.GetTempPath(), "adjunto_" & Guid.NewGuid().ToString("N") & ".txt")
