@@ -70,11 +70,12 @@ Public Class UserControl1
     Public Sub Inicia()
         Try
             ' Loads every note for the current serial into the grid's dataset. Any failure is
-            ' swallowed and the grid keeps its previous rows.
+            ' reported to the user.
             Me.Nserie2TableAdapter1.Fill(Me.DSGestionesNSerie2.nserie2, NSerie)
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Estado = 1
     End Sub
@@ -88,15 +89,17 @@ Public Class UserControl1
     Private Sub GBotonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GBotonOk.Click
         ' 1 adds a note and 3 updates the selected one. Any other value saves nothing, but the
         ' list is still reloaded.
+        blnFalloActualiza = False
         Select Case Estado
             Case 1
                 Me.NuevaLinea()
             Case 3 ' Modificar
                 Me.Actualiza()
         End Select
-        ' Inicia reloads the list and sets Estado back to 1, so after any save the next click adds
-        ' a new note unless a row is clicked again.
+        ' Inicia reloads the list and sets Estado back to 1, so after any successful save the next
+        ' click adds a new note unless a row is clicked again.
         Inicia()
+        If blnFalloActualiza Then Estado = 3
 
     End Sub
     Public Sub NuevaLinea()
@@ -116,6 +119,7 @@ Public Class UserControl1
             ' go to nli, idusuario and archivos.
             Me.ActualizaGestionRMA(oNli, NSerie, DescripcionRadTextBox.Text.Trim, FechaDateTimePicker.Value, 0, 0, "")
         Catch ex As Exception
+            blnFalloActualiza = True
             MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -158,11 +162,12 @@ Public Class UserControl1
             Me.Nserie2TableAdapter.Fill(Me.DSNSerie2.nserie2, oNli)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
-        ' Estado is set even when the load above fails, so the next OK click runs an update with
-        ' whatever oNli holds.
+        ' Estado is only set when the load above succeeds, so the next OK click runs an update
+        ' with the clicked note's oNli.
         Estado = 3
         FechaDateTimePicker.Focus()
 
@@ -320,4 +325,5 @@ Public Class UserControl1
     ' --- Fin del modulo del Control de Gestión RMA
 
     Dim oNli As Int32
+    Dim blnFalloActualiza As Boolean = False
 End Class
