@@ -101,11 +101,10 @@ Partial Public Class UserControl1
         Using db2 As New SqlClient.SqlConnection(My.Settings.ConexionGestion)
 
             ' Values land in columns by position: @numtike goes to idprocli, @codarticulo to
-            ' nserie, @antes to cantidad, @cantidad to bultos and @despues to kilos. fecha always
-            ' receives the same fixed literal rather than the current date, and the description
-            ' columns stay empty.
+            ' nserie, @antes to cantidad, @cantidad to bultos and @despues to kilos. fecha
+            ' receives the current date, and the description columns stay empty.
             Dim Sql As String = "INSERT INTO trazabilidad (tipodocumento,desdocumento,idcentro,descentro,idalmacen,desalmacen,documento,idprocli,procli,fecha,embalaje,nserie,lote,cantidad,precio,dto,bultos,kilos) " + _
-                   "VALUES (@tipo,'',0,'',@almacen,'','',@numtike,'','01/01/2000','',@codarticulo,'',@antes,0,0,@cantidad,@despues)"
+                   "VALUES (@tipo,'',0,'',@almacen,'','',@numtike,'',@fecha,'',@codarticulo,'',@antes,0,0,@cantidad,@despues)"
 
             Dim cmd As New SqlClient.SqlCommand(Sql, db2)
             cmd.Parameters.Add("@numtike", SqlDbType.Int).Value = numtike
@@ -115,6 +114,7 @@ Partial Public Class UserControl1
             cmd.Parameters.Add("@despues", SqlDbType.Int).Value = despues
             cmd.Parameters.Add("@cantidad", SqlDbType.Int).Value = cantidad
             cmd.Parameters.Add("@codarticulo", SqlDbType.NVarChar).Value = codarticulo
+            cmd.Parameters.Add("@fecha", SqlDbType.DateTime).Value = System.DateTime.Now
 
             ' The connection opens only once the command is built, and Using disposes it even when
             ' the insert throws.
@@ -372,6 +372,7 @@ Partial Public Class UserControl1
 
                 End Select
 
+                Puntos = 0
                 Select Case CInt(CampanaRadGridView.Rows(Rows).Cells(1).Value)
                     Case 1                                                      '   Por Detalle de Artículo
                         Select Case TipoCampana
@@ -417,7 +418,7 @@ Partial Public Class UserControl1
                         If CompraTotal > Absoluto Then
                             Try
                                 ' "/" is floating division, so the outer Int drops the partial
-                                ' block. A failed calculation leaves Puntos as it was.
+                                ' block. A failed calculation leaves Puntos at 0.
                                 Puntos = Int(Int(CompraTotal) / Absoluto) * Porcentaje
                             Catch ex As Exception
                             End Try
@@ -543,7 +544,7 @@ Partial Public Class UserControl1
                 If .IsOpen Then .Close()
                 .PortName = Puerto
                 .BaudRate = BaudRate
-                .Parity = IO.Ports.Parity.None
+                .Parity = Parity
                 .DataBits = DataBits
                 .StopBits = StopBits
                 .DtrEnable = True
@@ -573,6 +574,7 @@ ayerror:
         Try
 
             With SerialPort
+                If .IsOpen Then .Close()
                 .PortName = Puerto
                 .BaudRate = BaudRate
                 .Parity = IO.Ports.Parity.None
