@@ -272,6 +272,22 @@ Public Class TicketTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnaCantidadLeidaOtraVezSumaEnteraALaLinea()
+        Articulo("T13VR", 1D, 1, 10)
+        Using Ticket As UserControl1 = Abre("T13R")
+            Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
+            Lee(Ticket, "T13VR")
+            Ticket.Cantidad = 3
+            Lee(Ticket, "T13VR")
+
+            Dim Lineas As DataGridView = Busca(Of DataGridView)(Ticket, "LineasTicketRadGridView")
+            Assert.Equal(1, Lineas.Rows.Count)
+            Assert.Equal(4.0, CDbl(Lineas.Rows(0).Cells(8).Value))
+            Assert.Equal(6.0, Stock("T13VR"))
+        End Using
+    End Sub
+
     ' The control on a shown form, with the keys of a ticket of this test's series and the VAT
     ' rates of its year (type 1, 21 %; type 2, 10 %).
     Private Shared Function Abre(Serie As String) As UserControl1
