@@ -261,6 +261,19 @@ Public Class TicketTests
     End Sub
 
     <Fact>
+    Public Sub ElDialogoDePrecioNoAceptaConEnterElPrecioBorrado()
+        Using Precio As New FrmPrecio("Articulo")
+            Precio.Show()
+            Busca(Of Button)(Precio, "RadButton3").PerformClick()
+            ' The price is then erased with the keyboard and Enter is pressed on the empty field.
+            Dim Caja As TextBox = Busca(Of TextBox)(Precio, "EntregadoRadTextBox")
+            Caja.Text = ""
+            Llama(Caja, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal(DialogResult.None, Precio.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ElDisenadorNoEscribeEnElAnfitrionElEjercicioEnCurso()
         Using Ticket As New UserControl1()
             ' What the designer asks before it writes a property into the host form's code.
