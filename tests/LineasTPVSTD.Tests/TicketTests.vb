@@ -274,6 +274,18 @@ Public Class TicketTests
     End Sub
 
     <Fact>
+    Public Sub ElTecladoDelDialogoDePrecioSigueLoEscrito()
+        Using Precio As New FrmPrecio("Articulo")
+            Precio.Show()
+            ' 12 is typed on the keyboard, then 5 is pressed on the keypad.
+            Busca(Of TextBox)(Precio, "EntregadoRadTextBox").Text = "12"
+            Busca(Of Button)(Precio, "RadButton5").PerformClick()
+            Busca(Of Button)(Precio, "AceptarRadButton").PerformClick()
+            Assert.Equal(125.0, Precio.oEntregado)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ElDisenadorNoEscribeEnElAnfitrionElEjercicioEnCurso()
         Using Ticket As New UserControl1()
             ' What the designer asks before it writes a property into the host form's code.
