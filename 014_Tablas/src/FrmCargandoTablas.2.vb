@@ -21,10 +21,11 @@ Partial Public Class FrmCargandoTablas
                 Case 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, 16, 17, 18, 19, 20, 21, 22, 24, 25, 26, 27, 28, 29, 30, 31, 32, 33, 34, 35, 36, 37, 38, 39, 41, 42, 45, 46, 47, 48, 50
                     Aplicacion = 2
             End Select
-            ' Any exception from the lookup is swallowed, so a failure returns 0.
+            ' Any exception from the lookup is passed on to the caller.
             result = oLee.LeeUltimoId(CadenaConexion, Tabla, Aplicacion)
 
         Catch ex As Exception
+            Throw
         End Try
         Return result
     End Function
