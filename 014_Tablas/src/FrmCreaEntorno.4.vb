@@ -151,7 +151,7 @@ Partial Public Class FrmCreaEntorno
                 cn.Close()
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
             If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
         End Try
