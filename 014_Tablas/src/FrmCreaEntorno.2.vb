@@ -67,7 +67,7 @@ Partial Public Class FrmCreaEntorno
 
             Contador = Contador + 1
 
-            objCommand = New SqlCommand("CREATE PROCEDURE  ges_ActualizaAccesoMenu(@idUsuario int = 0,@idAplicacion int = 0,@Opcion char(200) = '',@Visible bit = false) WITH ENCRYPTION AS SET NOCOUNT ON select * FROM accesos WHERE idUsuario=@idUsuario and aplicacion=@idAplicacion and opcion=@opcion IF @@ROWCOUNT = 0 BEGIN INSERT INTO accesos (idusuario,aplicacion,opcion,visible,url) VALUES (@idUsuario,@idAplicacion,@Opcion,0,'') End Else BEGIN Update accesos SET opcion=@Opcion,visible=@Visible WHERE idUsuario=@idUsuario and aplicacion=@idAplicacion and opcion=@opcion END", Conn)
+            objCommand = New SqlCommand("CREATE PROCEDURE  ges_ActualizaAccesoMenu(@idUsuario int = 0,@idAplicacion int = 0,@Opcion char(200) = '',@Visible bit = false) WITH ENCRYPTION AS SET NOCOUNT ON select * FROM accesos WHERE idUsuario=@idUsuario and aplicacion=@idAplicacion and opcion=@opcion IF @@ROWCOUNT = 0 BEGIN INSERT INTO accesos (idusuario,aplicacion,opcion,visible,url) VALUES (@idUsuario,@idAplicacion,@Opcion,@Visible,'') End Else BEGIN Update accesos SET opcion=@Opcion,visible=@Visible WHERE idUsuario=@idUsuario and aplicacion=@idAplicacion and opcion=@opcion END", Conn)
             objCommand.ExecuteNonQuery()
             objCommand = Nothing
             Form1.ProgressBar1.Value = Contador
@@ -96,7 +96,7 @@ Partial Public Class FrmCreaEntorno
 
             Contador = Contador + 1
 
-            objCommand = New SqlCommand("CREATE PROCEDURE  ges_CreaEmpresa(@nombrefiscal char(100) = '',@nombrecomercial char (100) = '',@ejercicio int = 0,@direccion char(50) = '',@poblacion char (50) = '',@codpostal char (5) = '',@provincia char (50) = '',@telefono char (15) = '',@fax char (15) = '',@nif char (15) = '',@fecha_alta datetime = '') WITH ENCRYPTION AS SET NOCOUNT ON INSERT INTO empresas (nombrefiscal,nombrecomercial,ejercicio,direccion,poblacion,codpostal,provincia,telefono,fax,nif,fecha_alta,fecha_baja,directorio,razonbaja) VALUES (@nombrefiscal,@nombrecomercial,@ejercicio,@direccion,@poblacion,@codpostal,@provincia,@telefono,@fax,@nif,@fecha_alta,'19000101 00:00:00','','')  RETURN IDENT_CURRENT('empresas')", Conn)
+            objCommand = New SqlCommand("CREATE PROCEDURE  ges_CreaEmpresa(@nombrefiscal char(100) = '',@nombrecomercial char (100) = '',@ejercicio int = 0,@direccion char(50) = '',@poblacion char (50) = '',@codpostal char (5) = '',@provincia char (50) = '',@telefono char (15) = '',@fax char (15) = '',@nif char (15) = '',@fecha_alta datetime = '') WITH ENCRYPTION AS SET NOCOUNT ON INSERT INTO empresas (nombrefiscal,nombrecomercial,ejercicio,direccion,poblacion,codpostal,provincia,telefono,fax,nif,fecha_alta,fecha_baja,directorio,razonbaja) VALUES (@nombrefiscal,@nombrecomercial,@ejercicio,@direccion,@poblacion,@codpostal,@provincia,@telefono,@fax,@nif,@fecha_alta,'19000101 00:00:00','','')  RETURN SCOPE_IDENTITY()", Conn)
             objCommand.ExecuteNonQuery()
             objCommand = Nothing
             Form1.ProgressBar1.Value = Contador
@@ -131,7 +131,7 @@ Partial Public Class FrmCreaEntorno
 
             Contador = Contador + 1
 
-            objCommand = New SqlCommand("CREATE PROCEDURE  ges_LeeAccesoMenu(@idUsuario int = 0,@idAplicacion int = 0,@Opcion char(200) = '',@Visible bit = false OUTPUT)  WITH ENCRYPTION AS SET NOCOUNT ON SET @Visible =  (select visible FROM accesos WHERE idUsuario=@idUsuario and aplicacion=@idAplicacion and opcion=@opcion) IF @@ROWCOUNT = 0 BEGIN INSERT INTO accesos (idusuario,aplicacion,opcion,visible,url) VALUES (@idUsuario,@idAplicacion,@Opcion,0,'') End RETURN @@ROWCOUNT", Conn)
+            objCommand = New SqlCommand("CREATE PROCEDURE  ges_LeeAccesoMenu(@idUsuario int = 0,@idAplicacion int = 0,@Opcion char(200) = '',@Visible bit = false OUTPUT)  WITH ENCRYPTION AS SET NOCOUNT ON SET @Visible = NULL SELECT @Visible = visible FROM accesos WHERE idUsuario=@idUsuario and aplicacion=@idAplicacion and opcion=@opcion IF @@ROWCOUNT = 0 BEGIN INSERT INTO accesos (idusuario,aplicacion,opcion,visible,url) VALUES (@idUsuario,@idAplicacion,@Opcion,0,'') End RETURN @@ROWCOUNT", Conn)
             objCommand.ExecuteNonQuery()
             objCommand = Nothing
             Form1.ProgressBar1.Value = Contador
@@ -164,7 +164,7 @@ Partial Public Class FrmCreaEntorno
             objCommand = Nothing
             Form1.ProgressBar1.Value = Contador
 
-            Contador = 17
+            Contador = Contador + 1
 
             objCommand = New SqlCommand("CREATE PROCEDURE  ges_LeeNombreUsuario(@Codigo int = 0,@Nombre varchar(255) = '' OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SET @Nombre =(SELECT nombre FROM usuarios WHERE idusuario=@Codigo)", Conn)
             objCommand.ExecuteNonQuery()
@@ -209,7 +209,7 @@ Partial Public Class FrmCreaEntorno
 
             Contador = Contador + 1
 
-            objCommand = New SqlCommand("CREATE PROCEDURE  ges_LeeUsuarioFechaBaja(@Codigo int = 0,@FechaBaja as datetime = '' OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON RETURN SELECT fecha_baja FROM usuarios WHERE idusuario=@Codigo", Conn)
+            objCommand = New SqlCommand("CREATE PROCEDURE  ges_LeeUsuarioFechaBaja(@Codigo int = 0,@FechaBaja as datetime = '' OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON SELECT @FechaBaja = fecha_baja FROM usuarios WHERE idusuario=@Codigo", Conn)
             objCommand.ExecuteNonQuery()
             objCommand = Nothing
             Form1.ProgressBar1.Value = Contador
@@ -274,7 +274,7 @@ Partial Public Class FrmCreaEntorno
             sw.WriteLine(Contador)
             sw.Close()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
             If Conn IsNot Nothing AndAlso Conn.State = ConnectionState.Open Then Conn.Close()
         End Try
