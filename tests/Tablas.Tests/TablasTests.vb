@@ -89,6 +89,27 @@ Public Class TablasTests
     End Function
 
     <Fact>
+    Public Sub UnaOpcionDeMenuSinFilaGuardaElAccesoPedido()
+        ' The zalrera objects, made in a new company's database as CreaTablasZalreRa makes them in zalrera.
+        Dim Empresa As Integer = NuevaEmpresa()
+        Dim Base As String = Cadena("gestion" & Empresa)
+        Escalar(Cadena("master"), "CREATE DATABASE [gestion" & Empresa & "]")
+        Dim Antes As String = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(Carpeta())
+        Try
+            Using Entorno As New FrmCreaEntorno("localhost", 2026, 1, "")
+                Entorno.CreaTablasZalreRa(Base)
+            End Using
+        Finally
+            IO.Directory.SetCurrentDirectory(Antes)
+        End Try
+
+        Call New Modifica().ActualizaAccesoMenu(Base, 5, 6, "Ventas", True)
+
+        Assert.True(CBool(Escalar(Base, "SELECT visible FROM accesos WHERE idusuario = @p0 AND aplicacion = @p1 AND opcion = @p2", 5, 6, "Ventas")))
+    End Sub
+
+    <Fact>
     Public Sub LaClaveDeTablasEncriptaYDesencripta()
         Dim Archivo As New ArchivoXml()
         Dim Cifrado As String = Archivo.Encripta("localhost", "CLAVE_CIFRADO", 1)
