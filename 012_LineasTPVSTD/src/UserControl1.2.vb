@@ -183,7 +183,7 @@ Partial Public Class UserControl1
             Else
                 Fila = ExisteLineaArticuloLineasTicket(Codigoalfanumerico, PrecioLinea)
                 If Fila > 0 Then
-                    ActualizaCantidadLinea(NumeroLinea + 1.0, Ejercicio, Centro, Serie, Numero, Fila)
+                    ActualizaCantidadLinea(NumeroLinea + CantidadLinea, Ejercicio, Centro, Serie, Numero, Fila)
                 End If
             End If
 
@@ -194,6 +194,8 @@ Partial Public Class UserControl1
             RaiseEvent ResetDevolucion()
             RaiseEvent VFD(Descripcion.Trim, PrecioLinea)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Se le informa", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
 
         Tickets2TableAdapter.Fill(Me.DSTickets2.tickets2, Ejercicio, Centro, Serie, Numero)
