@@ -57,25 +57,25 @@ Public Class Correo
             For Each correo In strTo
                 ' create message handle with priority
                 Using objMsg As MailMessage = New MailMessage(New MailAddress(strFrom.Trim), New MailAddress(correo))
-                objMsg.BodyEncoding = System.Text.Encoding.Default
-                objMsg.Subject = strSubject.Trim()
-                objMsg.Body = strMessage.Trim() & vbCrLf
-                objMsg.Priority = System.Net.Mail.MailPriority.High
-                objMsg.IsBodyHtml = True
+                    objMsg.BodyEncoding = System.Text.Encoding.Default
+                    objMsg.Subject = strSubject.Trim()
+                    objMsg.Body = strMessage.Trim() & vbCrLf
+                    objMsg.Priority = System.Net.Mail.MailPriority.High
+                    objMsg.IsBodyHtml = True
 
-                Dim file As String
-                ' add multiple attachment options
-                For Each file In fileList
-                    ' Empty or Nothing entries are skipped; the message goes out without them.
-                    If (file <> "") Then
-                        Dim ATTACH As System.Net.Mail.Attachment
-                        ATTACH = New System.Net.Mail.Attachment(file)
-                        objMsg.Attachments.Add(ATTACH)
-                    End If
-                Next
-                Dim MailClient As SmtpClient = New SmtpClient()
-                MailClient.Host = My.Settings.ServidorCorreo
-                MailClient.Send(objMsg)
+                    Dim file As String
+                    ' add multiple attachment options
+                    For Each file In fileList
+                        ' Empty or Nothing entries are skipped; the message goes out without them.
+                        If (file <> "") Then
+                            Dim ATTACH As System.Net.Mail.Attachment
+                            ATTACH = New System.Net.Mail.Attachment(file)
+                            objMsg.Attachments.Add(ATTACH)
+                        End If
+                    Next
+                    Dim MailClient As SmtpClient = New SmtpClient()
+                    MailClient.Host = My.Settings.ServidorCorreo
+                    MailClient.Send(objMsg)
                 End Using
 
             Next
@@ -91,22 +91,22 @@ Public Class Correo
     Public Sub EnviarEmail(ByVal strFrom As String, ByVal strTo As String, ByVal strSubject As String, ByVal strMessage As String, ByVal file As String)
 
         Using objMsg As MailMessage = New MailMessage(New MailAddress(strFrom.Trim), New MailAddress(strTo))
-        objMsg.BodyEncoding = System.Text.Encoding.Default
-        objMsg.Subject = strSubject.Trim()
-        objMsg.Body = strMessage.Trim() & vbCrLf
-        objMsg.Priority = System.Net.Mail.MailPriority.High
-        objMsg.IsBodyHtml = True
+            objMsg.BodyEncoding = System.Text.Encoding.Default
+            objMsg.Subject = strSubject.Trim()
+            objMsg.Body = strMessage.Trim() & vbCrLf
+            objMsg.Priority = System.Net.Mail.MailPriority.High
+            objMsg.IsBodyHtml = True
 
-        If (file <> "") Then
-            Dim ATTACH As System.Net.Mail.Attachment
-            ATTACH = New System.Net.Mail.Attachment(file)
-            objMsg.Attachments.Add(ATTACH)
+            If (file <> "") Then
+                Dim ATTACH As System.Net.Mail.Attachment
+                ATTACH = New System.Net.Mail.Attachment(file)
+                objMsg.Attachments.Add(ATTACH)
 
-        End If
+            End If
 
-        Dim MailClient As SmtpClient = New SmtpClient()
-        MailClient.Host = My.Settings.ServidorCorreo
-        MailClient.Send(objMsg)
+            Dim MailClient As SmtpClient = New SmtpClient()
+            MailClient.Host = My.Settings.ServidorCorreo
+            MailClient.Send(objMsg)
         End Using
     End Sub
 
