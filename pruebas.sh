@@ -13,7 +13,7 @@ dotnet build Gestion.sln -v q -nologo
 # (with the settings file Tablas reads, written with Zalrera's ArchivoXml) brings existing ones up to date.
 if [ -f stubs/sqlserver/arranca.sh ]; then
   source stubs/sqlserver/arranca.sh
-  tablas="$PWD/014_Tablas/src/bin/Debug/Tablas.exe"
+  tablas="$PWD/Tablas/src/bin/Debug/Tablas.exe"
   mkdir -p /tmp/tablas
   cat > /tmp/tablas/Gestion.exe.config <<'EOF'
 <?xml version="1.0" encoding="utf-8"?>
