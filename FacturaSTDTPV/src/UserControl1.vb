@@ -24,7 +24,7 @@ Partial Public Class UserControl1
         End Try
     End Sub
 
-    ' The controls and components that InitializeComponent creates and UserControl1.2.Designer.vb does not declare.
+    ' The controls and components that InitializeComponent creates and UserControl1.Controles.Designer.vb does not declare.
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents loteRadTextBox As Telerik.WinControls.UI.RadTextBox
     Friend WithEvents GComboboxNSerie As Telerik.WinControls.UI.RadTextBox
