@@ -1,5 +1,5 @@
 ''' <summary>
-''' 001: the sections, articles and terminal settings panel of the till.
+''' ArticulosTPV: the sections, articles and terminal settings panel of the till.
 '''     Ejemplos.exe ArticulosTPV [SERVIDOR] [EMPRESA] [TERMINAL] [secciones|articulos|ajustes]
 ''' </summary>
 Module EjemploArticulosTPV

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 002: the till's keypad, action buttons and info tabs (tickets of the day, stock, expiry, top sales).
+''' BotonesTPV: the till's keypad, action buttons and info tabs (tickets of the day, stock, expiry, top sales).
 '''     Ejemplos.exe BotonesTPV [SERVIDOR] [EMPRESA] [FECHA dd/mm/aaaa] [TPV]
 ''' </summary>
 Module EjemploBotonesTPV

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 008: the bar codes of an article.
+''' CodBarras: the bar codes of an article.
 '''     Ejemplos.exe CodBarras [SERVIDOR] [EMPRESA] [ARTICULO]
 ''' </summary>
 Module EjemploCodBarras

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 003: the lines, bills and payments of a purchase invoice.
+''' FACTURACSTD: the lines, bills and payments of a purchase invoice.
 '''     Ejemplos.exe FACTURACSTD [SERVIDOR] [EMPRESA] [EJERCICIO] [SERIE] [NUMERO] [PROVEEDOR] [CENTRO]
 ''' </summary>
 Module EjemploFACTURACSTD

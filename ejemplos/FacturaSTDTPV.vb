@@ -1,5 +1,5 @@
 ''' <summary>
-''' 004: the lines of a sales invoice. The part holds only its designer (no connection, keys or
+''' FacturaSTDTPV: the lines of a sales invoice. The part holds only its designer (no connection, keys or
 ''' events of its own): the host creates it and shows it; its grids stay empty.
 '''     Ejemplos.exe FacturaSTDTPV
 ''' </summary>

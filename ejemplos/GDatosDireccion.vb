@@ -1,5 +1,5 @@
 ''' <summary>
-''' 009: the commercial, fiscal and delivery addresses of a customer or supplier.
+''' GDatosDireccion: the commercial, fiscal and delivery addresses of a customer or supplier.
 '''     Ejemplos.exe GDatosDireccion [SERVIDOR] [EMPRESA] [CODIGO] [Cliente|Proveedor] [DIRECCIONENVIO]
 ''' </summary>
 Module EjemploGDatosDireccion

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 007: the lines of a ticket of the till.
+''' GLineasTPV: the lines of a ticket of the till.
 '''     Ejemplos.exe GLineasTPV [SERVIDOR] [EMPRESA] [EJERCICIO] [CENTRO] [SERIE] [NUMERO]
 ''' </summary>
 Module EjemploGLineasTPV

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 005: the totals footer of a document. The host puts in it the VAT types and the amounts it has
+''' GPieDocumento: the totals footer of a document. The host puts in it the VAT types and the amounts it has
 ''' added up from its document's lines.
 '''     Ejemplos.exe GPieDocumento
 ''' </summary>

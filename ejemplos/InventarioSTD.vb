@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports InventarioSTD
 
 ''' <summary>
-''' 006: the warehouses' TableAdapter. The host fills its table and binds a grid to it. The
+''' InventarioSTD: the warehouses' TableAdapter. The host fills its table and binds a grid to it. The
 ''' adapter's connection is Friend and comes from the part's own settings (gestion1 on localhost);
 ''' the host points it at the company's database through the commands it gives to heirs.
 '''     Ejemplos.exe InventarioSTD [SERVIDOR] [EMPRESA]

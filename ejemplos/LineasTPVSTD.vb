@@ -1,5 +1,5 @@
 ''' <summary>
-''' 012: the sale ticket of the till (scan box, lines, totals).
+''' LineasTPVSTD: the sale ticket of the till (scan box, lines, totals).
 '''     Ejemplos.exe LineasTPVSTD [SERVIDOR] [EMPRESA] [EJERCICIO] [CENTRO] [SERIE] [ALMACEN] [TPV]
 ''' </summary>
 Module EjemploLineasTPVSTD

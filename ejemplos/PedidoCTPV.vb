@@ -1,5 +1,5 @@
 ''' <summary>
-''' 013: the lines of a purchase order.
+''' PedidoCTPV: the lines of a purchase order.
 '''     Ejemplos.exe PedidoCTPV [SERVIDOR] [EMPRESA] [EJERCICIO] [SERIE] [NUMERO] [ALMACEN] [PROVEEDOR]
 ''' </summary>
 Module EjemploPedidoCTPV

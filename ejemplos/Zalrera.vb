@@ -3,7 +3,7 @@ Imports Zalrera.IU
 Imports Zalrera.Logica
 
 ''' <summary>
-''' 010: a program's main window derived from FormularioPrincipalMdi. Its start reads the program's
+''' Zalrera: a program's main window derived from FormularioPrincipalMdi. Its start reads the program's
 ''' settings file (the server, written here as a program's set-up writes it), the language and the
 ''' user's menu permissions from the zalrera database of SERVIDOR. Archivo opens FrmCUM, which
 ''' creates the master user, and a window with a GTextBox and a GBoton.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 011: the RMA notes of a serial number.
+''' gestionrma: the RMA notes of a serial number.
 '''     Ejemplos.exe gestionrma [SERVIDOR] [EMPRESA] [NSERIE]
 ''' </summary>
 Module EjemploGestionRMA

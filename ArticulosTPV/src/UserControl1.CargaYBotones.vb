@@ -210,7 +210,7 @@ Partial Public Class UserControl1
     End Sub
 
     ''' <summary>
-    ''' Saves the scale for the terminal. The sale ticket (012) opens the scale with the port and
+    ''' Saves the scale for the terminal. The sale ticket (LineasTPVSTD) opens the scale with the port and
     ''' speed it reads from balanza.dll ("COM1,9600,8,1"), and asks for it to be set up when the
     ''' file is not there.
     ''' </summary>

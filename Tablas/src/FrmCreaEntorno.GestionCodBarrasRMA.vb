@@ -2,7 +2,7 @@ Partial Public Class FrmCreaEntorno
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The procedures of the barcode control (008) and of the RMA notes control (011), one statement each:
+    ''' The procedures of the barcode control (CodBarras) and of the RMA notes control (gestionrma), one statement each:
     ''' gestion_NuevoCodBarras: A new barcode of an article (the barcode control's NuevaLinea). Returns the rows inserted.
     ''' gestion_BorraCodBarras: Deletes the barcode whose idcodigo is @Registro (the barcode control's BorraLinea).
     ''' Returns the rows deleted, 0 when it is not there.

@@ -3,8 +3,8 @@ Partial Public Class FrmCreaEntorno
 
     ''' <summary>
     ''' The procedures that the data layer (Zalrera.Datos: Crea, Modifica, Borra, Existe) calls for purchases, warehouses
-    ''' and stock, and production, one statement each. Those that the purchase-order (013), purchase-invoice (003) and
-    ''' ticket (012) blocks already create are not repeated here. Headers and lines are keyed by ejercicio, idcentro, serie,
+    ''' and stock, and production, one statement each. Those that the purchase-order (PedidoCTPV), purchase-invoice (FACTURACSTD) and
+    ''' ticket (LineasTPVSTD) blocks already create are not repeated here. Headers and lines are keyed by ejercicio, idcentro, serie,
     ''' numero (and nli); a @centro parameter is idcentro. Deleting a header (...C) deletes the header alone, as
     ''' gestion_BorraTicketC does.
     ''' Purchase orders and forecasts:

@@ -2,7 +2,7 @@ Partial Public Class FrmCreaEntorno
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The procedures of the address tabs (009 TelvoVia.GDatosDireccion), one statement each. Every
+    ''' The procedures of the address tabs (TelvoVia.GDatosDireccion), one statement each. Every
     ''' output keeps the value sent in (GDatosDireccion sends spaces) when the customer, supplier or
     ''' shipping line is not there:
     ''' gestion_LeeDatosDireccionCliente: the commercial address, CIF and remarks (@Mensaje) of a customer.

@@ -3,7 +3,7 @@ Partial Public Class FrmCreaEntorno
 
     ''' <summary>
     ''' The procedures of purchase-invoice lines, bills to pay and their ledger accounts, as the
-    ''' purchase-invoice control (003) calls them through Zalrera.Datos, one statement each:
+    ''' purchase-invoice control (FACTURACSTD) calls them through Zalrera.Datos, one statement each:
     ''' gestion_UltNliFacturaCompras: Line number of the last line of a purchase invoice, NULL when it has none (Existe.UltimaLineaFacturaCompras2).
     ''' gestion_NuevoFacturaCompras2: A new purchase-invoice line (Crea.NuevoFacturaVentasComprasL); @Idcliente is the supplier. Returns the rows inserted.
     ''' gestion_ActualizaFacturaComprasL: Overwrites every column of one purchase-invoice line, found by its key and @Nli (Modifica.ActualizaFacturaCompras2).

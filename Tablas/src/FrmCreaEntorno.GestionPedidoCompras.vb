@@ -2,7 +2,7 @@ Partial Public Class FrmCreaEntorno
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The procedures of purchase-order lines and of the article prices that the purchase-order control (013)
+    ''' The procedures of purchase-order lines and of the article prices that the purchase-order control (PedidoCTPV)
     ''' calls, directly and through Zalrera.Datos, one statement each:
     ''' gestion_UltNliPedidoCompras: Line number of the last line of a purchase order,
     ''' 0 when it has none, as the caller's CShort needs (Existe.UltimaLineaPedidoCompras2).

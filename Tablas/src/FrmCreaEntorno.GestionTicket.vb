@@ -2,7 +2,7 @@ Partial Public Class FrmCreaEntorno
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The procedures of the till's sale ticket (012 LineasTPVSTD), called by it directly and through
+    ''' The procedures of the till's sale ticket (LineasTPVSTD), called by it directly and through
     ''' Zalrera.Datos, one statement each:
     ''' gestion_UltimoTicket: Number of the last ticket of a year/centre/series, 0 when there is none (Existe.UltimoTicket).
     ''' gestion_NuevoTicket1: A new ticket header (Crea.NuevoTicket1). Returns the rows inserted.

@@ -3,7 +3,7 @@
 ' System.Windows.Forms.DataGridView. Not the vendor's code.
 
 ' The grid's data as the callers read and write it: rows and their cells' values. They are the whole
-' content of Telerik.WinControls.Data, the namespace 012 imports.
+' content of Telerik.WinControls.Data, the namespace LineasTPVSTD imports.
 Namespace Telerik.WinControls.Data
 
     ''' <summary>The data rows of the grid (the new-row placeholder is not one of them).</summary>

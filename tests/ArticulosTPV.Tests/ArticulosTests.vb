@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports ArticulosTPV
 
 ''' <summary>
-''' The jobs of the articles / sections / settings panel (001) against gestion1 on the SQL Server
+''' The jobs of the articles / sections / settings panel (ArticulosTPV) against gestion1 on the SQL Server
 ''' stand-in: the control sits on a shown form, as its host puts it, and is driven through its
 ''' buttons, search box, grid and switches. The sections, articles and terminals are this
 ''' class's own, cleared before each test that uses them.

@@ -5,7 +5,7 @@ Imports System.Threading
 Imports BotonesTPV
 
 ''' <summary>
-''' The jobs of the till's button pad (002): the keypad and the action buttons raise their events to
+''' The jobs of the till's button pad (BotonesTPV): the keypad and the action buttons raise their events to
 ''' the host, and the info tabs show what gestion1 on the SQL Server stand-in holds. The control sits
 ''' on a shown form, as its host puts it, and is driven through its buttons, tabs, grid and menu. Each
 ''' database test has its own series, articles and day, and clears them first.

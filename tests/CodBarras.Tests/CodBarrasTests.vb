@@ -3,7 +3,7 @@ Imports CodBarras
 Imports Telerik.WinControls.UI
 
 ''' <summary>
-''' The jobs of the barcode control (008) against gestion1 on the SQL Server stand-in: the control
+''' The jobs of the barcode control (CodBarras) against gestion1 on the SQL Server stand-in: the control
 ''' sits on a shown form, as its host puts it, and is driven through its code box, buttons, grid and
 ''' message boxes. Each test has its own articles and codes, and clears them first.
 ''' </summary>

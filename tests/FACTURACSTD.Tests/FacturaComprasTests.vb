@@ -3,7 +3,7 @@ Imports FACTURACSTD
 Imports Telerik.WinControls.UI
 
 ''' <summary>
-''' The jobs of the purchase-invoice control (003) against gestion1 and contabilidad1 on the SQL
+''' The jobs of the purchase-invoice control (FACTURACSTD) against gestion1 and contabilidad1 on the SQL
 ''' Server stand-in: the control sits on a shown form, as its host puts it, and is driven through
 ''' its buttons and grids. Each test has its own invoice (series and number) and clears it first.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports FacturaSTDTPV
 Imports Telerik.WinControls.UI
 
 ''' <summary>
-''' The sales-invoice line control (004) holds only its designer: it opens on a shown form, as its host
+''' The sales-invoice line control (FacturaSTDTPV) holds only its designer: it opens on a shown form, as its host
 ''' puts it, and what is put in its DataSets shows through the designer's bindings. No database is read.
 ''' </summary>
 Public Class FacturaVentasTests

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports GLineasTPV
 
 ''' <summary>
-''' The jobs of the ticket-lines control (007) against gestion1 on the SQL Server stand-in: the host
+''' The jobs of the ticket-lines control (GLineasTPV) against gestion1 on the SQL Server stand-in: the host
 ''' sets the document and the connections, the control loads that ticket's lines into its grid, and
 ''' the article box shows its hint and answers F1. The control sits on a shown form, as its host puts
 ''' it. The rows are the test's own (its year and centre).

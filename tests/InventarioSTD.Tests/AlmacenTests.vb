@@ -2,7 +2,7 @@ Imports InventarioSTD
 Imports InventarioSTD.DSAlmacenTableAdapters
 
 ''' <summary>
-''' The warehouse adapter (006) against gestion1 on the SQL Server stand-in, through its default
+''' The warehouse adapter (InventarioSTD) against gestion1 on the SQL Server stand-in, through its default
 ''' connection. Each test works on warehouses of its own description and clears them first.
 ''' </summary>
 Public Class AlmacenTests

@@ -5,7 +5,7 @@ Imports System.Threading
 Imports LineasTPVSTD
 
 ''' <summary>
-''' The jobs of the till's sale ticket (012) against gestion1 on the SQL Server stand-in: the control
+''' The jobs of the till's sale ticket (LineasTPVSTD) against gestion1 on the SQL Server stand-in: the control
 ''' sits on a shown form, as its host puts it, and is driven through its scan box, buttons, grid and
 ''' dialogs. Each test has its own series, articles and card, and clears them first.
 ''' </summary>

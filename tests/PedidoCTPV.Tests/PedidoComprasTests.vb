@@ -4,7 +4,7 @@ Imports PedidoCTPV
 Imports Telerik.WinControls.UI
 
 ''' <summary>
-''' The jobs of the purchase-order line control (013) against gestion1 on the SQL Server stand-in:
+''' The jobs of the purchase-order line control (PedidoCTPV) against gestion1 on the SQL Server stand-in:
 ''' the control sits on a shown form, as its host puts it, and is driven through its boxes, buttons
 ''' and grid. Each test has its own order (series and number) and clears it first; the article,
 ''' its barcode, the VAT rate and the warehouse are this class's own.

@@ -5,7 +5,7 @@ Imports LineasTPVSTD
 Imports Telerik.WinControls.UI
 
 ''' <summary>
-''' The expiry batches of an article (012 FrmCaducidad) in its Telerik grid, against gestion1 on the
+''' The expiry batches of an article (LineasTPVSTD's FrmCaducidad) in its Telerik grid, against gestion1 on the
 ''' SQL Server stand-in: the form is opened as the till's host opens it, after the ticket control
 ''' has been given the connection, and is driven through its grid. Each test has its own article.
 ''' </summary>

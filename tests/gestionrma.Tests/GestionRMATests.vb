@@ -3,7 +3,7 @@ Imports gestionrma
 Imports Telerik.WinControls.UI
 
 ''' <summary>
-''' The jobs of the RMA notes control (011) against gestion1 on the SQL Server stand-in: the control
+''' The jobs of the RMA notes control (gestionrma) against gestion1 on the SQL Server stand-in: the control
 ''' sits on a shown form, as its host puts it, and is driven through its boxes, button and grid. Each
 ''' test has its own serial numbers, and clears their notes first.
 ''' </summary>
