@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purpose 33: an agent and the lines of its sales calls; the till's worker who signs in with an agent's password.</summary>
+''' <summary>An agent and the lines of its sales calls; the till's worker who signs in with an agent's password.</summary>
 Public Class AgentesTests
 
     <Fact>

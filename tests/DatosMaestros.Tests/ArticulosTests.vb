@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purpose 3: an article and its lookups, created, read back, changed and deleted.</summary>
+''' <summary>An article and its lookups, created, read back, changed and deleted.</summary>
 Public Class ArticulosTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purposes 34 and 35: a customer and a supplier, created, read back, changed and deleted.</summary>
+''' <summary>A customer and a supplier, created, read back, changed and deleted.</summary>
 Public Class ClientesProveedoresTests
 
     <Fact>

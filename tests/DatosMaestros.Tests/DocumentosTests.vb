@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purpose 36: document counters and types, label counters, notes, incidents and the incidence of a document.</summary>
+''' <summary>Document counters and types, label counters, notes, incidents and the incidence of a document.</summary>
 Public Class DocumentosTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports Zalrera.Datos
 
 ''' <summary>
-''' Purposes 37, 5, 30, 31 and 32: the other lookup tables, fiscal years, hotel rooms, photocopier readings and
+''' The other lookup tables, fiscal years, hotel rooms, photocopier readings and
 ''' vehicles, created, read back, changed and deleted where the data layer has the method.
 ''' </summary>
 Public Class TablasTests

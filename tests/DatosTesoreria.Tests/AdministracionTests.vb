@@ -1,7 +1,7 @@
 Imports Zalrera.Datos
 
 ''' <summary>
-''' Purposes 1, 6 and 9: whether a procedure is there, the first and last identity of a table, an amortization plan's
+''' Whether a procedure is there, the first and last identity of a table, an amortization plan's
 ''' entry, an accounting concept's code, and the lines of the balance-sheet configurations.
 ''' </summary>
 Public Class AdministracionTests

@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purpose 10: cash boxes, their movements, cash in and out, and the till's daily opening.</summary>
+''' <summary>Cash boxes, their movements, cash in and out, and the till's daily opening.</summary>
 Public Class CajaTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purpose 8: the year's form 347 and the parties it declares.</summary>
+''' <summary>The year's form 347 and the parties it declares.</summary>
 Public Class Modelo347Tests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports Zalrera.Datos
 
 ''' <summary>
-''' Purpose 11, treasury: the bills a document leaves to collect and to pay, the collections and payments of an invoice,
+''' Treasury: the bills a document leaves to collect and to pay, the collections and payments of an invoice,
 ''' remittances and bank transfers.
 ''' </summary>
 Public Class TesoreriaTests

@@ -1,6 +1,6 @@
 Imports Zalrera.Datos
 
-''' <summary>Purpose 12: the till's terminals and shifts, and a ticket's header, collection and totals.</summary>
+''' <summary>The till's terminals and shifts, and a ticket's header, collection and totals.</summary>
 Public Class TpvTests
 
     <Fact>
