@@ -1158,7 +1158,6 @@ Public Class Sesion
         Dim pOn = t.FindIndex(p, Function(k) k.Es("ON"))
         Dim abre As Integer
         Dim tabla = NombreTabla(t, pOn + 1, abre)
-        Dim c As Integer
         Dim cierre = Analizador.Cierre(t, abre)
         Dim cols As New List(Of String)
         For Each parte In Analizador.Divide(t.GetRange(abre + 1, cierre - abre - 1))
@@ -1172,7 +1171,6 @@ Public Class Sesion
         Dim sqliteNombre = tabla & "$" & nombre
         Ejecuta("CREATE " & If(unico, "UNIQUE ", "") & "INDEX " & Traductor.Corchetes(sqliteNombre) & " ON " & Traductor.Corchetes(tabla) & " (" & String.Join(", ", cols) & ")")
         Ejecuta("INSERT INTO __indices (tabla, nombre, sqlite, tipo, unico, pk, columnas) VALUES (@a0, @a1, @a2, @a3, @a4, 0, @a5)", tabla, nombre, sqliteNombre, tipoIdx, If(unico, 1, 0), String.Join(",", cols))
-        c = 0
     End Sub
 
     Private Sub CreaVista(t As List(Of Token))
