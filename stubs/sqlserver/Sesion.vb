@@ -1285,7 +1285,6 @@ Public Class Sesion
                     If col.Fecha Then DisparadoresFecha(tabla, col.Nombre)
                 Next
             Case "DROP"
-                Dim i = 0
                 If resto.Count > 0 AndAlso resto(0).Es("COLUMN") Then
                     For Each d In Analizador.Divide(resto.GetRange(1, resto.Count - 1))
                         Ejecuta("ALTER TABLE " & Traductor.Corchetes(tabla) & " DROP COLUMN " & Traductor.Corchetes(NombreDe(d)))
@@ -1296,7 +1295,6 @@ Public Class Sesion
                     If f.Count > 0 AndAlso f(0)(0) IsNot Nothing Then Ejecuta("DROP INDEX IF EXISTS " & Traductor.Corchetes(CStr(f(0)(0))))
                     Ejecuta("DELETE FROM __indices WHERE tabla = @a0 AND nombre = @a1", tabla, nombre)
                 End If
-                i = 0
             Case "ALTER", "SET", "ENABLE", "DISABLE"
                 ' Column types are not enforced by SQLite; nothing to change.
         End Select
