@@ -294,7 +294,7 @@ Public Class TdsConexion
             Dim largo = r.UShort2()
             If largo = &HFFFF Then
                 Dim id = r.UShort2()
-                nombre = Select_ProcId(id)
+                nombre = NombreProcPorId(id)
             Else
                 nombre = r.Unicode(largo)
             End If
@@ -317,7 +317,7 @@ Public Class TdsConexion
         Envia(salida.W)
     End Sub
 
-    Private Shared Function Select_ProcId(id As Integer) As String
+    Private Shared Function NombreProcPorId(id As Integer) As String
         Select Case id
             Case 1 : Return "sp_cursor"
             Case 2 : Return "sp_cursoropen"
