@@ -113,7 +113,7 @@ Public Class Sesion
             Dim simple = NombreSimple(nombre)
             If simple.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
                 Dim args = parametros.Select(Function(p) New ArgValor With {.Nombre = p.Nombre, .Valor = p.Valor, .Tipo = p.Tipo, .Salida = p.Salida}).ToList()
-                estado = EjecutaSql_(args, True)
+                estado = EjecutaSpExecutesql(args, True)
                 For i = 0 To parametros.Count - 1
                     If parametros(i).Salida Then finales(parametros(i)) = args(i).Final
                 Next
@@ -1323,7 +1323,7 @@ Public Class Sesion
         Dim nombre = NombreSimple(nombreCompleto)
         Select Case nombre.ToLowerInvariant()
             Case "sp_executesql"
-                Return EjecutaSql_(args, enRpc)
+                Return EjecutaSpExecutesql(args, enRpc)
             Case "sp_attach_db", "sp_attach_single_file_db"
                 Dim bd = ATexto(If(args.FirstOrDefault(Function(a) a.Nombre IsNot Nothing AndAlso a.Nombre.Equals("@dbname", StringComparison.OrdinalIgnoreCase)), args.FirstOrDefault())?.Valor)
                 If bd IsNot Nothing AndAlso Motor.Archivo(bd) Is Nothing Then Motor.Crea(bd)
@@ -1388,7 +1388,7 @@ Public Class Sesion
     Private _ultimoSql As String
 
     ''' <summary>sp_executesql: args(0) statement, args(1) parameter declarations, the rest values.</summary>
-    Private Function EjecutaSql_(args As List(Of ArgValor), enRpc As Boolean) As Integer
+    Private Function EjecutaSpExecutesql(args As List(Of ArgValor), enRpc As Boolean) As Integer
         If args.Count = 0 Then Throw New SqlError(201, "Procedure or function 'sp_executesql' expects parameter '@statement', which was not supplied.")
         Dim texto = ATexto(args(0).Valor)
         Dim amb As New Ambito With {.EnProc = True}
