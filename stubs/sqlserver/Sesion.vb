@@ -350,8 +350,7 @@ Public Class Sesion
             Dim k = t(0)
             Select Case k.Clase
                 Case ClaseToken.Variable
-                    Dim var = Busca(k.Texto, amb)
-                    Return var.Valor
+                    Return Busca(k.Texto, amb).Valor
                 Case ClaseToken.Cadena
                     Return k.Texto
                 Case ClaseToken.Numero
@@ -1017,8 +1016,7 @@ Public Class Sesion
                         i += 1
                         If i < d.Count AndAlso d(i).EsSimbolo("(") Then i = Analizador.Cierre(d, i) + 1
                     End If
-                    Dim tr = _traductor.Traduce(d.GetRange(desde, i - desde))
-                    defecto = tr.Sql
+                    defecto = _traductor.Traduce(d.GetRange(desde, i - desde)).Sql
                 Case "PRIMARY"
                     i += 2
                     Dim tipoIdx = 1
