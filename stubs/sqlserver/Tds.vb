@@ -219,7 +219,6 @@ Public Class TdsConexion
     End Sub
 
     Private Sub Login(datos As Byte())
-        Dim r As New TdsLector(datos)
         Dim Cadena = Function(desp As Integer) As String
                          Dim ib = BitConverter.ToUInt16(datos, desp)
                          Dim cch = BitConverter.ToUInt16(datos, desp + 2)
