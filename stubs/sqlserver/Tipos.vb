@@ -466,7 +466,6 @@ Public Module Tipos
 
     ' ---------------------------------------------------------------- RPC parameters
     Public Sub LeeParametro(r As TdsLector, p As ParametroRpc)
-        Dim inicio = r.Pos
         Dim tipo = r.Byte1()
         Dim t As New TipoSql() With {.TdsOriginal = tipo}
         Dim valor As Object = Nothing
