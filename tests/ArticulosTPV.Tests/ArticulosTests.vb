@@ -12,14 +12,13 @@ Public Class ArticulosTests
 
     <Fact>
     Public Sub LasSeccionesSeVenEnLosBotonesYUnaAbreSusArticulos()
-        Dim Seccion As Integer = PreparaSeccion("AT001 Fruta", "AT001-F", {"Pera", "Manzana"})
+        PreparaSeccion("AT001 Fruta", "AT001-F", {"Pera", "Manzana"})
 
         Dim Elegido As String = Nothing
         Using Control As UserControl1 = Abre(0, False, False)
             AddHandler Control.CodArticulo, Sub(Codigo) Elegido = Codigo
 
-            Dim Boton As Button = BuscaBoton(Control, "AT001 Fruta")
-            Boton.PerformClick()
+            BuscaBoton(Control, "AT001 Fruta").PerformClick()
 
             Dim Textos As String() = Botones(Control).Where(Function(b) b.Visible).Select(Function(b) b.Text).ToArray()
             Assert.Equal(New String() {"AT001 Fruta Manzana", "AT001 Fruta Pera"}, Textos)
