@@ -233,7 +233,7 @@ Public Class TicketTests
                 Sub(Tarjeta)
                     Dim Texto As TextBox = Busca(Of TextBox)(Tarjeta, "BuscaTextBox")
                     Texto.Text = "T13TARJETA"
-                    Llama(Texto, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
+                    Llama(Texto, "OnKeyPress", New KeyPressEventArgs(Chr(Keys.Enter)))
                     Llama(Busca(Of DataGridView)(Tarjeta, "TarjetasDataGridView"), "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
                 End Sub)
             Llama(Busca(Of PictureBox)(Ticket, "PictureBoxEAN"), "OnClick", EventArgs.Empty)
