@@ -2,7 +2,7 @@ Partial Public Class FrmCreaEntorno
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The procedures of the marina and nautical purposes that Zalrera.Datos calls (Crea, Modifica, Borra, Existe), one
+    ''' The marina and nautical procedures that Zalrera.Datos calls (Crea, Modifica, Borra, Existe), one
     ''' statement each. Entities with an identity idcodigo (amarre, reservaamarre, pantalan, estanteria, hueco, tipoamarre,
     ''' tiposamarres, charter, paxcharter, convocatoria, practica, tasa, embarcacion, costeembarcacion, datosseguridad,
     ''' titulos, valoracion, cambiocla, itb, titulo, certificado, entidadinspeccion, indicativo, plazo, capitania,
