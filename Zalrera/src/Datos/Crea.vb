@@ -69,15 +69,14 @@ Partial Public Class Crea
         Dim Encontrada As Boolean = False
         Dim Cadena As String = ""
         Dim LError As New Logica.LeeError
-        ' The cast relies on the ConnectionState values, where 0 is Closed and 16 is Broken. Open,
-        ' Connecting, Executing and Fetching all fall through to Case Else, which is the only
+        ' Open, Connecting, Executing and Fetching all fall through to Case Else, which is the only
         ' branch that queries or creates anything.
-        Select Case CInt(Conexion.State)
-            Case 0, 16
-                Select Case CInt(Conexion.State)
-                    Case 0
+        Select Case Conexion.State
+            Case ConnectionState.Closed, ConnectionState.Broken
+                Select Case Conexion.State
+                    Case ConnectionState.Closed
                         MessageBox.Show(LError.LeError("ConexionCerrada"), LError.LeError("Informa"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
-                    Case 16
+                    Case ConnectionState.Broken
                         MessageBox.Show(LError.LeError("ConexionPerdida"), LError.LeError("Informa"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Select
             Case Else
