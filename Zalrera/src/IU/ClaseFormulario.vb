@@ -1005,7 +1005,7 @@ Public Class ClaseFormulario
 
                 pRef = CType(MiEnumerador.Key, IntPtr)
                 lRef = CLng(pRef)
-                If Not CLng(pRef.ToInt64) = Me.HandleFormulario.ToInt64 AndAlso Not Cerrados.Contains(MiEnumerador.Value) Then
+                If Not pRef.ToInt64 = Me.HandleFormulario.ToInt64 AndAlso Not Cerrados.Contains(MiEnumerador.Value) Then
                     Dim Frm As Form = MiEnumerador.Entry.Value
                     oFomularioMDI = Frm
                     Exit While
