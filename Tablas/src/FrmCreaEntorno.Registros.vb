@@ -7,7 +7,7 @@ Partial Public Class FrmCreaEntorno
     ''' Servidor opens: 43 divisas (the euro), 44 plancontable (the groups and subgroups of the Spanish chart of
     ''' accounts), 49 ratios. 1 and 2 (zalrera) have none: the first company and the master user are made by the
     ''' program that uses zalrera (Conexion.CompruebaEmpresas, FrmCUM). A row goes in only when its first column's
-    ''' value is not there yet, so a second call adds nothing. As in its callers, an error ends it without a message.
+    ''' value is not there yet, so a second call adds nothing. An error ends it without a message.
     ''' </summary>
     Sub CreaRegistros(ByVal Servidor As String, ByVal Tipo As Integer)
         Dim cn As SqlConnection = Nothing

@@ -6,8 +6,8 @@ Partial Public Class FrmCreaEntorno
     ''' Builds the schema of a new, empty database in a fixed order: tables and their indexes first,
     ''' then the stored procedures, then the CreaRegistros calls. Everything runs on one connection
     ''' with one command per statement and no transaction. Statements that succeeded therefore stay
-    ''' in place when a later one fails. Any exception ends the method through the empty Catch
-    ''' without a message. A second run on the same database stops at the first CREATE TABLE,
+    ''' in place when a later one fails. Any exception ends the method through the Catch, which
+    ''' shows its message. A second run on the same database stops at the first CREATE TABLE,
     ''' because that table already exists, and nothing after it runs.
     ''' </summary>
     Public Sub CreaTablasContabilidad(ByVal Servidor As String)
@@ -25,8 +25,8 @@ Partial Public Class FrmCreaEntorno
             End If
             ' Maximum must stay at least as large as the number of Pos steps. There are 101 steps
             ' now (19 tables and 82 procedures), so the bar stops one short of full. If added
-            ' steps push Pos past 102, setting Value throws ArgumentOutOfRangeException. The empty
-            ' Catch swallows it, and every later step is skipped without notice.
+            ' steps push Pos past 102, setting Value throws ArgumentOutOfRangeException. The Catch
+            ' shows it, and every later step is skipped.
             Form1.ProgressBar1.Maximum = 102
             Pos = 0
             '------------------------------------------------------------------------------------------------------
@@ -880,10 +880,11 @@ Partial Public Class FrmCreaEntorno
                 SqlConexion.Close()
             End If
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
             If SqlConexion IsNot Nothing AndAlso SqlConexion.State = ConnectionState.Open Then SqlConexion.Close()
         End Try
-        ' Outside the Try, so the bar is hidden both after success and after a swallowed error.
+        ' Outside the Try, so the bar is hidden both after success and after a reported error.
         Form1.ProgressBar1.Visible = False
     End Sub
 End Class

@@ -110,6 +110,30 @@ Public Class TablasTests
     End Sub
 
     <Fact>
+    Public Sub UnFalloAlCrearContabilidadSeAvisa()
+        ' Its first table is there already, so the first CREATE TABLE fails.
+        Dim Empresa As Integer = NuevaEmpresa()
+        Dim Base As String = Cadena("contabilidad" & Empresa)
+        Escalar(Cadena("master"), "CREATE DATABASE [contabilidad" & Empresa & "]")
+        Escalar(Base, "CREATE TABLE administradores (id int)")
+        Dim Avisado As Boolean = False
+        ' The message box is modal: a timer of this thread closes it once it shows.
+        Using Reloj As New Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
+            AddHandler Reloj.Tick, Sub()
+                                       For Each Caja As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) Not TypeOf f Is FrmCreaEntorno AndAlso Not TypeOf f Is Form1).ToList()
+                                           Avisado = True
+                                           Caja.Close()
+                                       Next
+                                   End Sub
+            Using Entorno As New FrmCreaEntorno("localhost", 2026, 1, "")
+                Entorno.CreaTablasContabilidad(Base)
+            End Using
+        End Using
+
+        Assert.True(Avisado, "el fallo no se avisa")
+    End Sub
+
+    <Fact>
     Public Sub LaClaveDeTablasEncriptaYDesencripta()
         Dim Archivo As New ArchivoXml()
         Dim Cifrado As String = Archivo.Encripta("localhost", "CLAVE_CIFRADO", 1)
