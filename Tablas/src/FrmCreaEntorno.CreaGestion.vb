@@ -5,7 +5,7 @@ Partial Public Class FrmCreaEntorno
     ''' <summary>
     ''' Creates the gestion database's tables (each once, its indexes after it) and then its
     ''' procedures, one SqlCommand a statement on one connection, as its siblings do. A failing
-    ''' step stops the rest.
+    ''' step stops the rest, and its message is shown.
     ''' </summary>
     Sub CreaTablasGestion(ByVal Servidor As String)
         Dim cmd As SqlCommand
@@ -32,7 +32,7 @@ Partial Public Class FrmCreaEntorno
             Next
             cn.Close()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
             If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
         End Try

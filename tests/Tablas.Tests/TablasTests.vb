@@ -109,13 +109,15 @@ Public Class TablasTests
         Assert.True(CBool(Escalar(Base, "SELECT visible FROM accesos WHERE idusuario = @p0 AND aplicacion = @p1 AND opcion = @p2", 5, 6, "Ventas")))
     End Sub
 
-    <Fact>
-    Public Sub UnFalloAlCrearContabilidadSeAvisa()
+    <Theory>
+    <InlineData("contabilidad", "administradores", "CreaTablasContabilidad")>
+    <InlineData("gestion", "acabado", "CreaTablasGestion")>
+    Public Sub UnFalloAlCrearLasTablasSeAvisa(BaseDatos As String, PrimeraTabla As String, Metodo As String)
         ' Its first table is there already, so the first CREATE TABLE fails.
         Dim Empresa As Integer = NuevaEmpresa()
-        Dim Base As String = Cadena("contabilidad" & Empresa)
-        Escalar(Cadena("master"), "CREATE DATABASE [contabilidad" & Empresa & "]")
-        Escalar(Base, "CREATE TABLE administradores (id int)")
+        Dim Base As String = Cadena(BaseDatos & Empresa)
+        Escalar(Cadena("master"), "CREATE DATABASE [" & BaseDatos & Empresa & "]")
+        Escalar(Base, "CREATE TABLE " & PrimeraTabla & " (id int)")
         Dim Avisado As Boolean = False
         ' The message box is modal: a timer of this thread closes it once it shows.
         Using Reloj As New Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
@@ -126,7 +128,7 @@ Public Class TablasTests
                                        Next
                                    End Sub
             Using Entorno As New FrmCreaEntorno("localhost", 2026, 1, "")
-                Entorno.CreaTablasContabilidad(Base)
+                CallByName(Entorno, Metodo, CallType.Method, Base)
             End Using
         End Using
 
