@@ -99,9 +99,10 @@ Public Class TesoreriaTests
         Dim Lee As New Existe, Borra As New Borra
         For i As Integer = 0 To 2
             Assert.Equal(1, Llama(Gestion, New Crea, "NuevoPago", "Ejercicio", 2026, "Serie", Serie, "Numero", Numero + i, "Centro", 3,
-                                  "Cliente", 8, "importe", 40, "Tipo", If(i = 0, 9, 8), "Ejerciciodoc", 2026, "Centrodoc", 3, "Seriedoc", Serie,
+                                  "Cliente", 8, "importe", 40, "Gastos", 2, "Tipo", If(i = 0, 9, 8), "Ejerciciodoc", 2026, "Centrodoc", 3, "Seriedoc", Serie,
                                   "numerodoc", Factura))
         Next
+        Assert.Equal("", CStr(Escalar(Gestion, "SELECT documento FROM pagos WHERE serie = @p0 AND numero = @p1", Serie, Numero)))
         Assert.Equal(1, Lee.LeePago(Gestion, 2026, 3, Serie, Numero))
         Assert.Equal(Numero + 2, Lee.UltimoPagoTesoreriaCompras(Gestion, 2026, 3, Serie))
         Assert.Equal(1, Lee.LeePagoFacturaProveedor(Gestion, 2026, 3, Serie, Factura, 9))

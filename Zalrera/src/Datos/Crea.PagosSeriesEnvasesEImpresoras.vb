@@ -93,7 +93,7 @@ Partial Public Class Crea
         paramGastos.Value = Gastos
         comannd.Parameters.Add(paramGastos)
         Dim paramdocumento As New SqlClient.SqlParameter("@Documento", SqlDbType.NVarChar)
-        paramdocumento.Value = Gastos
+        paramdocumento.Value = ""
         comannd.Parameters.Add(paramdocumento)
         Dim paramnli As New SqlClient.SqlParameter("@Nli", SqlDbType.Int)
         paramnli.Value = Nli
