@@ -110,8 +110,9 @@ Public Class TesoreriaTests
         Assert.Equal(3, Lee.LeeCobroFacturaProveedor(Gestion, 2026, 3, Serie, Factura))
 
         Assert.Equal(1, Llama(Gestion, New Modifica, "ActualizaPago", "Ejercicio", 2026, "Serie", Serie, "Numero", Numero, "Centro", 3,
-                              "Cliente", 8, "importe", 45, "Tipo", 9, "Ejerciciodoc", 2026, "Centrodoc", 3, "Seriedoc", Serie, "numerodoc", Factura))
+                              "Cliente", 8, "importe", 45, "Gastos", 3, "Tipo", 9, "Ejerciciodoc", 2026, "Centrodoc", 3, "Seriedoc", Serie, "numerodoc", Factura))
         Assert.Equal(45D, CDec(Escalar(Gestion, "SELECT importe FROM pagos WHERE serie = @p0 AND numero = @p1", Serie, Numero)))
+        Assert.Equal("", CStr(Escalar(Gestion, "SELECT documento FROM pagos WHERE serie = @p0 AND numero = @p1", Serie, Numero)))
         Assert.Equal(3, New Modifica().ActualizaPagoFactura(Gestion, 2026, Serie, Factura, 3, New Date(2026, 5, 2), True))
         Assert.Equal(3, CInt(Escalar(Gestion, "SELECT COUNT(*) FROM pagos WHERE serie = @p0 AND cobrado = 1", Serie)))
 

@@ -122,7 +122,7 @@ Partial Public Class Modifica
         cmd.Parameters.Add(paramdescription18)
 
         Dim paramdescription19 As New SqlClient.SqlParameter("@Documento", SqlDbType.NVarChar)
-        paramdescription19.Value = Gastos
+        paramdescription19.Value = ""
         cmd.Parameters.Add(paramdescription19)
 
         Dim paramdescription20 As New SqlClient.SqlParameter("@Nli", SqlDbType.Int)
