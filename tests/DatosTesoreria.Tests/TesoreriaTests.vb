@@ -68,13 +68,14 @@ Public Class TesoreriaTests
         Dim Lee As New Existe
         For i As Integer = 0 To 1
             Assert.Equal(1, Llama(Gestion, New Crea, "NuevoCobro", "Ejercicio", 2026, "Serie", Serie, "Numero", Numero + i, "Centro", 1,
-                                  "Cliente", 5, "importe", 60, "Tipo", 4, "Femision", New Date(2026, 3, 1),
+                                  "Cliente", 5, "importe", 60, "Gastos", 2, "Tipo", 4, "Femision", New Date(2026, 3, 1),
                                   "Ejerciciodoc", 2026, "Centrodoc", 1, "Seriedoc", Serie, "numerodoc", Factura))
         Next
         ' A collection of a delivery note (type 3) with the same number is not one of the invoice's.
         Assert.Equal(1, Llama(Gestion, New Crea, "NuevoCobro", "Ejercicio", 2026, "Serie", Serie, "Numero", Numero + 2, "Centro", 1,
                               "Tipo", 3, "Ejerciciodoc", 2026, "Centrodoc", 1, "Seriedoc", Serie, "numerodoc", Factura))
 
+        Assert.Equal("", CStr(Escalar(Gestion, "SELECT documento FROM cobros WHERE serie = @p0 AND numero = @p1", Serie, Numero)))
         Assert.Equal(1, Lee.LeeCobro(Gestion, 2026, 1, Serie, Numero))
         Assert.Equal(Numero + 2, Lee.UltimoCobroTesoreriaVentas(Gestion, 2026, 1, Serie))
         Assert.Equal(2, Lee.LeeCobroFacturaCliente(Gestion, 2026, 1, Serie, Factura, 4))
@@ -83,8 +84,9 @@ Public Class TesoreriaTests
         Assert.Equal(3, New Modifica().ActualizaCobroFactura(Gestion, 2026, Serie, Factura, 1, New Date(2026, 4, 15), True))
         Assert.Equal(3, CInt(Escalar(Gestion, "SELECT COUNT(*) FROM cobros WHERE serie = @p0 AND cobrado = 1 AND femision = @p1", Serie, New Date(2026, 4, 15))))
         Assert.Equal(1, Llama(Gestion, New Modifica, "ActualizaCobro", "Ejercicio", 2026, "Serie", Serie, "Numero", Numero + 2, "Centro", 1,
-                              "Impcobrado", 9.75, "Tipo", 3, "Ejerciciodoc", 2026, "Centrodoc", 1, "Seriedoc", Serie, "numerodoc", Factura))
+                              "Impcobrado", 9.75, "Gastos", 3, "Tipo", 3, "Ejerciciodoc", 2026, "Centrodoc", 1, "Seriedoc", Serie, "numerodoc", Factura))
         Assert.Equal(9.75D, CDec(Escalar(Gestion, "SELECT impcobrado FROM cobros WHERE serie = @p0 AND numero = @p1", Serie, Numero + 2)))
+        Assert.Equal("", CStr(Escalar(Gestion, "SELECT documento FROM cobros WHERE serie = @p0 AND numero = @p1", Serie, Numero + 2)))
 
         Dim Borra As New Borra
         Assert.Equal(2, Borra.BorraCobroFactura(Gestion, 2026, 1, Serie, Factura, 4))

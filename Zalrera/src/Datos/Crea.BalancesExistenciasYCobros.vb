@@ -658,7 +658,7 @@ Partial Public Class Crea
         Comando.Parameters.Add(parGastos)
 
         parDocumento = New SqlClient.SqlParameter("@Documento", SqlDbType.NVarChar)
-        parDocumento.Value = Gastos
+        parDocumento.Value = ""
         Comando.Parameters.Add(parDocumento)
 
         parNli = New SqlClient.SqlParameter("@Nli", SqlDbType.Int)

@@ -831,7 +831,7 @@ Partial Public Class Modifica
 
         ' parámetro para el Documento
         Dim paramNdocumento As New SqlParameter("@Documento", SqlDbType.NVarChar)
-        paramNdocumento.Value = Gastos
+        paramNdocumento.Value = ""
         objComando.Parameters.Add(paramNdocumento)
 
         ' parámetro para el Nli
