@@ -21,6 +21,19 @@ Public Class ArchivoXmlTests
     End Sub
 
     <Fact>
+    Public Sub SinAutoGrabaLosCambiosSeGrabanAlLiberarlo()
+        Dim Fichero As String = IO.Path.Combine(IO.Path.GetTempPath(), "zalrera_" & Guid.NewGuid().ToString("N") & ".config")
+        Call New ArchivoXml().CreaFichero(Fichero, 0)
+
+        Using Archivo As New ArchivoXml(Fichero, False)
+            Archivo.Actualiza("Empresa", "3")
+        End Using
+
+        Assert.Equal("3", New ArchivoXml(Fichero, True).Lee("Empresa").Valor)
+        IO.File.Delete(Fichero)
+    End Sub
+
+    <Fact>
     Public Sub UnaClaveEncriptadaSeGrabaYSeLeeDesencriptada()
         Dim Fichero As String = IO.Path.Combine(IO.Path.GetTempPath(), "zalrera_" & Guid.NewGuid().ToString("N") & ".config")
         Call New ArchivoXml().CreaFichero(Fichero, 0)

@@ -228,6 +228,7 @@ Public Class ArchivoXml
 
     ' --- añadimos al DOM
     oNodo.AppendChild(oNewElemento)
+    blnModificado = True
 
     If Me.AutoGraba Then Me.Graba()
   End Sub
@@ -368,6 +369,7 @@ Public Class ArchivoXml
     ' --- si existe, lo quitamos
     If xElmBorrar IsNot Nothing Then
       xElmBorrar.ParentNode.RemoveChild(xElmBorrar)
+      blnModificado = True
     End If
 
     ' --- si se graba en cada cambio , 2 opciones
@@ -397,6 +399,7 @@ Public Class ArchivoXml
 
     ' --- si existe, actualizamos
     xElemento.Attributes.Item(1).Value = NewSetting.Valor
+    blnModificado = True
 
     If Me.AutoGraba Then
       ' --- actualizamos el fichero
@@ -407,6 +410,7 @@ Public Class ArchivoXml
   Public Sub Graba()
     ' --- grabamos el fichero actualizado
     FicheroXml.Save(strNombreFichero)
+    blnModificado = False
   End Sub
 
   Private Function GetAllItems() As AppDatos()
