@@ -67,4 +67,23 @@ Public Class CorreoTests
         Assert.Contains(IO.Path.GetFileName(Adjunto), IO.File.ReadAllText(Buzon))
         IO.File.Delete(Adjunto)
     End Sub
+
+    <Fact>
+    Public Sub UnSegundoEnviarVaSoloASuDestinatario()
+        Dim Asunto As String = "Prueba " & Guid.NewGuid().ToString("N")
+        Dim Adjunto As String = IO.Path.Combine(IO.Path.GetTempPath(), "adjunto_" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(Adjunto, "Contenido del adjunto")
+        Dim Envio As New Correo(Servidor)
+
+        Using Avisos As New CierraMensajes
+            Envio.Enviar("zalrera@localhost", "mail@localhost", "root@localhost", "postmaster@localhost", "Primero " & Asunto, "Cuerpo", Adjunto)
+            Envio.Enviar("zalrera@localhost", "root@localhost", "root@localhost", "postmaster@localhost", Asunto, "Cuerpo", Adjunto)
+            Assert.Empty(Avisos.Titulos)
+        End Using
+
+        Assert.NotEqual(0, Recibidos(Asunto, 1))
+        Dim Segundos = IO.File.ReadAllText(Buzon).Split({vbLf & "From "}, StringSplitOptions.None).Where(Function(Correo) Correo.Contains(vbLf & "Subject: " & Asunto & vbLf))
+        Assert.All(Segundos, Sub(Correo) Assert.Contains(vbLf & "To: root@localhost" & vbLf, Correo))
+        IO.File.Delete(Adjunto)
+    End Sub
 End Class

@@ -3,8 +3,8 @@ Imports System.Net.Mail
 Namespace Logica
 Public Class Correo
     ''' <summary>
-    ''' One message object per instance, so each Enviar call adds to the same To, CC, Bcc and
-    ''' attachment lists.
+    ''' The message of the last Enviar call; each call starts a new one, with only its own To,
+    ''' CC, Bcc and attachment.
     ''' </summary>
     Private oEMail As New MailMessage
     Private oHost As String = ""
@@ -19,6 +19,7 @@ Public Class Correo
 
     Public Sub Enviar(ByVal Origen As String, ByVal Destinatario As String, ByVal Copia As String, ByVal CopiaOculta As String, ByVal Asunto As String, ByVal Mensage As String, ByVal Path As String, Optional ByVal Prioridad As Integer = 0, Optional ByVal Puerto As Integer = 25, Optional ByVal Usuario As String = "", Optional ByVal Password As String = "")
         Try
+            oEMail = New MailMessage
             With oEMail
                 .From = New MailAddress(Origen)
                 .To.Add(Destinatario)
