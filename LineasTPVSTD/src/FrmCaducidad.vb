@@ -136,7 +136,7 @@ Public Class FrmCaducidad
 
     End Function
 
-    Function ActualizaExistenciasCaducidad(ByVal Codigo As Integer, ByVal Cantidad As Integer) As Short
+    Function ActualizaExistenciasCaducidad(ByVal Codigo As Integer, ByVal Cantidad As Double) As Short
         Dim cnn As New SqlConnection(My.Settings.ConexionGestion)
         Try
             If cnn.State <> ConnectionState.Open Then

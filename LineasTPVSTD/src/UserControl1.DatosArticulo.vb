@@ -704,7 +704,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Sends an expiry-record code and a quantity to gestion_ActualizaExistenciasCaducida.
     ''' </summary>
-    Function ActualizaExistenciasCaducidad(ByVal Codigo As Integer, ByVal Cantidad As Integer) As Short
+    Function ActualizaExistenciasCaducidad(ByVal Codigo As Integer, ByVal Cantidad As Double) As Short
         Dim RetornoValue As Integer
         Dim conexion As New SqlClient.SqlConnection(My.Settings.ConexionGestion)
 
@@ -727,7 +727,7 @@ Partial Public Class UserControl1
         Comando.Parameters.Add(parPCodigo)
 
         Dim parPCantidad As New SqlClient.SqlParameter("@Cantidad", SqlDbType.Float)
-        ' The Integer quantity is sent as Float, so it reaches the procedure as a whole number.
+        ' The quantity is sent as Float, so a weighed fraction reaches the procedure whole.
         parPCantidad.Value = Cantidad
         Comando.Parameters.Add(parPCantidad)
 

@@ -93,11 +93,13 @@ Public Class TicketTests
             AddHandler Ticket.Caducidad, Sub(Codigo As String, Descripcion As String, Fecha As Date) Aviso = Codigo & " " & Fecha.ToString("yyyyMMdd")
             Busca(Of Button)(Ticket, "NuevoRadButton").PerformClick()
 
+            ' A weighed quantity of 2,5 comes off the batch as it is.
+            Ticket.Cantidad = 2.5
             Lee(Ticket, "T13VJ")
 
             Assert.Equal("T13VJ " & Date.Today.AddDays(3).ToString("yyyyMMdd"), Aviso)
             Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM caducidad WHERE idarticulo = 'T13VJ'")))
-            Assert.Equal(9.0, CDbl(Sql("SELECT stock FROM caducidad WHERE idarticulo = 'T13VJ'")))
+            Assert.Equal(7.5, CDbl(Sql("SELECT stock FROM caducidad WHERE idarticulo = 'T13VJ'")))
         End Using
     End Sub
 

@@ -72,11 +72,12 @@ Public Class CaducidadTests
         Lote("TK04C", "L1", Date.Today.AddMonths(2), 10)
         Lote("TK04C", "L2", Date.Today.AddMonths(3), 10)
 
-        Using Caducidad As FrmCaducidad = Abre("TK04C", 3)
+        ' A weighed quantity: the batch loses exactly 2,5.
+        Using Caducidad As FrmCaducidad = Abre("TK04C", 2.5)
             Dim Grid As RadGridView = Busca(Of RadGridView)(Caducidad, "CaducidadRadGridView")
             Llama(Grid, "OnCellClick", New DataGridViewCellEventArgs(3, 1))
 
-            Assert.Equal(7.0, CDbl(Sql("SELECT stock FROM caducidad WHERE idarticulo = 'TK04C' AND lote = 'L2'")))
+            Assert.Equal(7.5, CDbl(Sql("SELECT stock FROM caducidad WHERE idarticulo = 'TK04C' AND lote = 'L2'")))
             Assert.Equal(10.0, CDbl(Sql("SELECT stock FROM caducidad WHERE idarticulo = 'TK04C' AND lote = 'L1'")))
             Assert.False(Caducidad.Visible)
         End Using
