@@ -9,15 +9,15 @@ Public Class ClientesProveedoresTests
         Dim Lee As New Existe
 
         Assert.Equal(1, Llama(New Crea, "NuevoCliente", "idcliente", Cliente, "nombrefiscal", "Ferreteria Sur SL", "recargo", "True", "catalogo", "False",
-                              "cuentacontable", "43000001", "idformadepago", 2, "dtohabitual", 5, "dtopp", 1, "idagente", 7, "comision", 3.5,
+                              "cuentacontable", "43000001", "idformadepago", 2, "dtohabitual", 7.5, "dtopp", 2.5, "idagente", 7, "comision", 3.5,
                               "idtransportista", 4, "irpf", True, "iva", 2, "bloquear", True))
 
         Assert.Equal(1, Lee.ExisteCliente(Cadena, Cliente))
         Assert.Equal("Ferreteria Sur SL", Lee.NombreCliente(Cadena, Cliente))
         Assert.Equal("43000001", Lee.LeeCuentaContableCliente(Cadena, Cliente).Trim())
         Assert.Equal(2, Lee.LeeFpagoCliente(Cadena, Cliente, 0))
-        Assert.Equal(5, Lee.LeeDtoCliente(Cadena, Cliente))
-        Assert.Equal(1, Lee.LeeDtoppCliente(Cadena, Cliente))
+        Assert.Equal(7.5, Lee.LeeDtoCliente(Cadena, Cliente))
+        Assert.Equal(2.5, Lee.LeeDtoppCliente(Cadena, Cliente))
         Assert.Equal(7, Lee.LeeCodigoAgente(Cadena, Cliente))
         Assert.Equal(3.5, Lee.LeeComisionAgente1(Cadena, Cliente))
         Assert.Equal(4, Lee.LeeAgenciaTransporteCliente(Cadena, Cliente))
@@ -49,14 +49,15 @@ Public Class ClientesProveedoresTests
         Dim Proveedor As Integer = CodigoLibre("proveedores", "idproveedor")
         Dim Lee As New Existe
 
-        Call New Crea().NuevoProveedor(Cadena, idproveedor:=Proveedor, nombrefiscal:="Tornilleria SA", Idformadepago:=4, Dtohabitual:=6,
+        Call New Crea().NuevoProveedor(Cadena, idproveedor:=Proveedor, nombrefiscal:="Tornilleria SA", Idformadepago:=4, Dtohabitual:=6.5, Dtopp:=2.5,
                                        Irpf:=True, Idagente:=5, Bloquear:=False)
 
         Assert.Equal(1, Lee.ExisteProveedor(Cadena, Proveedor))
         Assert.Equal(1, Lee.CodigoProveedor(Cadena, Proveedor))
         Assert.Equal("Tornilleria SA", Lee.NombreProveedor(Cadena, Proveedor))
         Assert.Equal(4, Lee.LeeFpagoProveedor(Cadena, Proveedor, 0))
-        Assert.Equal(6, Lee.LeeDtoProveedor(Cadena, Proveedor))
+        Assert.Equal(6.5, Lee.LeeDtoProveedor(Cadena, Proveedor))
+        Assert.Equal(2.5, Lee.LeeDtoppProveedor(Cadena, Proveedor))
         Assert.Equal(5, Lee.LeeCodigoAgenteProveedor(Cadena, Proveedor))
         Assert.NotEqual(0.0, Lee.LeeIRPFProveedor(Cadena, Proveedor))
         Assert.Equal(0.0, Lee.LeeBloqueoProveedor(Cadena, Proveedor))

@@ -125,7 +125,7 @@ Partial Public Class Existe
 
             If Not IsDBNull(cmd.Parameters("@Comision").Value) Then
                 ' CDbl keeps the Float as it is, so a commission of 4.75 comes back as 4.75. The
-                ' discount reads further down pass through CShort instead and lose the fraction.
+                ' discount reads further down do the same.
                 CodigoComision = CDbl(cmd.Parameters("@Comision").Value)
             End If
         Finally
@@ -352,7 +352,7 @@ Partial Public Class Existe
         Return CodigoAgencia
 
     End Function
-    Public Function LeeDtoCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+    Public Function LeeDtoCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Double
         Dim cn As New SqlConnection(Cadena)
         Try
             'Abro la conexión en caso de que no lo esté
@@ -377,15 +377,13 @@ Partial Public Class Existe
         prmDto.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDto)
 
-        Dim Dto As Integer = 0
+        Dim Dto As Double = 0
         Try
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
-                ' @Dto is a Float, but CShort rounds it to the nearest integer, with ties going to the
-                ' even number. So 7.6 becomes 8, 12.5 becomes 12 and 13.5 becomes 14. Callers never
-                ' see the fractional part.
-                Dto = CShort(cmd.Parameters("@Dto").Value)
+                ' @Dto is a Float and CDbl keeps it as it is, so a discount of 7.5 comes back as 7.5.
+                Dto = CDbl(cmd.Parameters("@Dto").Value)
             End If
         Finally
             cn.Close()
@@ -395,9 +393,9 @@ Partial Public Class Existe
 
     End Function
     ''' <summary>
-    ''' Same steps and rounding as LeeDtoCliente, but against dbo.gestion_LeeDtoProveedor.
+    ''' Same steps as LeeDtoCliente, but against dbo.gestion_LeeDtoProveedor.
     ''' </summary>
-    Public Function LeeDtoProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+    Public Function LeeDtoProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Double
         Dim cn As New SqlConnection(Cadena)
         Try
             'Abro la conexión en caso de que no lo esté
@@ -422,12 +420,12 @@ Partial Public Class Existe
         prmDto.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDto)
 
-        Dim Dto As Integer = 0
+        Dim Dto As Double = 0
         Try
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Dto").Value) Then
-                Dto = CShort(cmd.Parameters("@Dto").Value)
+                Dto = CDbl(cmd.Parameters("@Dto").Value)
             End If
         Finally
             cn.Close()
@@ -436,7 +434,7 @@ Partial Public Class Existe
         Return Dto
 
     End Function
-    Public Function LeeDtoppCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+    Public Function LeeDtoppCliente(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Double
         Dim cn As New SqlConnection(Cadena)
         Try
             'Abro la conexión en caso de que no lo esté
@@ -461,13 +459,13 @@ Partial Public Class Existe
         prmDtopp.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDtopp)
 
-        Dim Dtopp As Integer = 0
+        Dim Dtopp As Double = 0
         Try
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
-                ' Same rounding as the @Dto read: a value of 2.5 comes back as 2 and 3.5 as 4.
-                Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
+                ' Kept as it is, like the @Dto read: a value of 2.5 comes back as 2.5.
+                Dtopp = CDbl(cmd.Parameters("@Dtopp").Value)
             End If
         Finally
             cn.Close()
@@ -477,9 +475,9 @@ Partial Public Class Existe
 
     End Function
     ''' <summary>
-    ''' Same steps and rounding as LeeDtoppCliente, but against dbo.gestion_LeeDtoppProveedor.
+    ''' Same steps as LeeDtoppCliente, but against dbo.gestion_LeeDtoppProveedor.
     ''' </summary>
-    Public Function LeeDtoppProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Integer
+    Public Function LeeDtoppProveedor(ByVal Cadena As String, ByVal CodigoCliente As Integer) As Double
         Dim cn As New SqlConnection(Cadena)
         Try
             'Abro la conexión en caso de que no lo esté
@@ -504,12 +502,12 @@ Partial Public Class Existe
         prmDtopp.Direction = ParameterDirection.InputOutput
         cmd.Parameters.Add(prmDtopp)
 
-        Dim Dtopp As Integer = 0
+        Dim Dtopp As Double = 0
         Try
             cmd.ExecuteNonQuery()
 
             If Not IsDBNull(cmd.Parameters("@Dtopp").Value) Then
-                Dtopp = CShort(cmd.Parameters("@Dtopp").Value)
+                Dtopp = CDbl(cmd.Parameters("@Dtopp").Value)
             End If
         Finally
             cn.Close()
