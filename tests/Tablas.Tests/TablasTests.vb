@@ -141,7 +141,8 @@ Public Class TablasTests
         Dim Cifrado As String = Archivo.Encripta("localhost", "CLAVE_CIFRADO", 1)
 
         Assert.Equal("localhost", Archivo.Desencripta(Cifrado, "CLAVE_CIFRADO", 1))
-        Assert.NotEqual("localhost", Archivo.Desencripta(Cifrado, "OTRA_CLAVE", 1))
+        Assert.Throws(Of System.Security.Cryptography.CryptographicException)(Function() Archivo.Desencripta(Cifrado, "OTRA_CLAVE", 1))
+        Assert.Throws(Of System.Security.Cryptography.CryptographicException)(Function() Archivo.Encripta("localhost", "", 1))
     End Sub
 
     <Fact>

@@ -288,7 +288,7 @@ Public Class ArchivoXml
       res = Convert.ToBase64String(memoryStream.ToArray())
 
     Catch ex As Exception
-      res = ex.Message
+      Throw
     End Try
 
     Return (res)
@@ -325,7 +325,7 @@ Public Class ArchivoXml
       res = Enco.GetString(memoryStream.ToArray())
 
     Catch ex As Exception
-      res = ex.Message
+      Throw
     End Try
 
     Return (res)
