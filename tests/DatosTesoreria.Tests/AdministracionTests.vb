@@ -2,7 +2,8 @@ Imports Zalrera.Datos
 
 ''' <summary>
 ''' Whether a procedure is there, the first and last identity of a table, an amortization plan's
-''' entry, an accounting concept's code, and the lines of the balance-sheet configurations.
+''' entry, an accounting concept's code, the lines of the balance-sheet configurations and a stock
+''' row's December credit.
 ''' </summary>
 Public Class AdministracionTests
 
@@ -60,5 +61,19 @@ Public Class AdministracionTests
         Assert.Equal(1, Crea.NuevobalanceS2(Contabilidad, "Pasivo", 2, 2026, "A) Patrimonio neto", 1, 0, "-", "10,11", Registro, "01/01/2026"))
         Assert.Equal("20,21,22", CStr(Escalar(Contabilidad, "SELECT cuentas FROM configbs WHERE registro = @p0", Registro)))
         Assert.Equal("A) Patrimonio neto", CStr(Escalar(Contabilidad, "SELECT texto FROM configbs2 WHERE registro = @p0", Registro)))
+    End Sub
+
+    <Fact>
+    Public Sub ElHaberBDeDiciembreDeUnaExistenciaSeGuardaComoSeDa()
+        Dim Ejercicio As Integer = NuevoId(3000, 9999)
+        Dim Cuenta As String = "300" & NuevoId(100000, 999999)
+        Llama(Contabilidad, New Crea, "NuevoExistencia", "ejercicio", Ejercicio, "Cuenta", Cuenta, "descripcion", "Existencia de prueba")
+        Try
+            Llama(Contabilidad, New Modifica, "ActualizaExistencia", "ejercicio", Ejercicio, "Cuenta", Cuenta, "ha11b", 110.25, "ha12b", 120.75)
+            Assert.Equal(110.25D, CDec(Escalar(Contabilidad, "SELECT ha11b FROM existencias WHERE ejercicio = @p0 AND codigo = @p1", Ejercicio, Cuenta)))
+            Assert.Equal(120.75D, CDec(Escalar(Contabilidad, "SELECT ha12b FROM existencias WHERE ejercicio = @p0 AND codigo = @p1", Ejercicio, Cuenta)))
+        Finally
+            Call New Borra().BorraDeclaradosM347(Contabilidad, Ejercicio, Cuenta, 0)
+        End Try
     End Sub
 End Class
