@@ -672,21 +672,21 @@ Partial Public Class FrmCreaEntorno
             ' 120 give 180. tipo <= @Tipo takes every tipo up to @Tipo, so @Tipo = 1 adds tipo 0
             ' and tipo 1 together. @Nivel = 0 makes both LEFT results equal for every account, so
             ' all accounts match. With no entries @Saldo is NULL.
-            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_LeeSaldoSCuenta(@DCuenta char(13) = '',@HCuenta char(13) = '',@DFecha datetime = '',@HFecha datetime = '',@Nivel int = 0,@Tipo int = 0,@Saldo money = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Saldo=SUM(debe-haber)  from asientos where fecapunte>=@DFecha AND fecapunte<=@HFecha AND LEFT(idcuenta,@Nivel)>=LEFT(@DCuenta,@nivel) AND LEFT(idcuenta,@Nivel)<=LEFT(@DCuenta,@Nivel) AND tipo<=@Tipo", SqlConexion)
+            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_LeeSaldoSCuenta(@DCuenta char(13) = '',@HCuenta char(13) = '',@DFecha datetime = '',@HFecha datetime = '',@Nivel int = 0,@Tipo int = 0,@Saldo money = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Saldo=SUM(debe-haber)  from asientos where fecapunte>=@DFecha AND fecapunte<=@HFecha AND LEFT(idcuenta,@Nivel)>=LEFT(@DCuenta,@nivel) AND LEFT(idcuenta,@Nivel)<=LEFT(@HCuenta,@Nivel) AND tipo<=@Tipo", SqlConexion)
             SqlCom.ExecuteNonQuery()
             SqlCom = Nothing
             Form1.ProgressBar1.Value = Pos
             '--------------------------------------------------------------------------------------------------------------------------------------------------------------------
             Pos += 1
             ' Debit-only version of conta_LeeSaldoSCuenta with the same tipo and NULL rules.
-            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_LeeSaldoSCuentaDebe(@DCuenta char(13) = '',@HCuenta char(13) = '',@DFecha datetime = '',@HFecha datetime = '',@Nivel int = 0,@Tipo int = 0,@Saldo money = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Saldo=SUM(debe)  from asientos where fecapunte>=@DFecha AND fecapunte<=@HFecha AND LEFT(idcuenta,@Nivel)>=LEFT(@DCuenta,@nivel) AND LEFT(idcuenta,@Nivel)<=LEFT(@DCuenta,@Nivel) AND tipo<=@Tipo", SqlConexion)
+            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_LeeSaldoSCuentaDebe(@DCuenta char(13) = '',@HCuenta char(13) = '',@DFecha datetime = '',@HFecha datetime = '',@Nivel int = 0,@Tipo int = 0,@Saldo money = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Saldo=SUM(debe)  from asientos where fecapunte>=@DFecha AND fecapunte<=@HFecha AND LEFT(idcuenta,@Nivel)>=LEFT(@DCuenta,@nivel) AND LEFT(idcuenta,@Nivel)<=LEFT(@HCuenta,@Nivel) AND tipo<=@Tipo", SqlConexion)
             SqlCom.ExecuteNonQuery()
             SqlCom = Nothing
             Form1.ProgressBar1.Value = Pos
             '--------------------------------------------------------------------------------------------------------------------------------------------------------------------
             Pos += 1
             ' Credit-only version of conta_LeeSaldoSCuenta with the same tipo and NULL rules.
-            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_LeeSaldoSCuentaHaber(@DCuenta char(13) = '',@HCuenta char(13) = '',@DFecha datetime = '',@HFecha datetime = '',@Nivel int = 0,@Tipo int = 0,@Saldo money = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Saldo=SUM(haber)  from asientos where fecapunte>=@DFecha AND fecapunte<=@HFecha AND LEFT(idcuenta,@Nivel)>=LEFT(@DCuenta,@nivel) AND LEFT(idcuenta,@Nivel)<=LEFT(@DCuenta,@Nivel) AND tipo<=@Tipo", SqlConexion)
+            SqlCom = New SqlCommand("CREATE PROCEDURE  conta_LeeSaldoSCuentaHaber(@DCuenta char(13) = '',@HCuenta char(13) = '',@DFecha datetime = '',@HFecha datetime = '',@Nivel int = 0,@Tipo int = 0,@Saldo money = 0 OUTPUT) WITH ENCRYPTION AS SET NOCOUNT ON select @Saldo=SUM(haber)  from asientos where fecapunte>=@DFecha AND fecapunte<=@HFecha AND LEFT(idcuenta,@Nivel)>=LEFT(@DCuenta,@nivel) AND LEFT(idcuenta,@Nivel)<=LEFT(@HCuenta,@Nivel) AND tipo<=@Tipo", SqlConexion)
             SqlCom.ExecuteNonQuery()
             SqlCom = Nothing
             Form1.ProgressBar1.Value = Pos

@@ -2,8 +2,8 @@ Imports Zalrera.Datos
 
 ''' <summary>
 ''' Whether a procedure is there, the first and last identity of a table, an amortization plan's
-''' entry, an accounting concept's code, the lines of the balance-sheet configurations and a stock
-''' row's December credit.
+''' entry, an accounting concept's code, the lines of the balance-sheet configurations, a stock row's
+''' December credit and the balance of a range of accounts.
 ''' </summary>
 Public Class AdministracionTests
 
@@ -74,6 +74,27 @@ Public Class AdministracionTests
             Assert.Equal(120.75D, CDec(Escalar(Contabilidad, "SELECT ha12b FROM existencias WHERE ejercicio = @p0 AND codigo = @p1", Ejercicio, Cuenta)))
         Finally
             Call New Borra().BorraDeclaradosM347(Contabilidad, Ejercicio, Cuenta, 0)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ElSaldoDeUnRangoDeCuentasSumaLasCuentasHastaLaUltimaDelRango()
+        ' 5720001 to 5720002 at level 7 takes both accounts and leaves out 5720003.
+        Dim Dia As Date = NuevoDia()
+        Dim Crea As New Crea
+        Llama(Contabilidad, Crea, "NuevoApunte", "ejercicio", Dia.Year, "fecha", Dia, "apunte", 1, "idcuenta", "5720001", "debe", 100, "haber", 30)
+        Llama(Contabilidad, Crea, "NuevoApunte", "ejercicio", Dia.Year, "fecha", Dia, "apunte", 2, "idcuenta", "5720002", "debe", 50, "haber", 20)
+        Llama(Contabilidad, Crea, "NuevoApunte", "ejercicio", Dia.Year, "fecha", Dia, "apunte", 3, "idcuenta", "5720003", "debe", 1000, "haber", 0)
+        Try
+            Dim Lee As New Existe
+            Assert.Equal(100.0, Lee.LeeSaldoSCuenta(Contabilidad, "5720001", "5720002", Dia, Dia, 7, 0))
+            Assert.Equal(150.0, Lee.LeeSaldoSCuentaDebe(Contabilidad, "5720001", "5720002", Dia, Dia, 7, 0))
+            Assert.Equal(50.0, Lee.LeeSaldoSCuentaHaber(Contabilidad, "5720001", "5720002", Dia, Dia, 7, 0))
+        Finally
+            Dim Borra As New Borra
+            For Apunte As Integer = 1 To 3
+                Borra.BorraLineaApunte(Contabilidad, Dia.Year, Dia, Apunte)
+            Next
         End Try
     End Sub
 End Class
