@@ -59,4 +59,20 @@ Public Class ArchivoXmlTests
         Assert.StartsWith("La clave no existe en el fichero de configuración.", Fallo.Message)
         IO.File.Delete(Fichero)
     End Sub
+
+    <Fact>
+    Public Sub SinFicheroDeErroresDelIdiomaUnaClaveQueNoExisteDaLaExcepcion()
+        Dim Fichero As String = IO.Path.Combine(IO.Path.GetTempPath(), "zalrera_" & Guid.NewGuid().ToString("N") & ".config")
+        Call New ArchivoXml().CreaFichero(Fichero, 0)
+        Call New ArchivoXml(New Entorno().NombreExe() & ".config", True).Actualiza("Idioma", "xx")
+        Try
+            Using Avisos As New CierraMensajes
+                Assert.Throws(Of ArgumentOutOfRangeException)(Function() New ArchivoXml(Fichero, True).Lee("NoHay"))
+            End Using
+        Finally
+            PreparaConfiguracion()
+            IO.File.Delete("error_xx.config")
+            IO.File.Delete(Fichero)
+        End Try
+    End Sub
 End Class

@@ -54,6 +54,8 @@ Public Class ArchivoXml
   Private Clave_DES() As Byte = New [Byte](-1) {}
   Private strKey As String
   Private strValor As String
+  ' --- mientras LeError lee un texto de error: si su fichero no lo tiene, no se vuelve a leer
+  Private Shared blnLeyendoError As Boolean
 
   Public Sub New()
     '  do nothing
@@ -342,18 +344,25 @@ Public Class ArchivoXml
     Dim conf As ArchivoXml
     Dim leer As String
 
-    ' --- cargamos el lenguaje que hayamos dado
-    conf = New ArchivoXml(app.NombreExe + ".config", True)
-    ' --- buscamos el lenguaje que nos han pedido
-    leer = conf.Lee("Idioma").Valor
+    ' --- si ya estamos leyendo un error, devolvemos la clave y Lee lanza su excepción
+    If blnLeyendoError Then Return (LeeKey)
+    blnLeyendoError = True
+    Try
+      ' --- cargamos el lenguaje que hayamos dado
+      conf = New ArchivoXml(app.NombreExe + ".config", True)
+      ' --- buscamos el lenguaje que nos han pedido
+      leer = conf.Lee("Idioma").Valor
 
-    conf.Dispose()
-    conf = Nothing
+      conf.Dispose()
+      conf = Nothing
 
-    conf = New ArchivoXml("error_" + leer + ".config", True)
+      conf = New ArchivoXml("error_" + leer + ".config", True)
 
-    ' --- localizamos la variable
-    leer = conf.Lee(LeeKey).Valor
+      ' --- localizamos la variable
+      leer = conf.Lee(LeeKey).Valor
+    Finally
+      blnLeyendoError = False
+    End Try
 
     Return (leer)
 
